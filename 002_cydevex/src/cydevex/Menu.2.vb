@@ -12,7 +12,7 @@ Namespace CYDEVEX
         'Adicona achado
         'driz tamanho da imagem
 
-        Private Sub menu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub menu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Dim regkey As Microsoft.Win32.RegistryKey
             Dim criado As Microsoft.Win32.RegistryKey
             Dim gerador As New Random
