@@ -1,8 +1,8 @@
 namespace cydevex.Module.BusinessObjects {
     using System;
-    using System.Collections.Generic;
-    using System.ComponentModel;
-    using System.Linq;
+    using global::System.Collections.Generic;
+    using global::System.ComponentModel;
+    using global::System.Linq;
     using DevExpress.Xpo;
     using DevExpress.ExpressApp;
     using DevExpress.ExpressApp.DC;

@@ -291,7 +291,7 @@ public class Lead : cydevexBaseObject
         {
             if (!string.IsNullOrWhiteSpace(input))
             {
-                var parsed = input.Split(';', StringSplitOptions.RemoveEmptyEntries | StringSplitOptions.TrimEntries);
+                var parsed = input.Split(';').Select(r => r.Trim()).Where(r => r.Length > 0);
                 foreach (var role in parsed)
                 {
                     if (!roles.Contains(role, StringComparer.OrdinalIgnoreCase))

@@ -11,6 +11,7 @@ using cydevex.Module.BusinessObjects.HR;
 using cydevex.Module.Code.CarPark;
 using cydevex.Module.Code.Common;
 using DevExpress.Persistent.BaseImpl;
+using ContractType = cydevex.Module.Code.CarPark.ContractType;
 namespace cydevex.Module.BusinessObjects.CarPark;
 
 // ~ ******************************************** CPCON - Ugovori i police osiguranja/leasinga ******************************************** 

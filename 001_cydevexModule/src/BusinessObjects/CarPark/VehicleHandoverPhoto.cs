@@ -234,7 +234,7 @@ public class VehicleHandoverPhoto : cydevexBaseObject
     {
         try
         {
-            var assembly = System.Reflection.Assembly.GetExecutingAssembly();
+            var assembly = global::System.Reflection.Assembly.GetExecutingAssembly();
             // The manifest name is built from the default namespace and folder path, so moving or
             // renaming the Images/CarPark folder changes it and silently yields no image.
             string resourceName = $"cydevex.Module.Images.CarPark.{fileName}";
@@ -243,7 +243,7 @@ public class VehicleHandoverPhoto : cydevexBaseObject
                 // A missing resource returns null instead of throwing, so the editor just shows an
                 // empty example.
                 if (stream == null) return null;
-                using (var ms = new System.IO.MemoryStream())
+                using (var ms = new global::System.IO.MemoryStream())
                 {
                     stream.CopyTo(ms);
                     return ms.ToArray();

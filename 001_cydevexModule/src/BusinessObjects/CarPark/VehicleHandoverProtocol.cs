@@ -14,7 +14,7 @@ using DevExpress.Persistent.BaseImpl;
 using DevExpress.Persistent.Validation;
 using DevExpress.Xpo;
 using System;
-using System.ComponentModel;
+using global::System.ComponentModel;
 
 /// <summary>
 /// Generički Zapisnik o primopredaji vozila s normiranom checklistom i fotodokumentacijom.

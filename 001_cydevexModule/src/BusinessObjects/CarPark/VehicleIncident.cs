@@ -281,7 +281,7 @@ namespace cydevex.Module.BusinessObjects.CarPark
                 // Only the extension is checked, with case ignored. For example, "Photo.JPG"
                 // counts as an image, while a renamed non-image with a .png ending would also
                 // pass.
-                var ext = System.IO.Path.GetExtension(FileName).ToLowerInvariant();
+                var ext = global::System.IO.Path.GetExtension(FileName).ToLowerInvariant();
                 return ext == ".jpg" || ext == ".jpeg" || ext == ".png" || ext == ".bmp" || ext == ".gif" || ext == ".webp";
             }
         }

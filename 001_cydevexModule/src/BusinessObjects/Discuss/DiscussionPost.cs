@@ -7,7 +7,6 @@ using DevExpress.Xpo;
 using System;
 using cydevex.Module.BusinessObjects.Office;
 using cydevex.Module.BusinessObjects.HR;
-using cydevex.Module.Enums.Common;
 using cydevex.Module.Code.Common;
 using cydevex.Module.BusinessObjects.SysEnv;
 namespace cydevex.Module.BusinessObjects.Discuss {

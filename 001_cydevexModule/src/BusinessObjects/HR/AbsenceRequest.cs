@@ -26,7 +26,6 @@ using DevExpress.XtraReports.UI;
 using System.Text.Json.Serialization;
 using System.Runtime.Serialization;
 using System.Globalization;
-using cydevex.Module.Code.DocumentSignature;
 using cydevex.Module.Code.Helpers;
 using DevExpress.Drawing;
 
@@ -181,7 +180,7 @@ public class AbsenceRequest : cydevexSecureBaseObject {
                 // The payload is built from the current field values, so every property that is
                 // not marked with DocumentSignatureIgnoreProperty becomes part of what is signed.
                 var payload = SignaturePayloadBuilder.BuildPayload(this); // Payload iz DTO buildera
-                this.VerificationHash = DocumentSigner.CreateSignatureFromObject(cydevex.Module.Code.DocumentSignature.DocumentSigner.DocumentType.AbsenceRequest, payload);
+                this.VerificationHash = DocumentSigner.CreateSignatureFromObject(DocumentSigner.DocumentType.AbsenceRequest, payload);
                 
                 this.SignedOn = DateTime.Now;
                 // With mail disabled, both sent timestamps are filled at signing time, so nothing

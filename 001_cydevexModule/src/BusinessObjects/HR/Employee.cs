@@ -409,7 +409,7 @@ public class Employee : ApplicationUser
         // Only Active documents with a ValidUntil are considered, and the latest expiry wins. If
         // none qualify, the date is set to null.
         EmployeeImmigrationDocument? currentDoc = activeDocs
-            .Where(d => d.Status == ImmigrationStatus.Active && d.ValidUntil is not null)
+            .Where(d => d.Status == ImmigrationDocumentStatus.Active && d.ValidUntil is not null)
             .OrderByDescending(d => d.ValidUntil)
             .FirstOrDefault();
         CurrentVisaValidUntil = currentDoc?.ValidUntil;

@@ -33,7 +33,7 @@ namespace cydevex.Module.BusinessObjects.HR
         /// </summary>
         [XafDisplayName("Zaposlenik")]
         [Association("Employee-EmployeeChildren")]
-        [System.ComponentModel.Browsable(false)]
+        [global::System.ComponentModel.Browsable(false)]
         public Employee Employee
         {
             get => _Employee;

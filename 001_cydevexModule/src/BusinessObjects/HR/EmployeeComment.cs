@@ -27,7 +27,7 @@ namespace cydevex.Module.BusinessObjects.HR
         /// Employee collection.
         /// </summary>
         [Association("Employee-CommentEmployee")]
-        [System.ComponentModel.Browsable(false)]
+        [global::System.ComponentModel.Browsable(false)]
         public Employee Employee
         {
             get => _Employee;

@@ -55,7 +55,7 @@ namespace cydevex.Module.BusinessObjects.HR
         [XafDisplayName("Zaposlenik")]
         [Association("Employee-EmployeeContracts")]
         [ToolTip("Odaberite zaposlenika")]
-        [System.ComponentModel.Browsable(false)]
+        [global::System.ComponentModel.Browsable(false)]
         public Employee Employee
         {
             get => _Employee;

@@ -50,7 +50,7 @@ namespace cydevex.Module.BusinessObjects.HR
         [XafDisplayName("Zaposlenik")]
         [Association("Employee-EmployeeEducation")]
         [ToolTip("Zaposlenik kojem edukacija pripada")]
-        [System.ComponentModel.Browsable(false)]
+        [global::System.ComponentModel.Browsable(false)]
         public Employee Employee
         {
             get => _Employee;

@@ -54,7 +54,7 @@ namespace cydevex.Module.BusinessObjects.HR
                 // English, then German. For example, with a "de" culture, an empty TitleNameDe and
                 // a TitleName of "Voditelj", it returns "Voditelj". If every name is blank, it
                 // returns TitleNameDe as it stands, which may be null.
-                var lang = System.Threading.Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName;
+                var lang = global::System.Threading.Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName;
                 if (lang == "en" && !string.IsNullOrWhiteSpace(TitleNameEn)) return TitleNameEn;
                 if (lang == "de" && !string.IsNullOrWhiteSpace(TitleNameDe)) return TitleNameDe;
                 if (!string.IsNullOrWhiteSpace(TitleName)) return TitleName;

@@ -89,7 +89,7 @@ namespace cydevex.Module.BusinessObjects.PM
 
                 // Suppliers whose category matches none of these four are likewise left out of
                 // TotalOrdered.
-                if (item.Supplier.Category == ProcurementCategory.General)
+                if (item.Supplier.Category == ProcurementCategory.Material)
                     sumMaterial += item.Total;
                 else if (item.Supplier.Category == ProcurementCategory.Equipment)
                     sumEquipment += item.Total;

@@ -1,6 +1,6 @@
 namespace cydevex.Module.BusinessObjects.Production {
     using System;
-    using System.ComponentModel;
+    using global::System.ComponentModel;
     using DevExpress.Xpo;
     using DevExpress.ExpressApp;
     using DevExpress.ExpressApp.DC;

@@ -5,7 +5,7 @@ namespace cydevex.Module.BusinessObjects.Production {
     using DevExpress.ExpressApp.DC;
     using DevExpress.ExpressApp.Model;
     using DevExpress.Persistent.Base;
-    using System.ComponentModel;
+    using global::System.ComponentModel;
     using cydevex.Module.Code.Attributes;
 
     using LlamachantFramework.Module.Attributes;

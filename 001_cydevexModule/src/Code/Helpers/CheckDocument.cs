@@ -8,7 +8,7 @@ namespace cydevex.Module.Code.Helpers {
                 return DevExpress.XtraRichEdit.DocumentFormat.OpenXml;
             }
             // Lower-casing makes ".DOCX" and ".docx" match alike.
-            var extension = System.IO.Path.GetExtension(fileName).ToLowerInvariant();
+            var extension = global::System.IO.Path.GetExtension(fileName).ToLowerInvariant();
             return extension switch {
                 ".docx" => DevExpress.XtraRichEdit.DocumentFormat.OpenXml,
                 ".docm" => DevExpress.XtraRichEdit.DocumentFormat.OpenXml,

@@ -164,8 +164,8 @@ namespace cydevex.Module.Code.Helpers {
             byte[] keyAndIV = Rfc2898DeriveBytes.Pbkdf2(passPhrase, salt, 1000, HashAlgorithmName.SHA1, KeySize + 16);
 
             using (var aes = Aes.Create()) {
-                aes.Key = keyAndIV[..KeySize];
-                aes.IV = keyAndIV[KeySize..];
+                aes.Key = keyAndIV.AsSpan(0, KeySize).ToArray();
+                aes.IV = keyAndIV.AsSpan(KeySize).ToArray();
                 using (var decryptor = aes.CreateDecryptor()) {
                     byte[] clearBytes = decryptor.TransformFinalBlock(cipherBytes, 0, cipherBytes.Length);
                     // Old values decode as UTF-16, unlike the new format's UTF-8.

@@ -27,7 +27,7 @@ namespace cydevex.Module.Code.Helpers
             {
                 switch (task.LastCalendarEmail.Status)
                 {
-                    case Enums.Pending or Enums.Sending:
+                    case Enums.Pending or Enums.Processing:
                         throw new UserFriendlyException("Prethodna kalendarska poruka još čeka slanje.");
                     case Enums.Failed:
                         throw new UserFriendlyException("Zadnja kalendarska poruka nije poslana. Provjerite e-mail red čekanja i pokušaje ponovnog slanja.");

@@ -73,7 +73,7 @@ public sealed class LeadCompanyLookupController : ObjectViewController<DetailVie
             // Take(2) is enough to tell zero, one, or more than one matching registry, without
             // loading them all.
             var registries = objectSpace.GetObjects<CompanyRegistrySettings>().Where(r => r.IsEnabled
-                && r.RegistryType == CompanyRegistryType.CroatianBusinessRegistry
+                && r.RegistryType == Code.System.CompanyRegistryType.CroatianCourtRegister
                 && string.Equals(r.CountryCode, "HR", StringComparison.OrdinalIgnoreCase)).Take(2).ToList();
             // Both none and several enabled registries are rejected, so credentials are never
             // picked arbitrarily.

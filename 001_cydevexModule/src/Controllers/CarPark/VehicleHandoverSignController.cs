@@ -46,7 +46,7 @@ namespace cydevex.Module.Controllers.CarPark
             {
                 // Only uploaded photos in the vehicle document category count toward the required
                 // total.
-                if (photo.Category == PhotoCategory.VehicleDocument && photo.IsUploaded)
+                if (photo.Category == HandoverPhotoCategory.StandardInspection && photo.IsUploaded)
                 {
                     uploadedCount++;
                 }

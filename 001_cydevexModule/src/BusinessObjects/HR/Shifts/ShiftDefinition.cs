@@ -68,10 +68,10 @@ public class ShiftDefinition : cydevexBaseObject
     /// <summary>
     /// Color is not a native XPO column type, so the converter maps it to a storable value.
     /// </summary>
-    private System.Drawing.Color _displayColor;
+    private global::System.Drawing.Color _displayColor;
     [XafDisplayName("Boja u kalendaru")]
     [ValueConverter(typeof(ColorValueConverter))]
-    public System.Drawing.Color DisplayColor
+    public global::System.Drawing.Color DisplayColor
     {
         get { return _displayColor; }
         set { SetPropertyValue(nameof(DisplayColor), ref _displayColor, value); }

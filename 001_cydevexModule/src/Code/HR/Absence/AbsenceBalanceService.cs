@@ -25,7 +25,7 @@ public static class AbsenceBalanceService
     public const int FirstExpiryEnforcedYear = 2027;
 
     /// <summary>Has the year-<paramref name="year"/> carryover run out by <paramref name="today"/>?</summary>
-    private static bool CarriedOverExpired(int year, System.DateTime today)
+    private static bool CarriedOverExpired(int year, global::System.DateTime today)
         => year >= FirstExpiryEnforcedYear && today > VacationAllocator.OldDaysDeadline(year);
 
     /// <summary>
@@ -34,14 +34,14 @@ public static class AbsenceBalanceService
     /// </summary>
     public static AbsenceBalance? GetOrCreateBalance(
         Session s, Employee e, int year)
-        => GetOrCreateBalance(s, e, year, System.DateTime.Today);
+        => GetOrCreateBalance(s, e, year, global::System.DateTime.Today);
 
     /// <summary>
     /// Same as <see cref="GetOrCreateBalance(Session,Employee,int)"/> but with
     /// the date for which it is done passed, instead of "today".
     /// </summary>
     public static AbsenceBalance? GetOrCreateBalance(
-        Session s, Employee e, int year, System.DateTime today)
+        Session s, Employee e, int year, global::System.DateTime today)
     {
         if (s is null || e is null) return null;
 
@@ -77,13 +77,13 @@ public static class AbsenceBalanceService
     /// <summary>
     /// Pro-rata entitlement for the year according to the employment start:
     /// 12 - start month + 1 months times the annual norm / 12, rounded to whole
-    /// days with <see cref="System.Math.Round(double)"/> (day fractions are NOT kept).
+    /// days with <see cref="global::System.Math.Round(double)"/> (day fractions are NOT kept).
     /// No start or a start in an earlier year → full norm; a start in a later year → 0.
     /// </summary>
     /// <param name="annualDays">The employee's annual vacation entitlement.</param>
     /// <param name="employmentStart">The employee's employment-start date.</param>
     /// <param name="year">The vacation year.</param>
-    public static int ProRatedEntitlement(int annualDays, System.DateTime? employmentStart, int year)
+    public static int ProRatedEntitlement(int annualDays, global::System.DateTime? employmentStart, int year)
     {
         int monthsActive;
         // A missing start date or a start in an earlier year counts all 12 months.
@@ -96,7 +96,7 @@ public static class AbsenceBalanceService
 
         // Math.Round rounds halves to even. Example: 20 days starting in April is 20 / 12 * 9 =
         // 15. 18 days starting in June is 18 / 12 * 7 = 10.5, which rounds to 10.
-        return (int)System.Math.Round(annualDays / 12.0 * monthsActive);
+        return (int)global::System.Math.Round(annualDays / 12.0 * monthsActive);
     }
 
     /// <summary>Traženje AbsenceBalance reda prema zaposleniku i godini uz sigurnosnu provjeru.</summary>
@@ -115,7 +115,7 @@ public static class AbsenceBalanceService
     /// </summary>
     public static AllocationResult Preview(AbsenceRequest r)
     {
-        System.ArgumentNullException.ThrowIfNull(r);
+        global::System.ArgumentNullException.ThrowIfNull(r);
         return Preview(r.Session, r.Employee, r.StartDate, r.EndDate);
     }
 
@@ -123,9 +123,9 @@ public static class AbsenceBalanceService
     /// Računa rezultat alokacije za zaposlenika i raspon datuma (samo postojeći redovi, bez promjena).
     /// </summary>
     public static AllocationResult Preview(
-        Session session, Employee? employee, System.DateTime start, System.DateTime end)
+        Session session, Employee? employee, global::System.DateTime start, global::System.DateTime end)
     {
-        System.ArgumentNullException.ThrowIfNull(session);
+        global::System.ArgumentNullException.ThrowIfNull(session);
         var days = GetWorkingDays(session, start, end);
         var rows = LoadRows(session, employee, start, end, create: false);
         return Allocate(days, rows);
@@ -137,12 +137,12 @@ public static class AbsenceBalanceService
     /// Dobavlja radne dane u rasponu [start..end] isključujući vikende i dane u
     /// Holidays tablici.
     /// </summary>
-    public static System.Collections.Generic.List<System.DateTime> GetWorkingDays(
-        DevExpress.Xpo.Session session, System.DateTime start, System.DateTime end)
+    public static global::System.Collections.Generic.List<global::System.DateTime> GetWorkingDays(
+        DevExpress.Xpo.Session session, global::System.DateTime start, global::System.DateTime end)
     {
-        var days = new System.Collections.Generic.List<System.DateTime>();
+        var days = new global::System.Collections.Generic.List<global::System.DateTime>();
         // An unset date or a reversed range yields no working days.
-        if (start == System.DateTime.MinValue || end == System.DateTime.MinValue || end < start)
+        if (start == global::System.DateTime.MinValue || end == global::System.DateTime.MinValue || end < start)
             return days;
 
         // Učitaj sve Holidays datume u rasponu u jednom upitu.
@@ -156,8 +156,8 @@ public static class AbsenceBalanceService
         // Both ends are inclusive, and only whole dates are compared.
         for (var d = start.Date; d <= end.Date; d = d.AddDays(1))
         {
-            var isWeekend = d.DayOfWeek == System.DayOfWeek.Saturday
-                         || d.DayOfWeek == System.DayOfWeek.Sunday;
+            var isWeekend = d.DayOfWeek == global::System.DayOfWeek.Saturday
+                         || d.DayOfWeek == global::System.DayOfWeek.Sunday;
             var isHoliday = holidays.Contains(d.Date);
 
             if (!isWeekend && !isHoliday)
@@ -173,7 +173,7 @@ public static class AbsenceBalanceService
     /// </summary>
     public static void EnsureAvailable(AbsenceRequest r)
     {
-        System.ArgumentNullException.ThrowIfNull(r);
+        global::System.ArgumentNullException.ThrowIfNull(r);
         // Creating missing rows here means the check sees the same rows Reserve will use.
         var rows = LoadRows(r.Session, r.Employee, r.StartDate, r.EndDate, create: true);
         var result = Allocate(GetWorkingDays(r.Session, r.StartDate, r.EndDate), rows);
@@ -188,7 +188,7 @@ public static class AbsenceBalanceService
     /// </summary>
     public static void Reserve(AbsenceRequest r)
     {
-        System.ArgumentNullException.ThrowIfNull(r);
+        global::System.ArgumentNullException.ThrowIfNull(r);
 
         // A request that is already Submitted or Approved is not reserved a second time.
         if (IsBooked(r)) return;
@@ -224,7 +224,7 @@ public static class AbsenceBalanceService
             }
             else
             {
-                throw new System.InvalidOperationException(
+                throw new global::System.InvalidOperationException(
                     $"Unexpected allocation segment on row {segment.BalanceYear} (first row {firstYear}).");
             }
         }
@@ -259,7 +259,7 @@ public static class AbsenceBalanceService
         r.BookedCarriedDays = firstCarryDays;
         r.BookedDaysNextYear = nextDays;
         r.LastSyncedStatus  = AbsenceStatus.Submitted;
-        r.ProcessedAt       = System.DateTime.Now;
+        r.ProcessedAt       = global::System.DateTime.Now;
     }
 
     /// <summary>
@@ -269,7 +269,7 @@ public static class AbsenceBalanceService
     /// </summary>
     public static void Commit(AbsenceRequest r)
     {
-        System.ArgumentNullException.ThrowIfNull(r);
+        global::System.ArgumentNullException.ThrowIfNull(r);
         // Only a request that is currently Submitted has reserved days to move. Any other state
         // returns, which also makes a repeated approval a no-op.
         if (r.LastSyncedStatus != AbsenceStatus.Submitted) return;
@@ -282,8 +282,8 @@ public static class AbsenceBalanceService
         // When no carried part was stored, it is taken as the row's CarriedOverRequested, capped
         // by this request's days on the row and never below 0.
         var firstCarried = r.BookedCarriedDays
-            ?? (first is null ? 0 : System.Math.Min(
-                System.Math.Max(0, first.CarriedOverRequested), System.Math.Max(0, firstDays)));
+            ?? (first is null ? 0 : global::System.Math.Min(
+                global::System.Math.Max(0, first.CarriedOverRequested), global::System.Math.Max(0, firstDays)));
         if (first is not null)
         {
             EnsureNotNegative(first, "RequestedDays", first.RequestedDays, firstDays);
@@ -311,7 +311,7 @@ public static class AbsenceBalanceService
         r.BookedYear ??= firstYear;
         r.BookedCarriedDays ??= firstCarried;
         r.LastSyncedStatus = AbsenceStatus.Approved;
-        r.ProcessedAt      = System.DateTime.Now;
+        r.ProcessedAt      = global::System.DateTime.Now;
     }
 
     /// <summary>
@@ -320,7 +320,7 @@ public static class AbsenceBalanceService
     /// </summary>
     public static void Release(AbsenceRequest r)
     {
-        System.ArgumentNullException.ThrowIfNull(r);
+        global::System.ArgumentNullException.ThrowIfNull(r);
         if (!IsBooked(r)) return;
         // TotalDays covers both rows. Booking.FirstYearDays takes off the next-year part.
         ReleaseCore(r, new Booking(r.Employee, r.EffectiveBookedYear, r.TotalDays, r.BookedDaysNextYear.GetValueOrDefault(), r.BookedCarriedDays));
@@ -342,7 +342,7 @@ public static class AbsenceBalanceService
         // falls back to the old start year only when no BookedYear is stored.
         var employee = propertyName == nameof(AbsenceRequest.Employee)
             ? oldValue as Employee : r.Employee;
-        var year = propertyName == nameof(AbsenceRequest.StartDate) && oldValue is System.DateTime od
+        var year = propertyName == nameof(AbsenceRequest.StartDate) && oldValue is global::System.DateTime od
             ? od.Year : r.StartDate.Year;
         var total = propertyName == nameof(AbsenceRequest.TotalDays) && oldValue is int ot
             ? ot : r.TotalDays;
@@ -359,7 +359,7 @@ public static class AbsenceBalanceService
     public static void OnStatusChanged(
         AbsenceRequest r, AbsenceStatus oldStatus, AbsenceStatus newStatus)
     {
-        System.ArgumentNullException.ThrowIfNull(r);
+        global::System.ArgumentNullException.ThrowIfNull(r);
 
         if (r.AbsenceType is null) return;
 
@@ -483,7 +483,7 @@ public static class AbsenceBalanceService
 
         row.Save();
         r.LastSyncedStatus = newStatus;
-        r.ProcessedAt = System.DateTime.Now;
+        r.ProcessedAt = global::System.DateTime.Now;
     }
 
     private static bool IsBooked(AbsenceRequest r)
@@ -514,8 +514,8 @@ public static class AbsenceBalanceService
             // belong to this request.
             firstCarried = b.CarriedDays
                 ?? (wasApproved
-                    ? System.Math.Max(0, firstRow.CarriedOverUsed - (firstRow.UsedDays - firstTotal))
-                    : System.Math.Max(0, firstRow.CarriedOverRequested - (firstRow.RequestedDays - firstTotal)));
+                    ? global::System.Math.Max(0, firstRow.CarriedOverUsed - (firstRow.UsedDays - firstTotal))
+                    : global::System.Math.Max(0, firstRow.CarriedOverRequested - (firstRow.RequestedDays - firstTotal)));
         }
 
         // Preneseni dani prvog reda kojima je rok istekao ostaju potrošeni
@@ -622,24 +622,24 @@ public static class AbsenceBalanceService
         r.BookedDaysNextYear = null;
         r.BookedCarriedDays = null;
         r.LastSyncedStatus = null;
-        r.ProcessedAt      = System.DateTime.Now;
+        r.ProcessedAt      = global::System.DateTime.Now;
     }
 
     /// <summary>
     /// Učitava redove godina za raspon odsustva [početak-1..kraj+1].
     /// create=true stvara nedostajuće redove za godine unutar raspona.
     /// </summary>
-    private static System.Collections.Generic.Dictionary<int, AbsenceBalance> LoadRows(
+    private static global::System.Collections.Generic.Dictionary<int, AbsenceBalance> LoadRows(
         DevExpress.Xpo.Session session,
         Employee? employee,
-        System.DateTime start,
-        System.DateTime end,
+        global::System.DateTime start,
+        global::System.DateTime end,
         bool create)
     {
-        var rows = new System.Collections.Generic.Dictionary<int, AbsenceBalance>();
+        var rows = new global::System.Collections.Generic.Dictionary<int, AbsenceBalance>();
         if (employee is null
-            || start == System.DateTime.MinValue
-            || end == System.DateTime.MinValue
+            || start == global::System.DateTime.MinValue
+            || end == global::System.DateTime.MinValue
             || end < start)
         {
             return rows;
@@ -660,8 +660,8 @@ public static class AbsenceBalanceService
     }
 
     private static AllocationResult Allocate(
-        System.Collections.Generic.List<System.DateTime> days,
-        System.Collections.Generic.Dictionary<int, AbsenceBalance> rows)
+        global::System.Collections.Generic.List<global::System.DateTime> days,
+        global::System.Collections.Generic.Dictionary<int, AbsenceBalance> rows)
     {
         // The allocator works on a copy of the remaining counts, so a preview or check changes no
         // row.
@@ -673,7 +673,7 @@ public static class AbsenceBalanceService
 
     private static string ShortfallMessage(
         AllocationResult result,
-        System.Collections.Generic.Dictionary<int, AbsenceBalance> rows,
+        global::System.Collections.Generic.Dictionary<int, AbsenceBalance> rows,
         int fallbackYear)
     {
         // Without a year from the allocator, the message uses the request's start year.
@@ -713,7 +713,7 @@ public static class AbsenceBalanceService
     /// Date source for Release — by default today's date; it can be replaced,
     /// e.g. by tests, for deterministic behavior.
     /// </summary>
-    public static System.Func<System.DateTime> TodayProvider { get; set; } = () => System.DateTime.Today;
+    public static global::System.Func<global::System.DateTime> TodayProvider { get; set; } = () => global::System.DateTime.Today;
     /// <summary>
     /// FirstYearDays example: TotalDays 8 with NextYearDays 3 puts 5 days on the first row.
     /// </summary>

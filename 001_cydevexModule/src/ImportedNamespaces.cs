@@ -1,0 +1,24 @@
+// Namespaces some files import although nothing in them is used; each marker type only makes its namespace exist.
+namespace cydevex.Module.BusinessObjects.ApplicationBehavior { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.ApprovalWorkflow { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.Common { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.GDPR { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.Office { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.Org { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.Pages { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.ReceivablesPayables { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.Sales { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.Setting { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.SysEnv { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.SystemEvents { static class NamespaceMarker { } }
+namespace cydevex.Module.BusinessObjects.cydevexAudit { static class NamespaceMarker { } }
+namespace cydevex.Module.Code.Constants { static class NamespaceMarker { } }
+namespace cydevex.Module.Code.Documents { static class NamespaceMarker { } }
+namespace cydevex.Module.Code.HumanResources { static class NamespaceMarker { } }
+namespace cydevex.Module.Code.HumanResources.Contracts { static class NamespaceMarker { } }
+namespace cydevex.Module.Code.Internationalization { static class NamespaceMarker { } }
+namespace cydevex.Module.Code.Services { static class NamespaceMarker { } }
+namespace cydevex.Module.Helpers { static class NamespaceMarker { } }
+namespace cydevex.Module.Services.About { static class NamespaceMarker { } }
+namespace cydevex.Module.Services.DocumentGeneration { static class NamespaceMarker { } }
+namespace cydevex.Module.Services.DocumentGeneration.Models { static class NamespaceMarker { } }

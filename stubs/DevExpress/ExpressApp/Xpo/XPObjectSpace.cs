@@ -1,0 +1,108 @@
+// Stand-in for the vendor framework (DevExpress XAF XPO): the object space over an XPO UnitOfWork and its provider.
+using System.Collections;
+using DevExpress.Data.Filtering;
+using DevExpress.ExpressApp.DC;
+using DevExpress.Xpo;
+
+namespace DevExpress.ExpressApp.Xpo {
+    /// <summary>An object space whose objects live in one UnitOfWork: its changes are the session's, CommitChanges commits it.</summary>
+    public class XPObjectSpace : BaseObjectSpace {
+        public XPObjectSpace(ITypesInfo typesInfo, UnitOfWork session) : base(typesInfo) {
+            Session = session ?? throw new ArgumentNullException(nameof(session));
+            Session.ObjectChanged += Session_ObjectChanged;
+            Session.ObjectSaving += Session_ObjectSaving;
+            Session.ObjectSaved += Session_ObjectSaved;
+        }
+
+        public UnitOfWork Session { get; }
+
+        void Session_ObjectChanged(object sender, ObjectChangeEventArgs e) =>
+            OnObjectChanged(new ObjectChangedEventArgs(e.Object, e.PropertyName, e.OldValue, e.NewValue));
+
+        void Session_ObjectSaving(object sender, ObjectChangeEventArgs e) => OnObjectSaving(e.Object);
+        void Session_ObjectSaved(object sender, ObjectChangeEventArgs e) => OnObjectSaved(e.Object);
+
+        public override bool IsModified => base.IsModified || Session.HasChangesInTransaction;
+
+        public override IList ModifiedObjects => Session.GetObjectsToSave().Cast<object>().Concat(Session.GetObjectsToDelete().Cast<object>()).ToList();
+
+        public override bool CanInstantiate(Type type) => typeof(PersistentBase).IsAssignableFrom(type) && !type.IsAbstract;
+
+        public override object CreateObject(Type type) => Session.Dictionary.GetClassInfo(type).CreateNewObject(Session);
+
+        public override IList GetObjects(Type type, CriteriaOperator criteria = null, bool inTransaction = false) =>
+            Session.GetObjectsCore(Session.GetClassInfo(type), criteria, null, 0, inTransaction);
+
+        public override IQueryable<T> GetObjectsQuery<T>(bool inTransaction = false) => new XPQuery<T>(Session, inTransaction);
+
+        public override object GetObjectByKey(Type type, object key) => Session.GetObjectByKey(type, key);
+
+        public override object GetObject(object obj) {
+            if (obj is not PersistentBase p) return obj;
+            if (ReferenceEquals(p.Session, Session)) return p;
+            return Session.GetObjectByKey(p.GetType(), p.Session.GetKeyValue(p));
+        }
+
+        public override object GetKeyValue(object obj) => Session.GetKeyValue(obj);
+
+        public override object Evaluate(Type objectType, CriteriaOperator expression, CriteriaOperator criteria) =>
+            Session.Evaluate(objectType, expression, criteria);
+
+        public override bool IsNewObject(object obj) => Session.IsNewObject(obj);
+        public override bool IsDeletedObject(object obj) => Session.IsObjectMarkedDeleted(obj);
+        public override bool IsObjectToSave(object obj) => Session.IsObjectToSave(obj);
+
+        public override void SetModified(object obj) {
+            if (obj is PersistentBase p) Session.Save(p);
+            base.SetModified(obj);
+        }
+
+        public override void Delete(object obj) {
+            if (obj is IList list) { Session.Delete(list); return; }
+            Session.Delete(obj);
+            OnObjectDeleted(new[] { obj });
+        }
+
+        protected override void DoCommit() => Session.CommitChanges();
+        protected override void DoRollback() => Session.RollbackTransaction();
+
+        protected override void DoRefresh() {
+            Session.RollbackTransaction();
+            Session.ReloadLoadedObjects();
+        }
+
+        public override void ReloadObject(object obj) => Session.Reload(obj);
+
+        protected override void Dispose(bool disposing) {
+            Session.ObjectChanged -= Session_ObjectChanged;
+            Session.ObjectSaving -= Session_ObjectSaving;
+            Session.ObjectSaved -= Session_ObjectSaved;
+            Session.Dispose();
+        }
+    }
+
+    /// <summary>Makes XPObjectSpaces over one data layer (the in-memory store, or the database store of the data layer given).</summary>
+    public class XPObjectSpaceProvider : IObjectSpaceProvider {
+        public XPObjectSpaceProvider(IDataLayer dataLayer, ITypesInfo typesInfo = null) {
+            DataLayer = dataLayer ?? throw new ArgumentNullException(nameof(dataLayer));
+            TypesInfo = typesInfo ?? XafTypesInfo.Instance;
+        }
+
+        public IDataLayer DataLayer { get; }
+        public ITypesInfo TypesInfo { get; }
+        public global::DevExpress.Xpo.Metadata.XPDictionary XPDictionary => DataLayer.Dictionary;
+        public bool Handles(Type type) => typeof(PersistentBase).IsAssignableFrom(type);
+        public IObjectSpace CreateObjectSpace() => new XPObjectSpace(TypesInfo, new UnitOfWork(DataLayer));
+        public IObjectSpace CreateUpdatingObjectSpace(bool allowUpdateSchema) => CreateObjectSpace();
+        public void Dispose() { }
+    }
+
+    /// <summary>
+    /// Lets [PersistentAlias] members stand in criteria. In this stand-in an alias member's getter evaluates the
+    /// alias (XPBaseObject.EvaluateAlias) and the criteria evaluator reads members through their getters, so the
+    /// types need no change here.
+    /// </summary>
+    public static class CalculatedPersistentAliasHelper {
+        public static void CustomizeTypesInfo(ITypesInfo typesInfo) { }
+    }
+}
