@@ -396,7 +396,7 @@ public class ModelNavigationItems : DevExpress.ExpressApp.Model.Core.ModelNodeLi
         // Two list child kinds are registered, "Item" and "DashboardNavigationItem". Each tag
         // creates its own node class in the same list.
         nodeInfo.AddListChildInfo("Item", typeof(ModelNavigationItem), typeof(DevExpress.ExpressApp.SystemModule.IModelNavigationItems));
-        nodeInfo.AddListChildInfo("DashboardNavigationItem", typeof(ModelDashboardNavigationItem), typeof(DevExpress.ExpressApp.SystemModule.IModelNavigationItems));
+        nodeInfo.AddListChildInfo("DashboardNavigationItem", typeof(EFCoreOData.Module.BusinessObjects.ModelDashboardNavigationItem), typeof(DevExpress.ExpressApp.SystemModule.IModelNavigationItems));
     }
 
     public ModelNavigationItems(DevExpress.ExpressApp.Model.Core.ModelNodeInfo nodeInfo, string nodeId) : base(nodeInfo, nodeId) {

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using DevExpress.ExpressApp.Model;
+using Test1.Utilities.EditModelOptions;
 
 public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpress.ExpressApp.Model.IModelColumn, DevExpress.ExpressApp.Model.IModelMemberViewItem, DevExpress.ExpressApp.Model.IModelNode, DevExpress.ExpressApp.Model.IModelCommonMemberViewItem, DevExpress.ExpressApp.Model.IModelToolTip, DevExpress.ExpressApp.Model.IModelLayoutElement, DevExpress.ExpressApp.Model.IModelBandedColumn, DevExpress.ExpressApp.Model.IModelBandedLayoutItem, DevExpress.ExpressApp.Win.Model.IModelBandedColumnWin, DevExpress.ExpressApp.Win.SystemModule.IModelColumnWin, DevExpress.ExpressApp.Office.Win.IModelRichTextColumn, DevExpress.ExpressApp.TreeListEditors.Win.IModelColumnTreeListWin, DevExpress.ExpressApp.SystemModule.IModelPropertyEditorLinkView, DevExpress.ExpressApp.Model.IModelToolTipOptions, DevExpress.ExpressApp.Win.SystemModule.IModelMaskSettings {
 	/// <summary>
@@ -550,6 +551,8 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 			return this.GetValue<DevExpress.ExpressApp.Model.IModelMember>("ModelMember");
 		}
 	}
+	int DevExpress.ExpressApp.Model.IModelColumn.Index { get => GetValue<int?>("Index") ?? -1; set => SetValue<int?>("Index", value); }
+	DevExpress.ExpressApp.DC.IMemberInfo DevExpress.ExpressApp.Model.IModelColumn.MemberInfo => ModelMember?.MemberInfo;
 	[System.ComponentModel.DescriptionAttribute("Specifies the property that the current Property Editor must display, instead of its predefined property.")]
 	[System.ComponentModel.CategoryAttribute("Data")]
 	public string DataSourceProperty {

@@ -396,3 +396,11 @@ public class ModelDevExpressImagesAssemblyImageSource : ModelNode, IModelDevExpr
         set { SetValue<string>("Folder", value); }
     }
 }
+public class ModelFileImageSource : ModelNode, IModelImageSource {
+    public static ModelNode Create(ModelNodeInfo nodeInfo, string nodeId) {
+        return new ModelFileImageSource(nodeInfo, nodeId);
+    }
+    public static void InitializeNodeInfo(ModelNodeInfo nodeInfo) {
+    }
+    public ModelFileImageSource(ModelNodeInfo nodeInfo, string nodeId) : base(nodeInfo, nodeId) { }
+}

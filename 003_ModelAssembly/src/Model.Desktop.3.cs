@@ -7,6 +7,9 @@ using DevExpress.ExpressApp.Utils;
 using DevExpress.ExpressApp.Validation;
 using DevExpress.ExpressApp.Win.SystemModule;
 using DevExpress.Persistent.Validation;
+using ModelAssembly;
+using CIS_Matura_Projekat_2.Module.Rule;
+using ProcedureTheState.Module.Win;
 
 
 // DevExpress.ExpressApp.Editors.IModelRegisteredPropertyEditor

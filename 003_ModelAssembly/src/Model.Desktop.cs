@@ -5,6 +5,7 @@ using DevExpress.ExpressApp.Utils;
 using System;
 using System.ComponentModel;
 using DevExpress.ExpressApp.FileAttachments.Win;
+using ModelAssembly;
 
 /// <summary>
 /// List node of file type filters; FileTypesFilter is derived from its entries.

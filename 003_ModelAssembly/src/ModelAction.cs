@@ -5,7 +5,6 @@ using DevExpress.ExpressApp.Model;
 using DevExpress.ExpressApp.Model.Core;
 using DevExpress.ExpressApp.Templates;
 using DevExpress.ExpressApp.Validation;
-using BelbenoFramework.Module.Controllers.General;
 /// <summary>
 /// Model node for one action. Each property reads and writes its value by string key through
 /// GetValue/SetValue, and InitializeNodeInfo registers the same key. A property whose key is not

@@ -164,3 +164,14 @@ using DevExpress.ExpressApp.SystemModule;
         [Description("Provides access to the NavigationItems node.")]
         public IModelRootNavigationItems NavigationItems => ((IModelRootNavigationItems)(this["NavigationItems"]));
     }
+    /// <summary>
+    /// The Templates child of the application node.
+    /// </summary>
+    public class ModelTemplates : ModelNode, IModelTemplates {
+        public static ModelNode Create(ModelNodeInfo nodeInfo, string nodeId){
+            return new ModelTemplates(nodeInfo, nodeId);
+        }
+        public static void InitializeNodeInfo(ModelNodeInfo nodeInfo){
+        }
+        public ModelTemplates(ModelNodeInfo nodeInfo, string nodeId) : base(nodeInfo, nodeId) { }
+    }

@@ -10,6 +10,7 @@ using DevExpress.ExpressApp.Model.DomainLogics;
 using DevExpress.Persistent.Base;
 using DevExpress.ExpressApp.SystemModule;
 using DevExpress.ExpressApp.ConditionalAppearance;
+using LLamachant.Module.Win.Core.Model.Lists;
 
 /// <summary>
 /// Model node for one business class. Each value with a registered calculator falls back to that

@@ -21,6 +21,7 @@ public class ModelColumns : ModelNodeList<IModelColumn>, IModelColumns {
 
     public ModelColumns(ModelNodeInfo nodeInfo, string nodeId) : base(nodeInfo, nodeId) {
     }
+    IModelColumn IModelColumns.this[string id] => this[id] as IModelColumn;
 
     public IList<IModelColumn> GetVisibleColumns() {
         return ModelColumnsDomainLogic.GetVisibleColumns((DevExpress.ExpressApp.Model.IModelColumns)this);

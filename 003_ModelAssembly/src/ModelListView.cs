@@ -11,6 +11,9 @@ using DevExpress.ExpressApp.Win.SystemModule;
 using DevExpress.ExpressApp.Chart;
 using DevExpress.ExpressApp.PivotGrid;
 using DevExpress.ExpressApp.ViewVariantsModule;
+using LLamachant.Module.Win.Core.Model.Lists;
+using LLamachant.Module.Win.Core.Model.Loosely;
+using ModelAssembly.Module.Win.ModelElements;
 
 /// <summary>
 /// Model node for a list view: each setting is stored by name in the node and read back through
@@ -506,6 +509,7 @@ public class ModelListView : ModelNode, IModelListView, IModelObjectView, IModel
         get { return GetValue<IModelClass>("ModelClass"); }
         set { SetValue("ModelClass", value); }
     }
+    DevExpress.ExpressApp.DC.ITypeInfo IModelView.ObjectTypeInfo => ModelClass?.TypeInfo;
     #endregion
     #region IModelObjectView Members
     [Localizable(true), Description("Specifies the caption of the current View.")]

@@ -9,6 +9,7 @@ using DevExpress.ExpressApp.Win.SystemModule;
 using DevExpress.ExpressApp.FileAttachments.Win;
 using DevExpress.ExpressApp.Scheduler.Win;
 using LlamachantFramework.Module.Interfaces.Model;
+using ModelAssembly.Module.Win.ModelElements;
 
 /// <summary>
 /// Options node of the application model. Each property is stored in the node under its own name as

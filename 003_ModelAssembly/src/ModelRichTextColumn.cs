@@ -7,6 +7,7 @@ using DevExpress.ExpressApp.Model.Core;
 using DevExpress.ExpressApp.Editors;
 using DevExpress.Persistent.Base;
 using DevExpress.ExpressApp.Office.Win;
+using Test1.Utilities.EditModelOptions;
 
 /// <summary>
 /// Model node for a rich-text column in list views. Every property is stored on the node by a
@@ -452,6 +453,8 @@ public class ModelRichTextColumn : DevExpress.ExpressApp.Model.Core.ModelNode, D
         // Read-only. The value comes from the instance logic unless stored in the model.
         get { return GetValue<DevExpress.ExpressApp.Model.IModelMember>("ModelMember"); }
     }
+    int DevExpress.ExpressApp.Model.IModelColumn.Index { get => GetValue<int?>("Index") ?? -1; set => SetValue<int?>("Index", value); }
+    DevExpress.ExpressApp.DC.IMemberInfo DevExpress.ExpressApp.Model.IModelColumn.MemberInfo => ModelMember?.MemberInfo;
     [Description("Specifies the property that the current Property Editor must display, instead of its predefined property.")]
     [Category("Data")]
     public String DataSourceProperty

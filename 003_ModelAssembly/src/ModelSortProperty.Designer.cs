@@ -3,6 +3,7 @@ using DevExpress.ExpressApp.Model.Core;
 using DevExpress.ExpressApp.Model;
 using DevExpress.ExpressApp.DC;
 using DevExpress.Xpo.DB;
+using DevExpress.Xpo;
 using System.ComponentModel;
 using DevExpress.ExpressApp.Utils;
 

@@ -25,3 +25,20 @@ public class ModelTemplateFormStates : ModelNodeList<IModelFormState>, IModelTem
 
 	public ModelTemplateFormStates(ModelNodeInfo nodeInfo, string nodeId) : base(nodeInfo, nodeId) { }
 }
+
+/// <summary>
+/// One saved window state; the list above creates it under either element name.
+/// </summary>
+public class ModelFormState : ModelNode, IModelFormState
+{
+	public static ModelNode Create(ModelNodeInfo nodeInfo, string nodeId)
+	{
+		return new ModelFormState(nodeInfo, nodeId);
+	}
+
+	public static void InitializeNodeInfo(ModelNodeInfo nodeInfo)
+	{
+	}
+
+	public ModelFormState(ModelNodeInfo nodeInfo, string nodeId) : base(nodeInfo, nodeId) { }
+}

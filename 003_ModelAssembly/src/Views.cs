@@ -8,6 +8,7 @@ using DevExpress.ExpressApp.Model.NodeGenerators;
 using DevExpress.ExpressApp.Editors;
 
 using DevExpress.ExpressApp.Model.DomainLogics;
+using Llamachant.Module.Win.Modules.LLM.Gemini;
 
 /// <summary>
 /// Holds every dashboard, list and detail view, plus the list editor settings that apply to all

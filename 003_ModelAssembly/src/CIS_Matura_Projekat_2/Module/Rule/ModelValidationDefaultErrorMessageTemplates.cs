@@ -1,6 +1,8 @@
 using DevExpress.ExpressApp.Model;
 using DevExpress.ExpressApp.Model.Core;
 using DevExpress.Persistent.Validation;
+using DataAccessLayer.BririTix.BusinessObjects.DataModel.Validation;
+using DevExpress.ExpressApp.Validation.BusinessObjects;
 
 namespace CIS_Matura_Projekat_2.Module.Rule
 {

@@ -38,6 +38,7 @@ namespace DevExpress.ExpressApp.Model {
 	using DevExpress.ExpressApp.Validation;
 	using DevExpress.ExpressApp.SystemModule;
 	using DevExpress.ExpressApp.ViewVariantsModule;
+using ModelAssembly.Module.Win.ModelElements;
 	/// <summary>
 	/// No help is available for this node (ModelDashboardView).
 	/// </summary>

@@ -11,7 +11,6 @@ using DevExpress.ExpressApp.Win.SystemModule;
 using DevExpress.Persistent.Base;
 using DevExpress.Utils;
 using DevExpress.XtraLayout;
-using BelbenoFramework.Module.Interfaces.Model;
 
 namespace BelbenoFramework.Module.BusinessObjects.Model
 {

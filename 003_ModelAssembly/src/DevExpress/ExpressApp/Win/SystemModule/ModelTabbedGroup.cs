@@ -4,6 +4,7 @@ using DevExpress.ExpressApp.Model.Core;
 using DevExpress.Persistent.Base;
 using DevExpress.Utils;
 using System.ComponentModel;
+using BelbenoFramework.Module.BusinessObjects.Model;
 
 namespace DevExpress.ExpressApp.Win.SystemModule {
     /// <summary>

@@ -1,6 +1,7 @@
 using DevExpress.ExpressApp.Editors;
 using DevExpress.ExpressApp.Model;
 using DevExpress.ExpressApp.Model.Core;
+using EFCoreOData.Module.BusinessObjects;
 namespace ModelAssembly.Module.Win.ModelElements {
     /// <summary>
     /// List of view items; each AddListChildInfo name is the element name under which that item

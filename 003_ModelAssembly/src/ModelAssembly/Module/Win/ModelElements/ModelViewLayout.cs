@@ -2,6 +2,8 @@ using System.Xml.Serialization;
 using DevExpress.ExpressApp.Model;
 using DevExpress.ExpressApp.Model.Core;
 using DevExpress.ExpressApp.Win.Layout;
+using DevExpress.ExpressApp.Win.SystemModule;
+using BelbenoFramework.Module.BusinessObjects.Model;
 namespace ModelAssembly.Module.Win.ModelElements {
     /// <summary>
     /// List of layout elements; the registered names identify each element kind in the stored

@@ -6,6 +6,7 @@ using DevExpress.ExpressApp.Model.DomainLogics;
 using DevExpress.ExpressApp.Win.SystemModule;
 using DevExpress.Utils;
 using DevExpress.XtraLayout;
+using ModelAssembly.Module.Win.ModelElements;
 namespace Llamachant.Module.Win.Modules.LLM.Gemini
 {
     /// <summary>
@@ -516,6 +517,7 @@ namespace Llamachant.Module.Win.Modules.LLM.Gemini
             get { return GetValue<IModelClass>("ModelClass"); }
             set { SetValue<IModelClass>("ModelClass", value); }
         }
+        DevExpress.ExpressApp.DC.ITypeInfo IModelView.ObjectTypeInfo => ModelClass?.TypeInfo;
 
         // Summary:
         //     Specifies the caption of the current View.
