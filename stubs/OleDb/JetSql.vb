@@ -20,6 +20,7 @@ Namespace System.Data.OleDb
         Friend Sub RegisterFunctions()
             SqliteFunction.RegisterFunction(GetType(JetFormatFunction))
             SqliteFunction.RegisterFunction(GetType(JetCDateFunction))
+            SqliteFunction.RegisterFunction(GetType(JetTextCollation))
         End Sub
 
         Friend Function DataSourcePath(ByVal connectionString As String) As String
@@ -191,6 +192,18 @@ Namespace System.Data.OleDb
             Dim d As Date
             If Not JetSql.ToDate(value, d) Then Throw New InvalidCastException("Data type mismatch in criteria expression.")
             Return d.ToString(JetSql.StoredDateFormat, CultureInfo.InvariantCulture)
+        End Function
+    End Class
+
+    ''' <summary>Jet's comparison of text, for the columns bdccp.sql marks COLLATE NOCASE: case is ignored for every letter
+    ''' (SQLite's own NOCASE folds only A-Z), and so are trailing spaces (the chicks reproducao adds hold " " as
+    ''' cedido_nome and saida_motivo, and count as still in the plantel, where those are '').</summary>
+    <SqliteFunction(Name:="NOCASE", FuncType:=FunctionType.Collation)>
+    Friend NotInheritable Class JetTextCollation
+        Inherits SqliteFunction
+
+        Public Overrides Function Compare(ByVal param1 As String, ByVal param2 As String) As Integer
+            Return String.Compare(param1.TrimEnd(" "c), param2.TrimEnd(" "c), JetSql.DayFirst, CompareOptions.IgnoreCase)
         End Function
     End Class
 

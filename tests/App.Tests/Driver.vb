@@ -27,6 +27,8 @@ Public Module Driver
                     MostraMenu()
                 Case "doencas"
                     GravaDoenca()
+                Case "relatorio", "etiquetas", "copia", "pdf", "logo"
+                    Relatorios.Roda(args)
                 Case Else
                     Console.WriteLine("erro=cenário desconhecido " & args(0))
                     Return 2

@@ -6,7 +6,7 @@ Imports System.IO
 ''' </summary>
 Public Class ProgramaTests
 
-    Private Function Roda(ByVal cenario As String) As Dictionary(Of String, String)
+    Friend Shared Function Roda(ByVal cenario As String) As Dictionary(Of String, String)
         Dim pasta As String = Path.Combine(Path.GetTempPath(), "cydevex-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(pasta, "home"))
         Dim origem As String = AppDomain.CurrentDomain.BaseDirectory

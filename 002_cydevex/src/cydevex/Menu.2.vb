@@ -311,9 +311,9 @@ Namespace CYDEVEX
 
             'caregar imagem do criatório s existir
             If File.Exists(Application.StartupPath & "\criatorio.jpg") Then
-                e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\criatorio.jpg"), destRect)
+                e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "criatorio.jpg")), destRect)
             Else
-                e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_plantel_cab.jpg"), destRect)
+                e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_plantel_cab.jpg")), destRect)
             End If
 
 
@@ -395,6 +395,7 @@ Namespace CYDEVEX
 
                 Dim p As New PrintDocument()
                 AddHandler p.PrintPage, AddressOf pa_RelatoriosNOME_PrintPage
+                AddHandler p.QueryPageSettings, AddressOf Paisagem_QueryPageSettings
                 Dim pd As New PrintPreviewDialog()
                 ' The family tree is printed in landscape. The plant report keeps the default
                 ' orientation.
@@ -440,6 +441,7 @@ Namespace CYDEVEX
 
                 Dim p As New PrintDocument()
                 AddHandler p.PrintPage, AddressOf pa_RelatoriosANILHA_PrintPage
+                AddHandler p.QueryPageSettings, AddressOf Paisagem_QueryPageSettings
                 Dim pd As New PrintPreviewDialog()
                 p.DefaultPageSettings.Landscape = True
                 Try

@@ -205,9 +205,9 @@ Partial Public Class Menu
         ' The exists check covers only criatorio.jpg. The fallback is opened without a check,
         ' outside the Try, so if it is missing the exception leaves this handler.
         If System.IO.File.Exists(Application.StartupPath & "\criatorio.jpg") = True Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\criatorio.jpg"), destRect)
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "criatorio.jpg")), destRect)
         Else
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_plantel_cab.jpg"), destRect)
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_plantel_cab.jpg")), destRect)
         End If
 
         e.Graphics.DrawString("Controle para Criação de Passeriformes", myFont, Brushes.Black, xPosL + 465, 90, New StringFormat())

@@ -303,9 +303,9 @@ Namespace CYDEVEX
             ' criatorio.jpg takes precedence as the header image. Otherwise rel_plantel_cab.jpg is
             ' loaded, and FromFile throws outside the Try if that file is absent too.
             If System.IO.File.Exists(Application.StartupPath + "\criatorio.jpg") Then
-                e.Graphics.DrawImage(System.Drawing.Image.FromFile(Application.StartupPath + "\criatorio.jpg"), destRect)
+                e.Graphics.DrawImage(System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "criatorio.jpg")), destRect)
             Else
-                e.Graphics.DrawImage(System.Drawing.Image.FromFile(Application.StartupPath + "\rel_plantel_cab.jpg"), destRect)
+                e.Graphics.DrawImage(System.Drawing.Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_plantel_cab.jpg")), destRect)
             End If
 
             e.Graphics.DrawString("Controle para Criação de Passeriformes", drawFontP, Brushes.Black, RecEsquerda1 + 465, 90, New StringFormat())

@@ -44,6 +44,7 @@ Partial Public Class Menu
             AddHandler mydoc6.PrintPage, AddressOf fcRelatorios_PrintPage
             AddHandler mydoc6.BeginPrint, AddressOf fcBegin_Print
             AddHandler mydoc6.EndPrint, AddressOf End_Print
+            AddHandler mydoc6.QueryPageSettings, AddressOf Paisagem_QueryPageSettings
             Dim printpv6 As New PrintPreviewDialog
 
             ' Columns run out to leftMargin + 880. With the default 1-inch margins, the printable
@@ -141,9 +142,9 @@ Partial Public Class Menu
         ' criatorio.jpg, when present, replaces rel_plantel_cab.jpg as the header image. Both are
         ' drawn into destRect.
         If System.IO.File.Exists(Application.StartupPath & "\criatorio.jpg") Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\criatorio.jpg"), destRect)
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "criatorio.jpg")), destRect)
         Else
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_plantel_cab.jpg"), destRect)
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_plantel_cab.jpg")), destRect)
         End If
 
         e.Graphics.DrawString("Controle para Criação de Passeriformes", myfont3, Brushes.Black, leftMargin + 515, 90, New StringFormat())
@@ -386,9 +387,9 @@ Partial Public Class Menu
         e.Graphics.DrawLine(myPen, leftMargin, 60, rightMargin, 60)
         e.Graphics.DrawLine(myPen, leftMargin, 160, rightMargin, 160)
         If System.IO.File.Exists(Application.StartupPath & "\criatorio.jpg") Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\criatorio.jpg"), destRect)
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "criatorio.jpg")), destRect)
         Else
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_plantel_cab.jpg"), destRect)
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_plantel_cab.jpg")), destRect)
         End If
 
         e.Graphics.DrawString("Controle para Criação", myfont3, Brushes.Black, leftMargin + 465, 90, New StringFormat())
@@ -489,6 +490,7 @@ Partial Public Class Menu
             AddHandler mydoc6.PrintPage, AddressOf erRelatorios_PrintPage
             AddHandler mydoc6.BeginPrint, AddressOf erBegin_Print
             AddHandler mydoc6.EndPrint, AddressOf End_Print
+            AddHandler mydoc6.QueryPageSettings, AddressOf Paisagem_QueryPageSettings
             Dim printpv6 As New PrintPreviewDialog
 
             mydoc6.DefaultPageSettings.Landscape = True

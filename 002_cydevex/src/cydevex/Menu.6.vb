@@ -75,9 +75,9 @@ Partial Public Class Menu
         ' A logo installed by the breeder as criatorio.jpg takes precedence. Otherwise the bundled
         ' rel_plantel_cab.jpg is used, and that file must exist next to the executable.
         If System.IO.File.Exists(Application.StartupPath & "\criatorio.jpg") = True Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\criatorio.jpg"), destRect) ' Desenha Logo marca na parte de cima do relatório
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "criatorio.jpg")), destRect) ' Desenha Logo marca na parte de cima do relatório
         Else
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_plantel_cab.jpg"), destRect) 'Desenha Logo MeldeBex na parte de cima do relatório
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_plantel_cab.jpg")), destRect) 'Desenha Logo MeldeBex na parte de cima do relatório
         End If
         ' Imprime cabeçalho do relatório
         e.Graphics.DrawString("Controle para Criação de Passeriformes", FonteConteúdo, Brushes.Black, MargemEsquerda + 465, 90, New StringFormat())
@@ -254,17 +254,17 @@ Partial Public Class Menu
         e.Graphics.DrawLine(DefinirPen, MargemEsquerda, 20, MargemDireita, 20)
         e.Graphics.DrawLine(DefinirPen, MargemEsquerda, 90, MargemDireita, 90)
         If System.IO.File.Exists(Application.StartupPath & "\criatorio.jpg") = True Then
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\criatorio.jpg"), Logo_MeldeBex_Relatorio) ' Desenha Logo marca na parte de cima do relatório
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "criatorio.jpg")), Logo_MeldeBex_Relatorio) ' Desenha Logo marca na parte de cima do relatório
         Else
-            e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_plantel_cab.jpg"), Logo_MeldeBex_Relatorio) 'Desenha Logo MeldeBex na parte de cima do relatório
+            e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_plantel_cab.jpg")), Logo_MeldeBex_Relatorio) 'Desenha Logo MeldeBex na parte de cima do relatório
         End If
         e.Graphics.DrawString("CYDEVEX - Impresso", FonteConteúdo, Brushes.Black, MargemEsquerda + 477, 50, New StringFormat())
         e.Graphics.DrawString("Controle de Produção", FonteConteúdo, Brushes.Black, MargemEsquerda + 478, 67, New StringFormat())
         ' Three copies of the production sheet image are stacked 345 units apart on one page.
         ' HasMorePages is never set, so this document always prints a single page.
-        e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_cp.jpg"), 70, 100)
-        e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_cp.jpg"), 70, 445)
-        e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_cp.jpg"), 70, 790)
+        e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_cp.jpg")), 70, 100)
+        e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_cp.jpg")), 70, 445)
+        e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_cp.jpg")), 70, 790)
     End Sub
 
     Private Sub FichaDeMarcaçãoDeCantoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FichaDeMarcaçãoDeCantoToolStripMenuItem.Click
@@ -286,8 +286,8 @@ Partial Public Class Menu
 
     Private Sub mc_Impressos_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         ' Two copies of the song-marking sheet are drawn per page, the second starting at 566.
-        e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_fmc.jpg"), 5, 5)
-        e.Graphics.DrawImage(Image.FromFile(Application.StartupPath & "\rel_fmc.jpg"), 5, 566)
+        e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_fmc.jpg")), 5, 5)
+        e.Graphics.DrawImage(Image.FromFile(IO.Path.Combine(Application.StartupPath, "rel_fmc.jpg")), 5, 566)
     End Sub
 
 #End Region

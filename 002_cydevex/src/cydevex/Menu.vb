@@ -47,6 +47,10 @@ Partial Public Class Menu
     ''' MyConnection runs another command.
     ''' </summary>
     Dim Leitor As OleDbDataReader
-    Dim destRect As Rectangle
+    ''' <summary>
+    ''' The report header logo: 300x60, the size the logo installer demands, in the band between
+    ''' the rules at 60 and 160.
+    ''' </summary>
+    Dim destRect As Rectangle = New Rectangle(90, 80, 300, 60)
 End Class
 End Namespace

@@ -46,7 +46,7 @@ Partial Class outrocriatorio
         Me.BindingNavigatorMoveLastItem = New System.Windows.Forms.ToolStripButton
         Me.BindingNavigatorSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.OutrocriatorioBindingNavigatorSaveItem = New System.Windows.Forms.ToolStripButton
-        Me.OutrocriatorioDataGridView = New System.Windows.Forms.DataGridView
+        Me.OutrocriatorioDataGridView = New CYDEVEX.BoundDataGridView
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.sexo = New System.Windows.Forms.DataGridViewComboBoxColumn
@@ -395,7 +395,7 @@ Partial Class outrocriatorio
     Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents OutrocriatorioBindingNavigatorSaveItem As System.Windows.Forms.ToolStripButton
-    Friend WithEvents OutrocriatorioDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents OutrocriatorioDataGridView As CYDEVEX.BoundDataGridView
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents sexo As System.Windows.Forms.DataGridViewComboBoxColumn

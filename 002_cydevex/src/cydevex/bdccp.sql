@@ -1,7 +1,8 @@
 -- Schema of bdccp.mdb, the database of CYDEVEX, for the SQLite file that stands in for the Access (Jet 4.0) database.
 -- The OleDb stand-in (stubs/OleDb) makes bdccp.mdb from this file when the program finds none beside it.
--- Types: text columns compare without regard to case, as in Jet; dates are stored as 'yyyy-MM-dd HH:mm:ss' text,
--- which sorts and compares in date order; CURRENCY, INT and BLOB are read back as Decimal, Integer and Byte().
+-- Types: text columns compare without regard to case or trailing spaces, as in Jet (the stand-in gives NOCASE that
+-- meaning); dates are stored as 'yyyy-MM-dd HH:mm:ss' text, which sorts and compares in date order; CURRENCY, INT
+-- and BLOB are read back as Decimal, Integer and Byte().
 
 CREATE TABLE cantos (
     cantos VARCHAR(50) COLLATE NOCASE

@@ -42,7 +42,7 @@ Partial Class cantos
 		Me.BindingNavigatorMoveLastItem = New System.Windows.Forms.ToolStripButton()
 		Me.BindingNavigatorSeparator2 = New System.Windows.Forms.ToolStripSeparator()
 		Me.CantosBindingNavigatorSaveItem = New System.Windows.Forms.ToolStripButton()
-		Me.CantosDataGridView = New System.Windows.Forms.DataGridView()
+		Me.CantosDataGridView = New CYDEVEX.BoundDataGridView()
 		Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
 		Me.CantosTableAdapter = New CYDEVEX.bdccpDataSetTableAdapters.cantosTableAdapter()
 		Me.TableAdapterManager = New CYDEVEX.bdccpDataSetTableAdapters.TableAdapterManager()
@@ -306,7 +306,7 @@ Partial Class cantos
 	Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
 	Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
 	Friend WithEvents CantosBindingNavigatorSaveItem As System.Windows.Forms.ToolStripButton
-	Friend WithEvents CantosDataGridView As System.Windows.Forms.DataGridView
+	Friend WithEvents CantosDataGridView As CYDEVEX.BoundDataGridView
 	Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
 	Friend WithEvents bt_sair As System.Windows.Forms.Button
 	Friend WithEvents bt_menu As System.Windows.Forms.Button

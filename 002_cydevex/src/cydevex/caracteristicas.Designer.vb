@@ -42,7 +42,7 @@ Partial Class caracteristicas
         Me.BindingNavigatorMoveLastItem = New System.Windows.Forms.ToolStripButton()
         Me.BindingNavigatorSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.CaracteristicasBindingNavigatorSaveItem = New System.Windows.Forms.ToolStripButton()
-        Me.CaracteristicasDataGridView = New System.Windows.Forms.DataGridView()
+        Me.CaracteristicasDataGridView = New CYDEVEX.BoundDataGridView()
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CaracteristicasTableAdapter = New CYDEVEX.bdccpDataSetTableAdapters.caracteristicasTableAdapter()
@@ -315,7 +315,7 @@ Partial Class caracteristicas
     Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents CaracteristicasBindingNavigatorSaveItem As System.Windows.Forms.ToolStripButton
-    Friend WithEvents CaracteristicasDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents CaracteristicasDataGridView As CYDEVEX.BoundDataGridView
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents bt_sair As System.Windows.Forms.Button

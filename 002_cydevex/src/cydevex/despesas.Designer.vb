@@ -48,7 +48,7 @@ Partial Class despesas
         Me.BindingNavigatorMoveLastItem = New System.Windows.Forms.ToolStripButton
         Me.BindingNavigatorSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.DespesasBindingNavigatorSaveItem = New System.Windows.Forms.ToolStripButton
-        Me.DespesasDataGridView = New System.Windows.Forms.DataGridView
+        Me.DespesasDataGridView = New CYDEVEX.BoundDataGridView
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewComboBoxColumn
@@ -415,7 +415,7 @@ Partial Class despesas
     Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents DespesasBindingNavigatorSaveItem As System.Windows.Forms.ToolStripButton
-    Friend WithEvents DespesasDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents DespesasDataGridView As CYDEVEX.BoundDataGridView
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewComboBoxColumn

@@ -42,7 +42,7 @@ Partial Class subespecies
         Me.BindingNavigatorMoveLastItem = New System.Windows.Forms.ToolStripButton()
         Me.BindingNavigatorSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.SubespeciesBindingNavigatorSaveItem = New System.Windows.Forms.ToolStripButton()
-        Me.SubespeciesDataGridView = New System.Windows.Forms.DataGridView()
+        Me.SubespeciesDataGridView = New CYDEVEX.BoundDataGridView()
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SubespeciesTableAdapter = New CYDEVEX.bdccpDataSetTableAdapters.subespeciesTableAdapter()
@@ -317,7 +317,7 @@ Partial Class subespecies
     Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents SubespeciesBindingNavigatorSaveItem As System.Windows.Forms.ToolStripButton
-    Friend WithEvents SubespeciesDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents SubespeciesDataGridView As CYDEVEX.BoundDataGridView
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents bt_sair As System.Windows.Forms.Button

@@ -13,8 +13,15 @@ namespace DevExpress.Xpo;
 /// ([Persistent] names, MapInheritance, many-to-many link tables) is the store's business.
 /// </summary>
 internal interface IObjectStore {
-    /// <summary>The live (GCRecord null) records of the class and of its descendants.</summary>
+    /// <summary>The live (GCRecord null) records of the class and of its descendants. A store may leave out the
+    /// values of delayed members (see <see cref="SelectDelayed"/>).</summary>
     IEnumerable<ObjectRecord> Select(XPClassInfo classInfo);
+
+    /// <summary>The live records of the class (or a descendant) whose reference member holds the owner's key.</summary>
+    IEnumerable<ObjectRecord> SelectByReference(XPClassInfo classInfo, XPMemberInfo referenceMember, object ownerKey);
+
+    /// <summary>The stored value of a delayed member of the object with that key.</summary>
+    object SelectDelayed(XPClassInfo classInfo, object key, XPMemberInfo member);
 
     /// <summary>The live record of the class (or a descendant) with that key, or null.</summary>
     ObjectRecord SelectByKey(XPClassInfo classInfo, object key);
@@ -29,6 +36,9 @@ internal interface IObjectStore {
     int ExecuteNonQuery(string sql, IReadOnlyList<object> parameters);
 
     object ExecuteScalar(string sql, IReadOnlyList<object> parameters);
+
+    /// <summary>Makes the tables (and link tables) of the classes exist with all their columns; changes nothing else.</summary>
+    void UpdateSchema(IEnumerable<XPClassInfo> classes);
 }
 
 internal sealed class ObjectRecord {
@@ -38,7 +48,8 @@ internal sealed class ObjectRecord {
     public XPClassInfo ClassInfo { get; }
     public object Key { get; }
     public Dictionary<string, object> Values { get; }
-    /// <summary>For an update or delete: the OptimisticLockField value the session read (null: not checked).</summary>
+    /// <summary>For an update or delete: the OptimisticLockField value the session read (null: not checked).
+    /// An update writes the members present in Values (a delayed member not loaded is absent and stays as stored).</summary>
     public int? ExpectedLock { get; set; }
     public ObjectRecord Copy() => new(ClassInfo, Key, new Dictionary<string, object>(Values)) { ExpectedLock = ExpectedLock };
 }
@@ -118,6 +129,16 @@ public static class XpoDefault {
 
     public static XPDictionary Dictionary => DataLayer.Dictionary;
 
+    /// <summary>The store for a connection string: PostgreSQL (Npgsql keywords, optionally led by "XpoProvider=Postgres;").</summary>
+    public static IDataStore GetConnectionProvider(string connectionString, AutoCreateOption autoCreateOption) =>
+        new PostgreSqlConnectionProvider(connectionString, autoCreateOption);
+
+    /// <summary>A data layer over the PostgreSQL store of the connection string, with its own (or the given) dictionary.</summary>
+    public static IDataLayer GetDataLayer(string connectionString, AutoCreateOption autoCreateOption) =>
+        GetDataLayer(connectionString, new ReflectionDictionary(), autoCreateOption);
+
+    public static IDataLayer GetDataLayer(string connectionString, XPDictionary dictionary, AutoCreateOption autoCreateOption) =>
+        new SimpleDataLayer(dictionary, GetConnectionProvider(connectionString, autoCreateOption));
 }
 
 /// <summary>Keeps the records in memory, one dictionary per class; GCRecord rows stay but are not selected.</summary>
@@ -157,6 +178,14 @@ public class InMemoryDataStore : IDataStore, IObjectStore {
         }
     }
 
+    IEnumerable<ObjectRecord> IObjectStore.SelectByReference(XPClassInfo classInfo, XPMemberInfo referenceMember, object ownerKey) =>
+        ((IObjectStore)this).Select(classInfo).Where(r => r.Values.TryGetValue(referenceMember.Name, out var v) && Equals(v, ownerKey)).ToList();
+
+    object IObjectStore.SelectDelayed(XPClassInfo classInfo, object key, XPMemberInfo member) =>
+        ((IObjectStore)this).SelectByKey(classInfo, key) is { } r && r.Values.TryGetValue(member.Name, out var v) ? v : null;
+
+    void IObjectStore.UpdateSchema(IEnumerable<XPClassInfo> classes) { }
+
     ObjectRecord Find(XPClassInfo classInfo, object key) =>
         rows.TryGetValue(classInfo, out var byKey) && byKey.TryGetValue(key, out var r) ? r : null;
 
@@ -172,9 +201,13 @@ public class InMemoryDataStore : IDataStore, IObjectStore {
                         throw new LockingException($"The {r.ClassInfo.ClassName} {r.Key} was changed by another user; reload it and try again.");
                 }
             }
-            foreach (var r in changes.Inserted.Concat(changes.Updated)) {
+            foreach (var r in changes.Inserted) {
                 if (!rows.TryGetValue(r.ClassInfo, out var byKey)) rows[r.ClassInfo] = byKey = new();
                 byKey[r.Key] = r.Copy();
+            }
+            foreach (var r in changes.Updated) {
+                var stored = Find(r.ClassInfo, r.Key);
+                foreach (var kv in r.Values) stored.Values[kv.Key] = kv.Value;
             }
             foreach (var r in changes.Deleted) {
                 if (r.ClassInfo.DeferredDeletion) Find(r.ClassInfo, r.Key).Values[ServiceMember.GCRecord] = gcRandom.Next(1, int.MaxValue);
@@ -190,10 +223,10 @@ public class InMemoryDataStore : IDataStore, IObjectStore {
     }
 
     int IObjectStore.ExecuteNonQuery(string sql, IReadOnlyList<object> parameters) =>
-        throw new NotImplementedException("issue 6: SQL runs on the PostgreSQL store; the in-memory store has no SQL engine.");
+        throw new NotSupportedException("The in-memory store has no SQL engine; SQL runs on the PostgreSQL store (PostgreSqlConnectionProvider).");
 
     object IObjectStore.ExecuteScalar(string sql, IReadOnlyList<object> parameters) =>
-        throw new NotImplementedException("issue 6: SQL runs on the PostgreSQL store; the in-memory store has no SQL engine.");
+        throw new NotSupportedException("The in-memory store has no SQL engine; SQL runs on the PostgreSQL store (PostgreSqlConnectionProvider).");
 
     // ---- table-level access (IDataStore): a row is the record seen through its table's column names ----
 
@@ -241,7 +274,7 @@ public class InMemoryDataStore : IDataStore, IObjectStore {
                         affected += matching.Count;
                         break;
                     default:
-                        throw new NotImplementedException("issue 6: table-level inserts belong to the PostgreSQL store.");
+                        throw new NotSupportedException("The in-memory store keeps whole objects, not table rows; table-level inserts run on the PostgreSQL store.");
                 }
             }
             return new ModificationResult(affected);

@@ -130,12 +130,25 @@ public abstract class PersistentBase : IXPObject, INotifyPropertyChanged {
     protected object GetPropertyValue([CallerMemberName] string propertyName = null) =>
         values.TryGetValue(propertyName, out var v) ? v : null;
 
-    /// <summary>Delayed members are loaded with the object by this stand-in and kept like GetPropertyValue values.</summary>
-    protected T GetDelayedPropertyValue<T>([CallerMemberName] string propertyName = null) => GetPropertyValue<T>(propertyName);
+    /// <summary>A delayed member's value: read from the store when first asked for (a store may leave it out when the object is loaded).</summary>
+    protected T GetDelayedPropertyValue<T>([CallerMemberName] string propertyName = null) {
+        if (!values.ContainsKey(propertyName) && !isLoading && ClassInfo.FindMember(propertyName) is { IsDelayed: true } member)
+            values[propertyName] = Session.LoadDelayedValue(this, member);
+        return GetPropertyValue<T>(propertyName);
+    }
 
-    protected bool SetDelayedPropertyValue<T>(string propertyName, T newValue) => SetPropertyValue(propertyName, newValue);
+    protected bool SetDelayedPropertyValue<T>(string propertyName, T newValue) {
+        if (!isLoading) GetDelayedPropertyValue<T>(propertyName);   // the stored value first, so a change is told from none
+        return SetPropertyValue(propertyName, newValue);
+    }
 
-    protected bool SetDelayedPropertyValue<T>(T newValue, [CallerMemberName] string propertyName = null) => SetPropertyValue(propertyName, newValue);
+    protected bool SetDelayedPropertyValue<T>(T newValue, [CallerMemberName] string propertyName = null) => SetDelayedPropertyValue(propertyName, newValue);
+
+    internal bool IsDelayedValueLoaded(string propertyName) => values.ContainsKey(propertyName);
+
+    internal void ForgetDelayedValues() {
+        foreach (var m in ClassInfo.PersistentProperties) if (m.IsDelayed) values.Remove(m.Name);
+    }
 
     protected XPCollection<T> GetCollection<T>([CallerMemberName] string propertyName = null) where T : class {
         if (collections.TryGetValue(propertyName, out var existing)) return (XPCollection<T>)existing;
@@ -155,9 +168,9 @@ public abstract class PersistentBase : IXPObject, INotifyPropertyChanged {
 
     /// <summary>Evaluates the [PersistentAlias] expression of the member over this object.</summary>
     protected object EvaluateAlias([CallerMemberName] string memberName = null) {
-        var expression = ClassInfo.GetMember(memberName).AliasExpression
-            ?? throw new InvalidOperationException($"{GetType().Name}.{memberName} has no [PersistentAlias].");
-        return Evaluate(CriteriaOperator.Parse(expression));
+        var member = ClassInfo.GetMember(memberName);
+        if (!member.IsAliased) throw new InvalidOperationException($"{GetType().Name}.{memberName} has no [PersistentAlias].");
+        return Evaluate(member.AliasCriteria);
     }
 
     public object Evaluate(CriteriaOperator expression) => CriteriaEvaluator.Evaluate(expression, this);

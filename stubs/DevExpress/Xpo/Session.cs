@@ -51,7 +51,10 @@ public class Session : IDisposable {
         CriteriaEvaluator.MemberResolver = (target, name) => {
             switch (target) {
                 case PersistentBase p when p.ClassInfo.FindMember(name) is { } m:
-                    return (true, m.GetValue(p));
+                    // A [PersistentAlias] member stands for its expression, as the database evaluates it.
+                    return (true, m.IsAliased ? CriteriaEvaluator.Evaluate(m.AliasCriteria, p) : m.GetValue(p));
+                case StoredView view:
+                    return (true, view.GetMemberValue(name));
                 case InMemoryDataStore.TableRow row:
                     return (true, row.TryGetValue(name, out var v) ? v : null);
             }
@@ -163,7 +166,7 @@ public class Session : IDisposable {
         readLocks[obj] = obj.GetServiceField(ServiceMember.OptimisticLockField) as int?;
     }
 
-    object FromStorage(XPMemberInfo m, object stored) {
+    internal object FromStorage(XPMemberInfo m, object stored) {
         if (m.Converter is { } converter) return converter.ConvertFromStorageType(stored);
         if (m.ReferenceType is { } refType) return stored is null ? null : GetObjectByKey(refType, stored);
         return ConvertStored(stored, m.MemberType);
@@ -178,6 +181,43 @@ public class Session : IDisposable {
         if (target == typeof(TimeSpan)) return value is string ts ? TimeSpan.Parse(ts, CultureInfo.InvariantCulture) : TimeSpan.FromTicks(Convert.ToInt64(value, CultureInfo.InvariantCulture));
         if (value is IConvertible) return Convert.ChangeType(value, target, CultureInfo.InvariantCulture);
         return value;
+    }
+
+    /// <summary>The stored objects of the class (loaded into the session) with the record each was read from, less those deleted in the session.</summary>
+    List<(PersistentBase obj, ObjectRecord record)> LoadStored(XPClassInfo ci) {
+        ThrowIfDisposed();
+        var result = new List<(PersistentBase, ObjectRecord)>();
+        var seen = new HashSet<PersistentBase>();
+        foreach (var record in Store.Select(ci)) {
+            var o = Materialize(record);
+            if (!o.IsDeleted && seen.Add(o)) result.Add((o, record));
+        }
+        return result;
+    }
+
+    /// <summary>
+    /// The elements of a one-to-many collection: the stored objects whose reference column holds the owner's key,
+    /// and the objects of this session whose reference points at the owner now (changes not committed included).
+    /// </summary>
+    internal List<PersistentBase> LoadByReference(XPClassInfo ci, XPMemberInfo referenceMember, PersistentBase owner) {
+        ThrowIfDisposed();
+        var result = new List<PersistentBase>();
+        var seen = new HashSet<PersistentBase>();
+        bool Points(PersistentBase o) => !o.IsDeleted && ReferenceEquals(referenceMember.GetValue(o), owner);
+        if (!IsNewObject(owner))
+            foreach (var record in Store.SelectByReference(ci, referenceMember, GetKeyValue(owner))) {
+                var o = Materialize(record);
+                if (Points(o) && seen.Add(o)) result.Add(o);
+            }
+        foreach (var o in identityMap.Values.Concat(newObjects).ToList())
+            if (ci.ClassType.IsInstanceOfType(o) && !seen.Contains(o) && Points(o) && seen.Add(o)) result.Add(o);
+        return result;
+    }
+
+    /// <summary>The stored value of a delayed member, read when the member is first asked for.</summary>
+    internal object LoadDelayedValue(PersistentBase obj, XPMemberInfo member) {
+        if (IsNewObject(obj)) return null;
+        return FromStorage(member, Store.SelectDelayed(obj.ClassInfo, GetKeyValue(obj), member));
     }
 
     /// <summary>All objects of the class the session knows (stored ones are loaded), less deleted ones; new ones only in transaction.</summary>
@@ -216,8 +256,15 @@ public class Session : IDisposable {
 
     public ICollection GetObjects(XPClassInfo classInfo, CriteriaOperator criteria) => GetObjectsCore(classInfo, criteria, null, 0, false);
 
+    /// <summary>
+    /// The objects of the class that fit the criteria. In transaction the criteria sees the session's objects as they are
+    /// now (new ones included); otherwise it sees each stored object as its row holds it ("as stored", as the database
+    /// would answer), though the objects returned are the session's.
+    /// </summary>
     internal List<PersistentBase> GetObjectsCore(XPClassInfo classInfo, CriteriaOperator criteria, SortingCollection sorting, int top, bool inTransaction) {
-        IEnumerable<PersistentBase> items = LoadAll(classInfo, inTransaction).Where(o => CriteriaEvaluator.Fit(criteria, o));
+        IEnumerable<PersistentBase> items = inTransaction
+            ? LoadAll(classInfo, true).Where(o => CriteriaEvaluator.Fit(criteria, o))
+            : LoadStored(classInfo).Where(p => ReferenceEquals(criteria, null) || CriteriaEvaluator.Fit(criteria, new StoredView(this, p.obj, p.record))).Select(p => p.obj);
         items = Sort(items, sorting);
         if (top > 0) items = items.Take(top);
         return items.ToList();
@@ -471,7 +518,9 @@ public class Session : IDisposable {
     ObjectRecord ToRecord(PersistentBase o) {
         var ci = o.ClassInfo;
         var values = new Dictionary<string, object>();
+        bool isNew = newObjects.Contains(o);
         foreach (var m in ci.PersistentProperties) {
+            if (m.IsDelayed && !isNew && !o.IsDelayedValueLoaded(m.Name)) continue;   // not read, so not changed: the stored value stays
             var v = m.GetValue(o);
             if (m.Converter is { } converter) v = converter.ConvertToStorageType(v);
             else if (m.ReferenceType != null) v = v is null ? null : GetKeyValue(v);
@@ -515,6 +564,7 @@ public class Session : IDisposable {
         if (record is null) return;
         loadingDepth++;
         obj.SetLoading(true);
+        obj.ForgetDelayedValues();
         try { ApplyRecord(obj, record); obj.SetDeleted(false); }
         finally { obj.SetLoading(false); loadingDepth--; }
         obj.ResetCollections();
@@ -523,7 +573,16 @@ public class Session : IDisposable {
         ((IXPObject)obj).OnLoaded();
     }
 
-    // ---- SQL (the PostgreSQL store runs it) ----
+    // ---- schema ----
+
+    /// <summary>Makes the tables of the given classes (all classes of the dictionary when none are given) exist with all their columns.</summary>
+    public void UpdateSchema(params Type[] types) {
+        ThrowIfDisposed();
+        var classes = types is { Length: > 0 } ? types.Select(t => Dictionary.GetClassInfo(t)).ToList() : Dictionary.RegisteredClasses.ToList();
+        Store.UpdateSchema(classes.Where(c => c.IsPersistent));
+    }
+
+    // ---- SQL (the PostgreSQL store runs it as written; parameter values are bound to @p0, @p1, …) ----
 
     public int ExecuteNonQuery(string sql) => Store.ExecuteNonQuery(sql, []);
 
@@ -564,4 +623,22 @@ public class UnitOfWork : Session {
     public void DropChanges() => DropChangesCore();
 
     public bool HasChangesInTransaction => HasChanges;
+}
+
+/// <summary>An object seen with the values its stored row holds (for queries "as stored"): persistent members come from the
+/// record, aliases are evaluated over this view, other members (collections, computed ones, delayed ones) from the object.</summary>
+internal sealed class StoredView {
+    readonly Session session;
+    readonly PersistentBase obj;
+    readonly ObjectRecord record;
+
+    public StoredView(Session session, PersistentBase obj, ObjectRecord record) { this.session = session; this.obj = obj; this.record = record; }
+
+    public object GetMemberValue(string name) {
+        var m = obj.ClassInfo.FindMember(name);
+        if (m is null) return CriteriaEvaluator.Evaluate(new OperandProperty(name), obj);
+        if (m.IsAliased) return CriteriaEvaluator.Evaluate(m.AliasCriteria, this);
+        if (m.IsPersistent && record.Values.TryGetValue(m.Name, out var stored)) return m.IsKey ? Session.ConvertStored(stored, m.MemberType) : session.FromStorage(m, stored);
+        return m.GetValue(obj);
+    }
 }

@@ -73,7 +73,7 @@ public abstract class XPBaseCollection : IList {
             loaded = Session.LoadLinked(owner, CollectionMember);
         else {
             var reference = ReferenceMember ?? throw new InvalidOperationException($"{CollectionMember} has no reference member on the other end of its association.");
-            loaded = Session.LoadAll(ObjectClassInfo, inTransaction: true).Where(o => ReferenceEquals(reference.GetValue(o), owner));
+            loaded = Session.LoadByReference(ObjectClassInfo, reference, owner);
         }
         if (!ReferenceEquals(filter, null)) loaded = loaded.Where(o => CriteriaEvaluator.Fit(filter, o));
         loaded = Session.Sort(loaded, sorting);

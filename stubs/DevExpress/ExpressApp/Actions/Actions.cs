@@ -63,10 +63,11 @@ namespace DevExpress.ExpressApp.Actions {
         /// <summary>Recomputes the framework's own Active and Enabled items from the controller, view and selection.</summary>
         public void UpdateState() {
             var view = View;
-            Active["Controller active"] = Controller?.Active.ResultValue ?? true;
+            Active["Controller active"] = Controller?.IsActivated ?? true;
             Active["ViewId"] = string.IsNullOrEmpty(TargetViewId) || view != null && TargetViewId.Split(';').Select(s => s.Trim()).Contains(view.Id);
             Active["ViewType"] = TargetViewType switch { ViewType.DetailView => view is DetailView, ViewType.ListView => view is ListView, _ => true };
             Active["ObjectType"] = TargetObjectType is null || view is ObjectView ov && ov.ObjectTypeInfo != null && TargetObjectType.IsAssignableFrom(ov.ObjectTypeInfo.Type);
+            if (!Active.ResultValue) return;
             var selected = SelectedObjects;
             Enabled["Selection"] = SelectionDependencyType switch {
                 SelectionDependencyType.RequireSingleObject => selected.Count == 1,

@@ -65,7 +65,13 @@ namespace DevExpress.ExpressApp {
             module.ModuleManager = this;
         }
 
-        public IEnumerable<Type> ControllerTypes => Modules.SelectMany(m => m.GetDeclaredControllerTypes()).Distinct();
+        /// <summary>The controller types of the modules; a controller another module derives from is replaced by the descendant.</summary>
+        public IEnumerable<Type> ControllerTypes {
+            get {
+                var types = Modules.SelectMany(m => m.GetDeclaredControllerTypes()).Distinct().ToList();
+                return types.Where(t => !types.Any(other => other != t && t.IsAssignableFrom(other))).ToList();
+            }
+        }
 
         public IEnumerable<Type> ExportedTypes => Modules.SelectMany(m => m.GetExportedTypes()).Distinct();
     }
@@ -110,6 +116,14 @@ namespace DevExpress.ExpressApp {
 
         /// <summary>Shows the view in a popup window; okDelegate runs when the user accepts it.</summary>
         public abstract void ShowViewInPopupWindow(View view, Action okDelegate = null, Action cancelDelegate = null);
+
+        /// <summary>Shows the view in a new window of its own.</summary>
+        public void ShowViewFromCommonView(View view, Frame sourceFrame = null, Actions.ActionBase sourceAction = null) =>
+            ShowView(new ShowViewParameters { CreatedView = view, TargetWindow = TargetWindow.NewWindow }, sourceFrame);
+
+        /// <summary>Shows a report bound to its data (the report preview).</summary>
+        public virtual void ShowReportPreview(global::DevExpress.XtraReports.UI.XtraReport report) =>
+            throw new NotSupportedException("This shell has no report preview.");
     }
 
     /// <summary>
@@ -142,7 +156,7 @@ namespace DevExpress.ExpressApp {
         /// <summary>Adds a module and the modules it requires.</summary>
         public void AddModule(ModuleBase module) => modulesManager.AddModule(module);
 
-        public void Setup() {
+        public virtual void Setup() {
             if (IsSetupComplete) return;
             foreach (var t in modulesManager.ExportedTypes) TypesInfo.RegisterEntity(t);
             foreach (var m in Modules) m.Setup(modulesManager);
@@ -190,13 +204,22 @@ namespace DevExpress.ExpressApp {
             CreateDetailView(objectSpace, GetDetailViewId(obj.GetType()), isRoot, obj);
 
         public virtual DetailView CreateDetailView(IObjectSpace objectSpace, string detailViewId, bool isRoot, object obj) =>
-            new DetailView(detailViewId, objectSpace, obj, isRoot);
+            new DetailView(detailViewId, objectSpace, obj, isRoot, CreatePropertyEditor);
+
+        /// <summary>The editor of a member in a detail view (the shell gives editors that make controls).</summary>
+        protected virtual Editors.PropertyEditor CreatePropertyEditor(DC.IMemberInfo member) => new Editors.PropertyEditor(member);
 
         public virtual CollectionSourceBase CreateCollectionSource(IObjectSpace objectSpace, Type objectType, string listViewId) =>
             new CollectionSource(objectSpace, objectType);
 
-        public virtual ListView CreateListView(string listViewId, CollectionSourceBase collectionSource, bool isRoot) =>
-            new ListView(listViewId, collectionSource, isRoot);
+        public virtual ListView CreateListView(string listViewId, CollectionSourceBase collectionSource, bool isRoot) {
+            var view = new ListView(listViewId, collectionSource, isRoot);
+            view.Editor = CreateListEditor(view);
+            return view;
+        }
+
+        /// <summary>The editor that shows a list view's objects (the shell gives one; null: none).</summary>
+        protected virtual Editors.ListEditor CreateListEditor(ListView view) => null;
 
         public ListView CreateListView(IObjectSpace objectSpace, Type objectType, bool isRoot) {
             var id = GetListViewId(objectType);

@@ -77,8 +77,19 @@ namespace DevExpress.ExpressApp {
         }
 
         public bool IsMain { get; }
-        /// <summary>The shell's form of the window (issue 8 sets it).</summary>
-        public object Template { get; set; }
+        object template;
+
+        /// <summary>The shell's form of the window.</summary>
+        public object Template {
+            get => template;
+            set {
+                if (ReferenceEquals(template, value)) return;
+                template = value;
+                TemplateChanged?.Invoke(this, EventArgs.Empty);
+            }
+        }
+
+        public event EventHandler TemplateChanged;
 
         public event EventHandler Closing;
         public event EventHandler Closed;
@@ -121,6 +132,7 @@ namespace DevExpress.ExpressApp {
             Frame = frame;
             OnFrameAssigned();
             FrameAssigned?.Invoke(this, EventArgs.Empty);
+            UpdateActivation();
         }
 
         protected virtual void OnFrameAssigned() { }
@@ -130,19 +142,21 @@ namespace DevExpress.ExpressApp {
         /// <summary>Whether the frame, view and target settings let the controller act now.</summary>
         protected virtual bool IsReady => Frame != null;
 
+        /// <summary>Whether OnActivated ran and OnDeactivated has not run since (the actions are shown only then).</summary>
+        public bool IsActivated => isActivated;
+
         internal void UpdateActivation() {
             bool shouldBeActive = Active.ResultValue && IsReady;
             if (shouldBeActive && !isActivated) {
                 isActivated = true;
                 OnActivated();
                 Activated?.Invoke(this, EventArgs.Empty);
-                UpdateActionsState();
             } else if (!shouldBeActive && isActivated) {
                 isActivated = false;
                 OnDeactivated();
                 Deactivated?.Invoke(this, EventArgs.Empty);
-                UpdateActionsState();
             }
+            UpdateActionsState();
         }
 
         internal void UpdateActionsState() {

@@ -130,11 +130,11 @@ namespace DevExpress.ExpressApp {
     public class DetailView : CompositeView {
         ViewEditMode viewEditMode = ViewEditMode.View;
 
-        public DetailView(string id, IObjectSpace objectSpace, object obj, bool isRoot)
+        public DetailView(string id, IObjectSpace objectSpace, object obj, bool isRoot, Func<IMemberInfo, PropertyEditor> createEditor = null)
             : base(id, objectSpace, obj?.GetType() ?? typeof(object), isRoot) {
             Model = new TypeViewModel(id, ObjectTypeInfo);
             foreach (var member in ViewMembers.For(ObjectTypeInfo, ViewType.DetailView))
-                AddItem(new PropertyEditor(member));
+                AddItem(createEditor?.Invoke(member) ?? new PropertyEditor(member));
             CurrentObject = obj;
         }
 
@@ -163,6 +163,8 @@ namespace DevExpress.ExpressApp {
 
         public CollectionSourceBase CollectionSource { get; }
         public new IModelListView Model => (IModelListView)base.Model;
+        /// <summary>The editor that shows the objects (a grid unless another is registered for the view).</summary>
+        public ListEditor Editor { get; set; }
 
         public override IList SelectedObjects => selectedObjects;
 

@@ -13,6 +13,16 @@ namespace DevExpress.ExpressApp.ReportsV2 {
     public sealed class ReportsModuleV2 : ModuleBase {
         public ReportsModuleV2() { AdditionalControllerTypes.Add(typeof(ReportServiceController)); }
         public ReportDataSourceHelper ReportsDataSourceHelper { get; } = new();
+        public ReportsOptions Options { get; } = new();
+    }
+
+    public enum ReportStoreModes { XML, DOM }
+
+    /// <summary>How reports are kept: the class of the stored reports and the layout format.</summary>
+    public class ReportsOptions {
+        public bool EnableInplaceReports { get; set; }
+        public Type ReportDataType { get; set; } = typeof(global::DevExpress.Persistent.BaseImpl.ReportDataV2);
+        public ReportStoreModes ReportStoreMode { get; set; } = ReportStoreModes.XML;
     }
 
     public class BeforeShowPreviewEventArgs : EventArgs {
@@ -68,17 +78,22 @@ namespace DevExpress.ExpressApp.ReportsV2 {
         }
     }
 
-    /// <summary>Shows the preview of a stored report: the layout is loaded, BeforeShowPreview lets handlers set parameters, then the shell shows it.</summary>
+    /// <summary>
+    /// Shows the preview of a stored report: the layout is loaded, its data source is the objects of the report's data
+    /// type (read in an object space of their own), BeforeShowPreview lets handlers set parameters, then the shell shows it.
+    /// </summary>
     public class ReportServiceController : WindowController {
         public XtraReport ShowPreview(string reportContainerHandle) {
             var storage = (IReportStorage)Application.ServiceProvider.GetService(typeof(IReportStorage));
-            var report = storage.LoadReport(storage.GetReportDataByHandle(reportContainerHandle));
+            var reportData = storage.GetReportDataByHandle(reportContainerHandle);
+            var report = storage.LoadReport(reportData);
+            var dataType = reportData.DataType ?? (report.ObjectTypeName is { } name ? Application.TypesInfo.FindTypeInfo(name)?.Type : null);
+            if (dataType != null && report.DataSource is null) report.DataSource = Application.CreateObjectSpace(dataType).GetObjects(dataType);
             Application.Modules.FindModule<ReportsModuleV2>()?.ReportsDataSourceHelper.OnBeforeShowPreview(report);
             ShowPreviewCore(report);
             return report;
         }
 
-        protected virtual void ShowPreviewCore(XtraReport report) =>
-            throw new NotImplementedException("issue 8: the report preview window belongs to the Windows shell.");
+        protected virtual void ShowPreviewCore(XtraReport report) => Application.ShowViewStrategy.ShowReportPreview(report);
     }
 }

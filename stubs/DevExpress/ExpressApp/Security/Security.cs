@@ -19,6 +19,9 @@ namespace DevExpress.ExpressApp {
             CriteriaEvaluator.CurrentUserId = () => CurrentUserId;
         }
 
+        /// <summary>Reads the current user and its roles again (after an administrator changed them).</summary>
+        public static void ReloadPermissions() => (Instance as MiddleTierClientSecurity)?.ReloadUser();
+
         public static object CurrentUser => Instance?.User;
         public static object CurrentUserId => Instance?.UserId;
         public static string CurrentUserName => Instance?.UserName;

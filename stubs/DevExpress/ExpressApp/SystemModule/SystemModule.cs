@@ -10,7 +10,8 @@ namespace DevExpress.ExpressApp.SystemModule {
         public SystemModule() {
             AdditionalControllerTypes.AddRange([
                 typeof(ModificationsController), typeof(RefreshController), typeof(FilterController),
-                typeof(ShowNavigationItemController), typeof(MyDetailsController), typeof(ListViewProcessCurrentObjectController)
+                typeof(ShowNavigationItemController), typeof(MyDetailsController), typeof(ListViewProcessCurrentObjectController),
+                typeof(NewObjectViewController), typeof(DeleteObjectsViewController)
             ]);
         }
     }
@@ -40,6 +41,12 @@ namespace DevExpress.ExpressApp.SystemModule {
         public SimpleAction SaveAction { get; }
         public SimpleAction SaveAndCloseAction { get; }
         public SimpleAction SaveAndNewAction { get; }
+
+        /// <summary>List views show their objects read-only here, so saving is offered in detail views.</summary>
+        protected override void OnActivated() {
+            base.OnActivated();
+            foreach (var action in new[] { SaveAction, SaveAndCloseAction, SaveAndNewAction }) action.Active["DetailView"] = View is DetailView;
+        }
     }
 
     public class RefreshController : ViewController {
@@ -154,7 +161,8 @@ namespace DevExpress.ExpressApp.SystemModule {
             CustomShowNavigationItem?.Invoke(this, args);
             if (args.Handled || e.SelectedChoiceActionItem?.Data is not Type type) return;
             var space = Application.CreateObjectSpace(type);
-            e.ShowViewParameters.CreatedView = Application.CreateListView(space, type, true);
+            var viewId = e.SelectedChoiceActionItem.Id ?? XafApplication.GetListViewId(type);
+            e.ShowViewParameters.CreatedView = Application.CreateListView(viewId, Application.CreateCollectionSource(space, type, viewId), true);
             e.ShowViewParameters.TargetWindow = TargetWindow.Current;
         }
     }
@@ -197,6 +205,49 @@ namespace DevExpress.ExpressApp.SystemModule {
 
         public SimpleAction ProcessCurrentObjectAction { get; }
         public event EventHandler<CustomProcessListViewSelectedItemEventArgs> CustomProcessSelectedItem;
+    }
+
+    /// <summary>New: a new object of the view's class in its own object space, shown in its detail view.</summary>
+    public class NewObjectViewController : ViewController<ObjectView> {
+        public NewObjectViewController() {
+            NewObjectAction = new SingleChoiceAction(this, "New", PredefinedCategory.ObjectsCreation) { Caption = "New", ImageName = "Action_New" };
+            NewObjectAction.Execute += (s, e) => {
+                if (e.SelectedChoiceActionItem?.Data is not Type type) return;
+                var space = Application.CreateObjectSpace(type);
+                e.ShowViewParameters.CreatedView = Application.CreateDetailView(space, space.CreateObject(type));
+            };
+        }
+
+        public SingleChoiceAction NewObjectAction { get; }
+
+        protected override void OnActivated() {
+            base.OnActivated();
+            NewObjectAction.Items.Clear();
+            var type = View.ObjectTypeInfo?.Type;
+            bool creatable = type != null && !type.IsAbstract && View.ObjectSpace?.CanInstantiate(type) == true;
+            if (creatable) NewObjectAction.Items.Add(new ChoiceActionItem(type.FullName, View.Caption, type));
+            NewObjectAction.Active["CanCreate"] = creatable;
+        }
+    }
+
+    /// <summary>Delete: the selected objects are deleted and the deletion is saved; a detail view closes.</summary>
+    public class DeleteObjectsViewController : ViewController<ObjectView> {
+        public DeleteObjectsViewController() {
+            DeleteAction = new SimpleAction(this, "Delete", PredefinedCategory.Edit) {
+                Caption = "Delete", ImageName = "Action_Delete",
+                SelectionDependencyType = SelectionDependencyType.RequireMultipleObjects,
+                ConfirmationMessage = "You are about to delete the selected record(s). Do you want to proceed?"
+            };
+            DeleteAction.Execute += (s, e) => {
+                var objects = e.SelectedObjects.Cast<object>().ToList();
+                foreach (var o in objects) ObjectSpace.Delete(o);
+                ObjectSpace.CommitChanges();
+                if (View is DetailView) View.Close();
+                else View.Refresh();
+            };
+        }
+
+        public SimpleAction DeleteAction { get; }
     }
 
     /// <summary>The OK/Cancel of a popup window; with SaveOnAccept the popup's object space is committed on OK.</summary>

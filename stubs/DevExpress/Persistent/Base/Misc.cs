@@ -20,7 +20,7 @@ namespace DevExpress.Persistent.Base {
     }
 
     /// <summary>Writes the application's trace lines to System.Diagnostics.Trace.</summary>
-    public class Tracing {
+    public partial class Tracing {
         public static Tracing Tracer { get; } = new();
 
         public void LogText(string text) => System.Diagnostics.Trace.WriteLine($"{DateTime.Now:yyyy-MM-dd HH:mm:ss.fff} {text}");

@@ -50,13 +50,22 @@ public sealed class DBTable {
 
     public DBColumn GetColumn(string columnName) => Columns.FirstOrDefault(c => c.Name == columnName);
 
+    /// <summary>Name of the column that tells which class a row belongs to (an XPObjectType id).</summary>
+    public const string ObjectTypeColumn = "ObjectType";
+
+    /// <summary>The table of a class that owns one: the columns of its members and of every registered class mapped into it
+    /// (MapInheritance ParentTable), then the ObjectType column.</summary>
     internal static DBTable ForClass(XPClassInfo classInfo) {
         var table = new DBTable(classInfo.TableName);
-        foreach (var m in classInfo.PersistentProperties) {
-            if (table.GetColumn(m.MappingField) != null) continue;
-            table.Columns.Add(new DBColumn(m.MappingField, m.IsKey, m.MappingFieldDBTypeName,
-                m.StorageType == typeof(string) ? m.MappingFieldSize : 0, DBColumn.GetColumnType(m.StorageType)));
-        }
+        var classes = new[] { classInfo }.Concat(classInfo.Dictionary.RegisteredClasses
+            .Where(c => c != classInfo && c.IsPersistent && c.TableMapType == classInfo).OrderBy(c => c.FullName, StringComparer.Ordinal));
+        foreach (var c in classes)
+            foreach (var m in c.PersistentProperties) {
+                if (table.GetColumn(m.MappingField) != null) continue;
+                table.Columns.Add(new DBColumn(m.MappingField, m.IsKey, m.MappingFieldDBTypeName,
+                    m.StorageType == typeof(string) ? m.MappingFieldSize : 0, DBColumn.GetColumnType(m.StorageType)));
+            }
+        if (table.GetColumn(ObjectTypeColumn) is null) table.Columns.Add(new DBColumn(ObjectTypeColumn, false, null, 0, DBColumnType.Int32));
         if (classInfo.KeyProperty is { } key) table.PrimaryKey = new DBPrimaryKey([key.MappingField]);
         return table;
     }

@@ -19,6 +19,11 @@ public abstract class XPDictionary {
 
     public ICollection Classes => classes.Values.OrderBy(c => c.FullName, StringComparer.Ordinal).ToList();
 
+    /// <summary>Grows when a class is registered: tables made from the classes are made again.</summary>
+    internal int Version => classes.Count;
+
+    internal IEnumerable<XPClassInfo> RegisteredClasses => classes.Values;
+
     public XPClassInfo GetClassInfo(object theObject) => theObject is null ? null : GetClassInfo(theObject.GetType());
 
     public XPClassInfo GetClassInfo(Type classType) =>
@@ -50,6 +55,7 @@ public sealed class XPClassInfo {
     List<XPMemberInfo> allMembers;
     Dictionary<string, XPMemberInfo> byName;
     DBTable table;
+    int tableVersion;
 
     internal XPClassInfo(XPDictionary dictionary, Type classType, XPClassInfo baseClass) {
         Dictionary = dictionary;
@@ -104,7 +110,8 @@ public sealed class XPClassInfo {
             var owner = TableMapType;
             if (owner is null) return null;
             if (owner != this) return owner.Table;
-            return table ??= DBTable.ForClass(this);
+            if (table is null || tableVersion != Dictionary.Version) { table = DBTable.ForClass(this); tableVersion = Dictionary.Version; }
+            return table;
         }
     }
 
@@ -191,6 +198,9 @@ public sealed class XPMemberInfo {
     public bool IsDelayed => HasAttribute(typeof(DelayedAttribute));
     public string AliasExpression => FindAttribute<PersistentAliasAttribute>()?.AliasExpression;
     public bool IsAliased => AliasExpression != null;
+    Data.Filtering.CriteriaOperator aliasCriteria;
+    /// <summary>The parsed [PersistentAlias] expression.</summary>
+    internal Data.Filtering.CriteriaOperator AliasCriteria => aliasCriteria ??= Data.Filtering.CriteriaOperator.Parse(AliasExpression);
     public string AssociationName => FindAttribute<AssociationAttribute>()?.Name;
     public bool IsAssociation => AssociationName != null;
 
@@ -209,7 +219,8 @@ public sealed class XPMemberInfo {
         get {
             if (IsService) return true;
             if (HasAttribute(typeof(NonPersistentAttribute)) || IsCollection || IsAliased) return false;
-            if (Property.SetMethod is null) return Property.IsDefined(typeof(PersistentAttribute), false);
+            // A read-only member (or one set only from inside, such as IsDeleted) is kept only when marked [Persistent].
+            if (Property.SetMethod is not { IsPublic: true }) return Property.IsDefined(typeof(PersistentAttribute), false);
             return true;
         }
     }

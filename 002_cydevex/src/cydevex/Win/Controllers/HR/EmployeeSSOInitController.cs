@@ -24,7 +24,7 @@ public class EmployeeSSOInitController : EmployeeSSOInitControllerBase {
     /// Returns empty strings and a null photo when the user closes the sign-in window; any other
     /// MSAL or general failure is logged and rethrown as a UserFriendlyException.
     /// </summary>
-    protected override async Task<(string UserName, string Azure_ID, byte[]? PhotoBytes)> AuthenticateWithAzureAsync() {
+    protected override async Task<(string Email, string Id, byte[]? Photo)> AuthenticateWithAzureAsync() {
         string msClientId = ConfigurationManager.AppSettings["azureAD_ClientId"];
         string msTenantId = ConfigurationManager.AppSettings["azureAD_TenantId"];
 

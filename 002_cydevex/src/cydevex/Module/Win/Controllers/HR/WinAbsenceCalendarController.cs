@@ -87,11 +87,11 @@ namespace cydevex.Module.Win.Controllers.HR
                     // 09:00 marks Mar 3, 4 and 5. An end before the start marks nothing.
                     for (DateTime d = start.Date; d <= end.Date; d = d.AddDays(1))
                     {
-                        // Statuses other than Approved and Requested fetched by the query fall
+                        // Statuses other than Approved and Submitted fetched by the query fall
                         // into neither set.
                         if (absence.Status == AbsenceStatus.Approved)
                             _approvedDates.Add(d);
-                        else if (absence.Status == AbsenceStatus.Requested)
+                        else if (absence.Status == AbsenceStatus.Submitted)
                             _requestedDates.Add(d);
                     }
                 }

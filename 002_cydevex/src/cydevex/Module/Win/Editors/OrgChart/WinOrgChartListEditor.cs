@@ -227,7 +227,7 @@ namespace cydevex.Module.Win.Editors.OrgChart
                             emailTask.ToRecipients = string.Join(",", emailList);
                             emailTask.Subject = "Sistemsko upozorenje: Neispravna struktura organigrama";
                             emailTask.IsHtml = true;
-                            emailTask.Status = cydevex.Module.Code.Communication.Enums.EmailStatus.Pending;
+                            emailTask.Status = cydevex.Module.Code.Communication.Enums.Pending;
                             // DateSent is stamped when the item is queued, which is what the
                             // once-a-day check above compares against.
                             emailTask.DateSent = DateTime.Now;

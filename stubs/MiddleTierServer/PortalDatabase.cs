@@ -1,0 +1,65 @@
+// Stands in for the portal's middle-tier server (not in the repository): the server's application over the portal's database, its update and the password check.
+using System.Data.Common;
+using cydevex.Module;
+using cydevex.Module.BusinessObjects;
+using DevExpress.ExpressApp;
+using DevExpress.ExpressApp.Security;
+using DevExpress.ExpressApp.Updating;
+using DevExpress.ExpressApp.Xpo;
+using DevExpress.Xpo;
+using DevExpress.Xpo.DB;
+
+namespace MiddleTierServer;
+
+internal sealed class PortalDatabase
+{
+    private const string WrongCredentials = "Korisničko ime ili lozinka nisu ispravni.";
+
+    private readonly XafApplication application;
+    private readonly UserManager userManager = new(() => null);
+
+    public PortalDatabase(string connectionString)
+    {
+        var builder = new DbConnectionStringBuilder { ConnectionString = connectionString };
+        Name = builder.TryGetValue("Database", out object database) ? (string)database : "(default)";
+        application = new XafApplication { ApplicationName = "cydevex" };
+        application.AddModule(new cydevexModule());
+        application.ObjectSpaceProviders.Add(new XPObjectSpaceProvider(XpoDefault.GetDataLayer(connectionString, AutoCreateOption.DatabaseAndSchema)));
+        application.Setup();
+    }
+
+    public string Name { get; }
+
+    /// <summary>
+    /// Creates the database's schema or brings it up to date and runs the modules' updaters: the
+    /// module's own (roles, default role, column widening) and the update scripts.
+    /// </summary>
+    public void Update()
+    {
+        DatabaseUpdater.UpdateDatabase(application);
+    }
+
+    /// <summary>
+    /// The user's id when the name and password fit an active user; else null and the reason.
+    /// Nothing is written: the module keeps no lockout rule of its own.
+    /// </summary>
+    public Guid? Authenticate(string userName, string password, out string reason)
+    {
+        using IObjectSpace space = application.CreateObjectSpace(typeof(ApplicationUser));
+        ApplicationUser user = string.IsNullOrEmpty(userName) ? null : userManager.FindUserByName<ApplicationUser>(space, userName);
+        if (user == null || !user.ComparePassword(password ?? ""))
+        {
+            reason = WrongCredentials;
+            return null;
+        }
+
+        if (!user.IsActive)
+        {
+            reason = "Korisnički račun nije aktivan.";
+            return null;
+        }
+
+        reason = null;
+        return user.Oid;
+    }
+}
