@@ -30,6 +30,7 @@ Public Module Driver
                 Case "relatorio", "etiquetas", "copia", "pdf", "logo"
                     Relatorios.Roda(args)
                 Case Else
+                    If Formularios.Roda(args(0)) Then Return 0
                     Console.WriteLine("erro=cenário desconhecido " & args(0))
                     Return 2
             End Select

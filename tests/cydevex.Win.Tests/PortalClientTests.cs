@@ -7,7 +7,8 @@ using DevExpress.ExpressApp.Security;
 namespace cydevex.Win.Tests;
 
 /// <summary>P1: the program's application builder, and logon through the middle-tier stand-in as Program.cs wires it.</summary>
-public class PortalClientTests : IClassFixture<ServerFixture>
+[Collection(nameof(ServerFixture))]
+public class PortalClientTests
 {
     const string SeededUser = "ime15.prezime15@firma.example";
     const string SeedPassword = "DEFAULT_PASSWORD_PLACEHOLDER";

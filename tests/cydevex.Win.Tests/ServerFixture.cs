@@ -13,6 +13,10 @@ namespace cydevex.Win.Tests;
 /// </summary>
 public sealed class ServerFixture : IDisposable
 {
+    /// <summary>The portal's test classes share one server and its database, one class at a time.</summary>
+    [CollectionDefinition(nameof(ServerFixture))]
+    public sealed class Portal : ICollectionFixture<ServerFixture> { }
+
     static readonly TimeSpan StartTimeout = TimeSpan.FromMinutes(10);
 
     readonly Process server;
