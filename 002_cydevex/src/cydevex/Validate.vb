@@ -1,12 +1,15 @@
 Namespace CYDEVEX
 
-' Each record form calls Me.Validate() before it saves, so that the text still being typed in the box
-' with the focus goes into the record. Mono's ContainerControl.Validate does nothing ("not yet
-' implemented") and that text was lost: the forms validate all their boxes here instead, which
-' writes the same values on Windows and under Mono.
-' Novo (the navigator's AddNew) moves to the new record on Windows; Mono's BindingSource.AddNew
-' leaves the position where it was, so the boxes went on showing the record before it, and what was
-' typed for the new record changed that one. Each form's binding source moves to the new record here.
+' What the record forms rely on that Mono's WinForms does otherwise than Windows, mended for the forms
+' here (of their own files, only the grid forms' designers change: they create a BoundDataGridView):
+' - Each form calls Me.Validate() before it saves, so that the text still being typed in the box with
+'   the focus goes into the record. Mono's ContainerControl.Validate does nothing ("not yet
+'   implemented") and that text was lost: the forms validate all their boxes instead, which writes the
+'   same values on Windows and under Mono.
+' - Novo (the navigator's AddNew) moves to the new record on Windows; Mono's BindingSource.AddNew leaves
+'   the position where it was, so the boxes went on showing the record before it, and what was typed
+'   for the new record changed that one. Each form's binding source moves to the new record.
+' - The bound boxes (FixBoundBoxes), the grids (BoundDataGridView) and a few single forms: see there.
 
 Friend Module NewRecord
     Friend Sub GoToNewRecord(ByVal source As BindingSource, ByVal e As System.ComponentModel.ListChangedEventArgs)
@@ -194,18 +197,18 @@ End Namespace
 
 Namespace CYDEVEX
 
-' Mono's DataGridView, bound to a list, is not yet what the forms' grids need. (1) It follows its list's
-' position before it has made (or removed) the rows for the list's change: when the list goes from
-' empty to filled (Fill on Load, Novo on an empty table), or loses its last row (Excluir), the current
-' cell lands on the new-row line, which the grid takes for the user starting a record. It adds a blank
-' record of its own (left in the table, so the save is refused) or throws; and when the user does start
-' a record there, its own way of adding it throws. (2) A DataView announces a
-' row made by AddNew twice (when made, and when kept by EndEdit), and the grid adds a row each time.
-' (3) It ends the edit of the cell being typed in only when it loses the focus. The grid here lets
-' only the user (a click or a key) enter the new-row line, and makes the record through its list; once it has caught up with a change it
-' rebuilds its rows if it holds more than its list, and puts its current row and its list's position
-' back in step (Mono moves the position by the old row numbers while it removes a row); and, as on
-' Windows, it ends the cell's edit when it is validated (the forms' Me.Validate() before a save).
+' Mono's DataGridView, bound to a list, does not do what the forms' grids need. (1) It follows its
+' list's position before it has made (or removed) the rows for the list's change: when the list goes
+' from empty to filled (Fill on Load, Novo on an empty table) or loses its last row (Excluir), the
+' current cell lands on the new-row line, which the grid takes for the user starting a record; it adds
+' a blank record of its own (left in the table, so the save is refused) or throws. When the user does
+' start a record there, its own way of adding it throws. (2) A DataView announces a row made by AddNew
+' twice (when made, and when kept by EndEdit), and the grid adds a row each time. (3) It ends the edit
+' of the cell being typed in only when it loses the focus. The grid here lets only the user (a click or
+' a key) enter the new-row line and makes the record through its list; once it has caught up with a
+' change it rebuilds its rows if it holds more than its list, and puts its current row and its list's
+' position back in step (Mono moves the position by the old row numbers while it removes a row); and,
+' as on Windows, it ends the cell's edit when it is validated (the forms' Me.Validate() before a save).
 Public Class BoundDataGridView
     Inherits System.Windows.Forms.DataGridView
 
