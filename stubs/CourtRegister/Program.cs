@@ -26,9 +26,12 @@ internal static class Program
     private static string clientSecret;
     private static int tokenLifetimeSeconds;
 
-    private static void Main()
+    /// <summary>
+    /// The first command-line argument, if any, replaces the Prefix setting (the tests give their own port).
+    /// </summary>
+    private static void Main(string[] args)
     {
-        string prefix = Setting("Prefix");
+        string prefix = args.Length > 0 ? args[0] : Setting("Prefix");
         clientId = Setting("ClientId");
         clientSecret = Setting("ClientSecret");
         tokenLifetimeSeconds = int.Parse(Setting("TokenLifetimeSeconds"), CultureInfo.InvariantCulture);

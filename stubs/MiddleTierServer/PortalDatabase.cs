@@ -2,6 +2,7 @@
 using System.Data.Common;
 using cydevex.Module;
 using cydevex.Module.BusinessObjects;
+using cydevex.Module.Code.Helpers;
 using DevExpress.ExpressApp;
 using DevExpress.ExpressApp.Security;
 using DevExpress.ExpressApp.Updating;
@@ -37,6 +38,10 @@ internal sealed class PortalDatabase
     public void Update()
     {
         DatabaseUpdater.UpdateDatabase(application);
+        // Then the start-up key migration: values still in the previous format are re-encrypted with the current key.
+        IDataLayer layer = ((XPObjectSpaceProvider)application.ObjectSpaceProvider).DataLayer;
+        var outcome = EncryptionKeyMigration.RunAutomatic(layer.Connection, EncryptionKeyMigration.FindEncryptedColumns(layer.Dictionary), Console.WriteLine);
+        Console.WriteLine($"Encryption key migration: {outcome}");
     }
 
     /// <summary>

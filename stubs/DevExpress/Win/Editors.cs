@@ -113,7 +113,12 @@ namespace DevExpress.ExpressApp.Win.Editors {
             var appearance = new AppearanceObject { Font = e.CellStyle.Font ?? grid.Font };
             CustomizeAppearance?.Invoke(obj, columns[e.ColumnIndex].PropertyName, appearance);
             GridView.RaiseRowCellStyle(new RowCellStyleEventArgs(e.RowIndex, GridView.Columns[e.ColumnIndex], e.Value, appearance));
-            if (appearance.Font != null) e.CellStyle.Font = appearance.Font;
+            if (appearance.Font != null) {
+                e.CellStyle.Font = appearance.Font;
+                // Mono draws no text in a cell whose font is taller than its row: the row grows to fit.
+                var row = grid.Rows[e.RowIndex];
+                if (row.Height < appearance.Font.Height + 6) row.Height = appearance.Font.Height + 6;
+            }
             if (!appearance.ForeColor.IsEmpty) e.CellStyle.ForeColor = appearance.ForeColor;
             if (!appearance.BackColor.IsEmpty) e.CellStyle.BackColor = appearance.BackColor;
         }
@@ -228,6 +233,32 @@ namespace DevExpress.ExpressApp.Win.Editors {
         public override void SetReadOnly(bool readOnly) => Edit.ReadOnly = readOnly;
     }
 
+    /// <summary>A value typed as text and read by its type's converter (a time of day "08:30", a colour "Red" or "#FF8000").</summary>
+    public class ConvertedTextPropertyEditor : WinPropertyEditor {
+        public ConvertedTextPropertyEditor(IMemberInfo member) : base(member) { }
+        TextBox Box => (TextBox)Control;
+        TypeConverter Converter => TypeDescriptor.GetConverter(Nullable.GetUnderlyingType(MemberInfo.MemberType) ?? MemberInfo.MemberType);
+
+        protected override Control CreateControlCore() {
+            var box = new TextBox();
+            box.Validated += (s, e) => WriteValue();
+            return box;
+        }
+
+        protected override void ShowValue(object value) => Box.Text = value is null ? "" : Converter.ConvertToString(null, CultureInfo.CurrentCulture, value);
+
+        public override void WriteValue() {
+            var text = Box.Text.Trim();
+            object value;
+            try { value = text.Length == 0 ? null : Converter.ConvertFromString(null, CultureInfo.CurrentCulture, text); } catch (Exception) { Box.BackColor = Color.MistyRose; return; }
+            Box.BackColor = SystemColors.Window;
+            if (value is null && Nullable.GetUnderlyingType(MemberInfo.MemberType) is null) value = Activator.CreateInstance(MemberInfo.MemberType);
+            Write(value);
+        }
+
+        public override void SetReadOnly(bool readOnly) => Box.ReadOnly = readOnly;
+    }
+
     public class BooleanPropertyEditor : WinPropertyEditor {
         public BooleanPropertyEditor(IMemberInfo member) : base(member) { }
         CheckBox Box => (CheckBox)Control;
@@ -284,10 +315,13 @@ namespace DevExpress.ExpressApp.Win.Editors {
         }
 
         void LoadItems() {
-            if (loaded || View?.ObjectSpace is null) return;
+            // [DataSourceProperty]: the choices are the list the named property path of the object gives (all objects while it is null), read at each opening.
+            var dataSource = MemberInfo.FindAttribute<global::DevExpress.Persistent.Base.DataSourcePropertyAttribute>()?.DataSourceProperty;
+            if (loaded && dataSource is null || View?.ObjectSpace is null) return;
             loaded = true;
             var current = Box.SelectedItem;
-            var objects = View.ObjectSpace.GetObjects(MemberInfo.MemberType).Cast<object>().OrderBy(o => DisplayText.Of(o), StringComparer.CurrentCulture).ToList();
+            var source = dataSource?.Split('.').Aggregate(CurrentObject, (o, name) => o?.GetType().GetProperty(name)?.GetValue(o)) as IEnumerable;
+            var objects = (source ?? View.ObjectSpace.GetObjects(MemberInfo.MemberType)).Cast<object>().OrderBy(o => DisplayText.Of(o), StringComparer.CurrentCulture).ToList();
             Box.BeginUpdate();
             Box.Items.Clear();
             Box.Items.Add(Empty.Item);
@@ -315,18 +349,41 @@ namespace DevExpress.ExpressApp.Win.Editors {
     public class ListPropertyEditor : WinPropertyEditor {
         public ListPropertyEditor(IMemberInfo member) : base(member) { }
         DataGridView Grid => (DataGridView)Control;
+        readonly List<object> shown = new();
 
-        protected override Control CreateControlCore() => new DataGridView {
-            ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false, RowHeadersVisible = false,
-            SelectionMode = DataGridViewSelectionMode.FullRowSelect, Dock = DockStyle.Fill, BackgroundColor = SystemColors.Window
-        };
+        /// <summary>Set by the shell: the parts of an aggregated collection are edited inside their owner (New from the grid's menu, a double-click opens a row), in a popup over the owner's object space.</summary>
+        public WinApplication Application { get; set; }
+
+        protected override Control CreateControlCore() {
+            var grid = new DataGridView {
+                ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false, RowHeadersVisible = false,
+                SelectionMode = DataGridViewSelectionMode.FullRowSelect, Dock = DockStyle.Fill, BackgroundColor = SystemColors.Window
+            };
+            if (Application != null && MemberInfo.IsAggregated) {
+                grid.ContextMenuStrip = new ContextMenuStrip();
+                grid.ContextMenuStrip.Items.Add("New", null, (s, e) => EditPart(View.ObjectSpace.CreateObject(MemberInfo.ListElementType), true));
+                grid.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0 && e.RowIndex < shown.Count) EditPart(shown[e.RowIndex], false); };
+            }
+            return grid;
+        }
+
+        /// <summary>A new part joins the collection; Cancel drops it again. Saving the owner saves the parts.</summary>
+        void EditPart(object part, bool isNew) {
+            if (isNew) ((IList)PropertyValue).Add(part);
+            var detail = Application.CreateDetailView(View.ObjectSpace, part, false);
+            Application.ShowViewStrategy.ShowViewInPopupWindow(detail, null, () => { if (isNew) View.ObjectSpace.Delete(part); });
+            ReadValue();
+        }
 
         protected override void ShowValue(object value) {
             var members = ViewMembers.For(XafTypesInfo.Instance.FindTypeInfo(MemberInfo.ListElementType), ViewType.ListView).ToList();
             if (Grid.Columns.Count == 0) foreach (var m in members) Grid.Columns.Add(m.Name, m.DisplayName);
             Grid.Rows.Clear();
-            foreach (var o in (value as IEnumerable)?.Cast<object>() ?? [])
+            shown.Clear();
+            foreach (var o in (value as IEnumerable)?.Cast<object>() ?? []) {
+                shown.Add(o);
                 Grid.Rows.Add(members.Select(m => (object)DisplayText.Of(DisplayText.ValueOf(m, o), m)).ToArray());
+            }
         }
 
         public override void SetReadOnly(bool readOnly) { }

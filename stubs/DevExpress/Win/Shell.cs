@@ -192,7 +192,7 @@ namespace DevExpress.ExpressApp.Win.Shell {
                     break;
                 }
                 case ParametrizedAction parametrized: {
-                    var box = new ToolStripTextBox { Width = 140, Text = Convert.ToString(parametrized.Value) };
+                    var box = new ToolStripTextBox { AutoSize = false, Width = 140, Text = Convert.ToString(parametrized.Value) };
                     box.KeyDown += (s, e) => { if (e.KeyCode == Keys.Enter) { e.SuppressKeyPress = true; Execute(action, () => parametrized.DoExecute(ParameterValue(parametrized, box.Text))); } };
                     yield return box;
                     yield return Button(action.Caption, () => Execute(action, () => parametrized.DoExecute(ParameterValue(parametrized, box.Text))));

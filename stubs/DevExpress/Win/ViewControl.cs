@@ -59,8 +59,18 @@ namespace DevExpress.ExpressApp.Win.Shell {
             table.ColumnStyles.Add(new ColumnStyle(SizeType.AutoSize));
             table.ColumnStyles.Add(new ColumnStyle(SizeType.Absolute, 420));
             TabControl tabs = null;
+            // Static texts of the layout (texts controllers fill) come first, each with its caption.
+            foreach (var text in detail.GetItems<StaticText>()) {
+                var value = new Label { Text = text.Text, AutoSize = true, Anchor = AnchorStyles.Left, Margin = new Padding(3, 6, 3, 3), Font = new Font(table.Font, FontStyle.Bold) };
+                text.Control = value;
+                text.TextChanged += (s, e) => value.Text = text.Text;
+                table.Controls.Add(new Label { Text = text.Caption + ":", AutoSize = true, Anchor = AnchorStyles.Left, Margin = new Padding(3, 6, 8, 3) });
+                table.Controls.Add(value);
+            }
             foreach (var editor in detail.GetItems<WinPropertyEditor>()) {
                 editors.Add(editor);
+                // A controller that locks or frees an editor (AllowEdit) shows at once.
+                editor.AllowEdit.ResultValueChanged += (s, e) => { if (!form.IsDisposed) RefreshValues(); };
                 if (editor is ListPropertyEditor) {
                     tabs ??= new TabControl { Dock = DockStyle.Bottom, Height = 220 };
                     var page = new TabPage(editor.Caption) { Tag = editor };

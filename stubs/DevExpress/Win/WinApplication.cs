@@ -47,13 +47,33 @@ namespace DevExpress.ExpressApp.Win {
             Setup();
             if (Security is MiddleTierClientSecurity security && !security.IsAuthenticated) {
                 using var logon = new LogonForm(this, security);
-                if (logon.ShowDialog() != DialogResult.OK) return;
+                if (logon.ShowDialog() != DialogResult.OK || !ChangePasswordOnFirstLogon()) return;
             } else if (Security != null) {
                 SecuritySystem.SetInstance(Security);
             }
             var window = CreateWindow(TemplateContext.ApplicationWindow, null, true);
             MainWindow = window;
             using (MainForm = new MainForm(this, window)) System.Windows.Forms.Application.Run(MainForm);
+        }
+
+        /// <summary>
+        /// A user who must change the password on first logon does so before the main window opens, in the password popup
+        /// of the user's own detail view (the password controllers there apply); false when the user gave it up.
+        /// </summary>
+        bool ChangePasswordOnFirstLogon() {
+            if (SecuritySystem.CurrentUser is not IAuthenticationStandardUser { ChangePasswordOnFirstLogon: true } user) return true;
+            using var space = CreateObjectSpace(user.GetType());
+            // Saved as the security saves the user at logon, not as a view's edit: the other fields' rules do not hold it up.
+            if (space is Xpo.XPObjectSpace xpo) xpo.ValidatesOnCommit = false;
+            var window = CreateWindow(TemplateContext.View, null, false);
+            window.SetView(CreateDetailView(space, space.GetObject(user)));
+            var action = window.GetController<ChangePasswordController>()?.ChangePasswordByUserAction;
+            if (action is null) return true;
+            MessageBox.Show("Prije rada u portalu potrebno je promijeniti lozinku.", Title, MessageBoxButtons.OK, MessageBoxIcon.Information);
+            ((WinShowViewStrategy)ShowViewStrategy).ShowPopupWindowAction(action, null);
+            window.Dispose();
+            SecuritySystem.ReloadPermissions();
+            return SecuritySystem.CurrentUser is IAuthenticationStandardUser { ChangePasswordOnFirstLogon: false };
         }
 
         /// <summary>Logs on with the logon window's parameters: the server checks them (a refusal throws its reason), then the modules' LoggedOn handlers run.</summary>
@@ -90,12 +110,15 @@ namespace DevExpress.ExpressApp.Win {
 
         protected override PropertyEditor CreatePropertyEditor(IMemberInfo member) {
             var type = Nullable.GetUnderlyingType(member.MemberType) ?? member.MemberType;
-            if (member.IsList) return new ListPropertyEditor(member);
+            if (member.IsList) return new ListPropertyEditor(member) { Application = this };
             if (type == typeof(string)) return new StringPropertyEditor(member);
             if (type == typeof(bool)) return new BooleanPropertyEditor(member);
             if (type == typeof(DateTime)) return new DatePropertyEditor(member);
             if (type.IsEnum) return new EnumPropertyEditor(member);
             if (type.IsPrimitive && type != typeof(char) || type == typeof(decimal)) return new NumericPropertyEditor(member);
+            if (type == typeof(TimeSpan) || type == typeof(System.Drawing.Color)) return new ConvertedTextPropertyEditor(member);
+            if (typeof(global::DevExpress.Persistent.BaseImpl.FileData).IsAssignableFrom(type)) return new FileDataPropertyEditor(member);
+            if (type == typeof(byte[]) && member.FindAttribute<ImageEditorAttribute>() != null) return new ImagePropertyEditor(member);
             if (typeof(global::DevExpress.Xpo.PersistentBase).IsAssignableFrom(type)) return new LookupPropertyEditor(member);
             return new ReadOnlyPropertyEditor(member);
         }
@@ -140,6 +163,8 @@ namespace DevExpress.ExpressApp.Win {
         new WinApplication Application => (WinApplication)base.Application;
 
         public override void ShowMessage(MessageOptions options) {
+            // A call from another thread (e.g. a timer's) is shown by the window's thread.
+            if (Application.MainForm is { IsDisposed: false, IsHandleCreated: true, InvokeRequired: true } owner) { owner.BeginInvoke(new Action(() => ShowMessage(options))); return; }
             if (Application.MainForm is { IsDisposed: false } main) main.ShowMessage(options);
             else MessageBox.Show(options.Message, Application.Title, MessageBoxButtons.OK, options.Type == InformationType.Error ? MessageBoxIcon.Error : MessageBoxIcon.Information);
         }
@@ -166,6 +191,7 @@ namespace DevExpress.ExpressApp.Win {
         }
 
         public override void ShowViewInPopupWindow(View view, Action okDelegate = null, Action cancelDelegate = null) {
+            if (Application.MainForm is { IsDisposed: false, IsHandleCreated: true, InvokeRequired: true } owner) { owner.BeginInvoke(new Action(() => ShowViewInPopupWindow(view, okDelegate, cancelDelegate))); return; }
             var window = Application.CreateWindow(TemplateContext.PopupWindow, Application.CreateControllers(), false);
             using var form = new PopupForm(Application, window, () => okDelegate?.Invoke(), () => cancelDelegate?.Invoke());
             form.ShowView(view, null);

@@ -105,6 +105,10 @@ namespace DevExpress.XtraEditors {
         public CheckEdit() { AutoSize = true; }
     }
 
+    public class LabelControl : Label {
+        public LabelControl() { AutoSize = true; }
+    }
+
     /// <summary>A text box; NullValuePrompt shows greyed while it is empty and has no focus.</summary>
     public class TextEdit : TextBox {
         public RepositoryItemTextEdit Properties { get; } = new();

@@ -30,6 +30,7 @@ namespace cydevex.Module.BusinessObjects.CRM {
         Criteria = "Not IsNull(SupplierNextReview) AND SupplierNextReview >= LocalDateTimeToday() AND SupplierNextReview <= AddDays(LocalDateTimeToday(), 30)",
         BackColor = "Orange", FontColor = "Black", FontStyle = DevExpress.Drawing.DXFontStyle.Bold,
         Context = "CompanyEvaluation_ListView")]
+    [NavigationItem("CRM")]
     [Persistent("CRM_Company")]
     public partial class Company : cydevexBaseObject {
 

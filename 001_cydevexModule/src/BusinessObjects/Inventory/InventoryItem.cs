@@ -220,11 +220,11 @@ namespace cydevex.Module.BusinessObjects.Inventory
 
         [XafDisplayName("Serijski brojevi")]
         [Association("Item-SerialNumbers"), Aggregated]
+        [Appearance("HideSerialNumbersList", Criteria = "RequiresSerialNumber = False", Visibility = ViewItemVisibility.Hide)]
         public XPCollection<InventorySerialNumber> SerialNumbers => GetCollection<InventorySerialNumber>(nameof(SerialNumbers));
 
         [XafDisplayName("Sastavnica (BOM)"), ToolTip("Popis materijala potrebnih za izradu ovog artikla.")]
         [Association("Item-BomComponents"), Aggregated]
-        [Appearance("HideSerialNumbersList", Criteria = "RequiresSerialNumber = False", Visibility = ViewItemVisibility.Hide)]
         public XPCollection<InventoryItemBomComponent> BomComponents => GetCollection<InventoryItemBomComponent>(nameof(BomComponents));
     }
 }

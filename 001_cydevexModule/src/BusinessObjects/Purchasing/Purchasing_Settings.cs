@@ -12,6 +12,7 @@ using DevExpress.Xpo;
 namespace cydevex.Module.BusinessObjects.Purchasing
 {
     [LlamachantFramework.Module.Attributes.SingletonBOAttribute]
+    [NavigationItem("Nabava")]
     [XafDisplayName("Nabava Postavke")]
     [Persistent("Purchasing_Purchasing_Settings")]
     public class Purchasing_Settings : XPCustomObject

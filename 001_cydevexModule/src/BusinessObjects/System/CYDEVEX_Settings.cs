@@ -30,6 +30,7 @@ namespace cydevex.Module.BusinessObjects.System
     [AppearanceAttribute("HideM365AppTab", AppearanceItemType = "LayoutItem", TargetItems = "M365App", Criteria = "IntegrationProvider != 'Microsoft365' Or AuthenticationMode = 'Delegated'", Visibility = DevExpress.ExpressApp.Editors.ViewItemVisibility.Hide)]
     
     [SingletonBO]
+    [NavigationItem("Postavke")]
     [XafDisplayName("CYDEVEX Postavke")]
     [Persistent("System_CYDEVEX_Settings")]
     public class CYDEVEX_Settings : XPCustomObject

@@ -291,12 +291,12 @@ namespace cydevex.Module.Controllers.Purchasing
         }
 
         /// <summary>
-        /// SHA-256 over the JSON payload built from this controller, returned as 64 lowercase hex
+        /// SHA-256 over the JSON payload built from the current evaluation, returned as 64 lowercase hex
         /// characters; any change in a payload value or its serialization order changes the hash.
         /// </summary>
         public string GenerateIntegrityHash()
         {
-            var payloadDict = cydevex.Module.Code.Helpers.SignaturePayloadBuilder.BuildPayload(this);
+            var payloadDict = cydevex.Module.Code.Helpers.SignaturePayloadBuilder.BuildPayload(ViewCurrentObject);
 
             string jsonPayload = System.Text.Json.JsonSerializer.Serialize(payloadDict);
 

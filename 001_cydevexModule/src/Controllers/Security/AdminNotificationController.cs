@@ -26,7 +26,7 @@ public class AdminNotificationController : WindowController
         base.OnActivated();
         
         // Primjena logike samo ako je prijavljeni korisnik Administrator
-        if (Application.Security.User is ISecurityUserWithRoles user && user.IsUserInRole("Administrator"))
+        if (Application.Security.User is ISecurityUserWithRoles user && user.IsUserInRole("Administrators"))
         {
             // Provjera odmah pri učitavanju programa
             CheckForActiveAlerts(false);

@@ -42,8 +42,9 @@ public class CustomChangePasswordController : ChangePasswordController
         // Ako je lozinka validna, ažurira se datum zadnje promjene lozinke
         if (Application.Security.User is ApplicationUser user)
         {
-            // Uses local time; comparisons with this date must also use local time.
-            user.LastPasswordChangeDate = DateTime.Now;
+            // Uses local time; comparisons with this date must also use local time. The date is
+            // set on the view's copy of the user, which the commit below stores.
+            ObjectSpace.GetObject(user).LastPasswordChangeDate = DateTime.Now;
             ObjectSpace.CommitChanges();
         }
     }

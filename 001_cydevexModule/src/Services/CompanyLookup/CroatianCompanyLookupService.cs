@@ -58,7 +58,11 @@ public sealed class CroatianCompanyLookupService :
         _clientId = clientId;
         _clientSecret = clientSecret;
 
-        _baseUrl = useTestEnvironment
+        // The setting CourtRegister:BaseUrl (environment variable CourtRegister__BaseUrl) points the
+        // service at another register address, e.g. a stand-in on this machine.
+        _baseUrl = Environment.GetEnvironmentVariable("CourtRegister__BaseUrl") is { Length: > 0 } configuredBaseUrl
+            ? configuredBaseUrl.TrimEnd('/')
+            : useTestEnvironment
             ? "https://sudreg-data-test.gov.hr"
             : "https://sudreg-data.gov.hr";
     }

@@ -218,21 +218,28 @@ namespace DevExpress.ExpressApp {
 
         protected virtual Type RequiredViewType => typeof(View);
 
-        protected override bool IsReady => base.IsReady && View != null;
+        protected override bool IsReady => base.IsReady && View != null && !detaching;
+
+        bool detaching;
 
         internal void SetView(View view) {
             if (View != null) {
                 View.ControlsCreated -= View_ControlsCreated;
                 View.SelectionChanged -= View_SelectionChanged;
+                if (View.ObjectSpace is { } oldSpace) { oldSpace.ObjectChanged -= ObjectSpace_Changed; oldSpace.Committed -= ObjectSpace_Changed; oldSpace.Reloaded -= ObjectSpace_Changed; }
             }
             if (view is null) {
+                // OnDeactivated still sees the view and its object space (controllers unhook from them there).
+                detaching = true;
+                try { UpdateActivation(); } finally { detaching = false; }
                 View = null;
-                UpdateActivation();
                 return;
             }
             View = view;
             View.ControlsCreated += View_ControlsCreated;
             View.SelectionChanged += View_SelectionChanged;
+            // A change of the objects (e.g. a status an action's TargetObjectsCriteria reads) updates the actions' state.
+            if (view.ObjectSpace is { } space) { space.ObjectChanged += ObjectSpace_Changed; space.Committed += ObjectSpace_Changed; space.Reloaded += ObjectSpace_Changed; }
             UpdateViewFit();
             if (Active.ResultValue && view.IsControlsCreated) OnViewControlsCreated();
         }
@@ -243,18 +250,24 @@ namespace DevExpress.ExpressApp {
 
         void View_SelectionChanged(object sender, EventArgs e) => UpdateActionsState();
 
+        void ObjectSpace_Changed(object sender, EventArgs e) => UpdateActionsState();
+
         protected virtual void OnViewControlsCreated() { }
 
         void UpdateViewFit() {
             if (View is null) return;
-            Active["ViewType"] = RequiredViewType.IsInstanceOfType(View) && TargetViewType switch {
-                ViewType.DetailView => View is DetailView,
-                ViewType.ListView => View is ListView,
-                _ => true
+            var fit = new (string Key, bool Value)[] {
+                ("ViewType", RequiredViewType.IsInstanceOfType(View) && TargetViewType switch {
+                    ViewType.DetailView => View is DetailView,
+                    ViewType.ListView => View is ListView,
+                    _ => true
+                }),
+                ("ObjectType", TargetObjectType is null || (View is ObjectView ov && ov.ObjectTypeInfo != null && TargetObjectType.IsAssignableFrom(ov.ObjectTypeInfo.Type))),
+                ("ViewId", string.IsNullOrEmpty(TargetViewId) || TargetViewId.Split(';').Select(s => s.Trim()).Contains(View.Id)),
+                ("ViewNesting", TargetViewNesting == Nesting.Any || (TargetViewNesting == Nesting.Root) == View.IsRoot)
             };
-            Active["ObjectType"] = TargetObjectType is null || (View is ObjectView ov && ov.ObjectTypeInfo != null && TargetObjectType.IsAssignableFrom(ov.ObjectTypeInfo.Type));
-            Active["ViewId"] = string.IsNullOrEmpty(TargetViewId) || TargetViewId.Split(';').Select(s => s.Trim()).Contains(View.Id);
-            Active["ViewNesting"] = TargetViewNesting == Nesting.Any || (TargetViewNesting == Nesting.Root) == View.IsRoot;
+            // What no longer fits is set first, so the controller is never active for a moment on a view it does not fit.
+            foreach (var (key, value) in fit.OrderBy(f => f.Value)) Active[key] = value;
             UpdateActivation();
         }
     }

@@ -159,6 +159,8 @@ namespace DevExpress.ExpressApp {
             CollectionSource = collectionSource;
             base.Model = new TypeViewModel(id, ObjectTypeInfo);
             collectionSource.CriteriaApplied += (s, e) => RefreshDataSource();
+            // ObjectSpace.Refresh() reads the objects again: the list shows what the store now holds.
+            if (collectionSource.ObjectSpace != null) collectionSource.ObjectSpace.Reloaded += (s, e) => RefreshDataSource();
         }
 
         public CollectionSourceBase CollectionSource { get; }

@@ -128,9 +128,9 @@ namespace DevExpress.ExpressApp.Security {
     [DomainComponent]
     public class ChangePasswordParameters {
         [Data.Key] [Browsable(false)] public Guid Id { get; } = Guid.NewGuid();
-        [XafDisplayName("Old Password")] public string OldPassword { get; set; }
-        [XafDisplayName("New Password")] public string NewPassword { get; set; }
-        [XafDisplayName("Confirm Password")] public string ConfirmPassword { get; set; }
+        [XafDisplayName("Old Password")] [Model.ModelDefault("PasswordMode", "True")] public string OldPassword { get; set; }
+        [XafDisplayName("New Password")] [Model.ModelDefault("PasswordMode", "True")] public string NewPassword { get; set; }
+        [XafDisplayName("Confirm Password")] [Model.ModelDefault("PasswordMode", "True")] public string ConfirmPassword { get; set; }
     }
 
     [DomainComponent]
@@ -150,9 +150,10 @@ namespace DevExpress.ExpressApp.Security {
         public IList<object> Objects { get; }
     }
 
-    /// <summary>The current user changes their password in a popup; CustomChangePassword may take over, else the old one is checked and the new one set.</summary>
+    /// <summary>The current user changes their password in a popup (from a user's detail view); CustomChangePassword may take over, else the old one is checked and the new one set.</summary>
     public class ChangePasswordController : ViewController<DetailView> {
         public ChangePasswordController() {
+            TargetObjectType = typeof(ISecurityUser);
             ChangePasswordByUserAction = new PopupWindowShowAction(this, "ChangePasswordByUser", PredefinedCategory.Edit) { Caption = "Change My Password" };
             ChangePasswordByUserAction.CustomizePopupWindowParams += (s, e) => {
                 var space = Application.CreateObjectSpace(typeof(ChangePasswordParameters));

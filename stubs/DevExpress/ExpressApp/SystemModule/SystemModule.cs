@@ -11,7 +11,7 @@ namespace DevExpress.ExpressApp.SystemModule {
             AdditionalControllerTypes.AddRange([
                 typeof(ModificationsController), typeof(RefreshController), typeof(FilterController),
                 typeof(ShowNavigationItemController), typeof(MyDetailsController), typeof(ListViewProcessCurrentObjectController),
-                typeof(NewObjectViewController), typeof(DeleteObjectsViewController)
+                typeof(NewObjectViewController), typeof(DeleteObjectsViewController), typeof(ObjectMethodActionsViewController)
             ]);
         }
     }
@@ -46,6 +46,8 @@ namespace DevExpress.ExpressApp.SystemModule {
         protected override void OnActivated() {
             base.OnActivated();
             foreach (var action in new[] { SaveAction, SaveAndCloseAction, SaveAndNewAction }) action.Active["DetailView"] = View is DetailView;
+            // A part of an aggregated collection, edited inside its owner's view, is saved with the owner.
+            foreach (var action in new[] { SaveAction, SaveAndCloseAction, SaveAndNewAction }) action.Active["Root"] = View.IsRoot;
         }
     }
 

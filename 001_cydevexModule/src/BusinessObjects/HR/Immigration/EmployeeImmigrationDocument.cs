@@ -59,4 +59,19 @@ public class EmployeeImmigrationDocument : cydevexBaseObject
         get => _documentFile;
         set => SetPropertyValue(nameof(DocumentFile), ref _documentFile, value);
     }
+
+    /// <summary>
+    /// A change of the dates, the status or the employee refreshes the visa dates of the employee
+    /// (and of the one the document left).
+    /// </summary>
+    protected override void OnChanged(string propertyName, object oldValue, object newValue)
+    {
+        base.OnChanged(propertyName, oldValue, newValue);
+        if (IsLoading || IsSaving) return;
+        if (propertyName is nameof(ValidFrom) or nameof(ValidUntil) or nameof(Status) or nameof(Employee))
+        {
+            (oldValue as Employee)?.UpdateImmigrationDates();
+            Employee?.UpdateImmigrationDates();
+        }
+    }
 }
