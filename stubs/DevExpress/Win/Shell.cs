@@ -342,6 +342,10 @@ namespace DevExpress.ExpressApp.Win.Shell {
             CancelButton = cancelButton;
         }
 
+        // The popup's OK and Cancel keep or drop its object: the editing actions stay on the windows behind it.
+        protected override bool ShowsOnToolbar(ActionBase action) => base.ShowsOnToolbar(action)
+            && action.Controller is not (ModificationsController or NewObjectViewController or DeleteObjectsViewController or RefreshController);
+
         void Accept() {
             ValidateChildren();
             try {
