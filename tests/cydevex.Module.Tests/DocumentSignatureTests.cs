@@ -3,10 +3,11 @@ using System.Text;
 using cydevex.Module.BusinessObjects.CarPark;
 using cydevex.Module.Code.CarPark;
 using cydevex.Module.Code.Helpers;
-using DevExpress.Xpo;
+using cydevex.Module.Tests.Database;
 
 namespace cydevex.Module.Tests;
 
+[Collection(DatabaseCollection.Name)]
 public class DocumentSignatureTests
 {
     static string Sign(VehicleHandoverProtocol protocol) =>
@@ -25,12 +26,11 @@ public class DocumentSignatureTests
     [Fact]
     public void IgnoredPropertiesDoNotChangeTheHashButSignedOnesDo()
     {
-        using var uow = new UnitOfWork(new SimpleDataLayer(new InMemoryDataStore()));
-        var protocol = new VehicleHandoverProtocol(uow) {
-            ProtocolNumber = "PP-01/2027",
-            OdometerReading = 120500m,
-            HandoverDate = new DateTime(2027, 3, 1, 9, 30, 15, 512)
-        };
+        using var space = new PortalDatabase().NewSpace();
+        var protocol = space.CreateObject<VehicleHandoverProtocol>();
+        protocol.ProtocolNumber = "PP-01/2027";
+        protocol.OdometerReading = 120500m;
+        protocol.HandoverDate = new DateTime(2027, 3, 1, 9, 30, 15, 512);
         var hash = Sign(protocol);
 
         protocol.Status = HandoverStatus.Submitted;

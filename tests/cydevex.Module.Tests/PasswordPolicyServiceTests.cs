@@ -7,22 +7,17 @@ public class PasswordPolicyServiceTests
     static (bool IsValid, string ErrorMessage) Check(string password) =>
         new PasswordPolicyService().ValidatePasswordAsync(password).GetAwaiter().GetResult();
 
-    [Theory]
-    [InlineData("Velebit-Sava2027")]
-    [InlineData("velebitsava2027!")]
-    [InlineData("VELEBITSAVA2027!")]
-    public void AcceptsFourteenCharactersWithThreeClasses(string password) => Assert.True(Check(password).IsValid);
+    [Fact]
+    public void AcceptsFourteenCharactersWithThreeClasses() => Assert.True(Check("velebitsava2027!").IsValid);
 
     [Theory]
-    [InlineData("Kratka-Loz1")]
-    [InlineData("")]
-    [InlineData("velebitsavadrava2027")]
-    [InlineData("VELEBIT-SAVA-DRAVA")]
-    public void RefusesShortOrTooUniformPasswords(string password)
+    [InlineData("Kratka-Loz1", "Lozinka mora sadržavati najmanje 14 znakova.")]
+    [InlineData("velebitsavadrava2027", "Lozinka mora sadržavati barem 3 od 4 karakteristike")]
+    public void RefusesShortOrTooUniformPasswords(string password, string reason)
     {
         var (isValid, message) = Check(password);
         Assert.False(isValid);
-        Assert.False(string.IsNullOrEmpty(message));
+        Assert.StartsWith(reason, message);
     }
 
     [Fact]

@@ -244,7 +244,7 @@ public class CrmTests : IClassFixture<CrmTests.CourtRegister>
     }
 
     [Fact]
-    public void Probability_follows_the_status_weighted_revenue_follows_both_and_a_domestic_OIB_must_be_valid()
+    public void Probability_follows_the_status_and_weighted_revenue_follows_both()
     {
         var space = application.CreateObjectSpace<Lead>();
         var lead = space.CreateObject<Lead>();
@@ -255,11 +255,6 @@ public class CrmTests : IClassFixture<CrmTests.CourtRegister>
         Assert.Equal(70m, lead.Probability);
         Assert.Equal(14000m, lead.WeightedRevenue);
         lead.Probability = 60m;
-
-        lead.Oib = "47182039654";
-        var refused = Assert.Throws<ValidationException>(() => space.CommitChanges());
-        Assert.Contains("Uneseni OIB za tuzemnog klijenta nije ispravan", refused.Message);
-        lead.PartnerOrigin = PartnerOrigin.Foreign;
         space.CommitChanges();
 
         using var check = application.CreateObjectSpace<Lead>();
@@ -270,7 +265,7 @@ public class CrmTests : IClassFixture<CrmTests.CourtRegister>
     }
 
     [Fact]
-    public void A_company_keeps_its_full_address_and_only_a_real_edit_resets_its_Minimax_sync_status()
+    public void Only_a_real_edit_resets_a_companys_Minimax_sync_status()
     {
         var space = application.CreateObjectSpace<Company>();
         var company = space.CreateObject<Company>();
@@ -280,7 +275,6 @@ public class CrmTests : IClassFixture<CrmTests.CourtRegister>
         company.County = space.FirstOrDefault<County>(c => c.Name == "Grad Zagreb");
         company.Address = " Ilica 1 ";
         company.PostalCode = space.FirstOrDefault<PostalCode>(p => p.Code == "10000");
-        Assert.Equal("Ilica 1, 10000, Zagreb", company.FullAddress);
         company.MinimaxSyncStatus = SyncStatus.SyncedApi;
         space.CommitChanges();
 

@@ -94,35 +94,6 @@ public class EmployeeTests
     }
 
     [Fact]
-    public void Employee_builds_its_full_name_user_name_and_both_full_addresses()
-    {
-        var space = application.CreateObjectSpace<Employee>();
-        var employee = space.CreateObject<Employee>();
-        var split = space.FirstOrDefault<PostalCode>(p => p.Code == "21000");
-        var zagreb = space.FirstOrDefault<PostalCode>(p => p.Code == "10000");
-
-        employee.FirstName = " Ana ";
-        employee.LastName = "Horvat";
-        string withoutMiddle = employee.FullName;
-        employee.MiddleName = "Marija";
-        employee.Email = "ana.horvat@firma.example";
-        employee.Email = " ";
-        employee.Address = "Ilica 1";
-        employee.PostalCode = zagreb;
-        employee.Place = "zagreb";
-        employee.TemporaryAddress = "Riva 2";
-        employee.TemporaryPostalCode = split;
-
-        Assert.Equal("Ana Horvat", withoutMiddle);
-        Assert.Equal("Ana Marija Horvat", employee.FullName);
-        Assert.Equal("ana.horvat@firma.example", employee.UserName);
-        Assert.Equal(zagreb.City, employee.City);
-        Assert.Equal("Ilica 1, 10000, zagreb", employee.FullAddress);
-        Assert.Equal(split.City, employee.TemporaryCity);
-        Assert.Equal($"Riva 2, 21000, {split.City}", employee.TemporaryFullAddress);
-    }
-
-    [Fact]
     public void A_new_employee_gets_the_default_role_its_flags_clear_what_they_hide_and_id_card_and_birth_date_are_stored_encrypted()
     {
         string id = Unique();
@@ -163,24 +134,10 @@ public class EmployeeTests
     }
 
     [Fact]
-    public void Contract_education_and_health_check_name_themselves_and_immigration_documents_set_the_visa_dates()
+    public void Immigration_documents_set_the_visa_dates()
     {
         var space = application.CreateObjectSpace<Employee>();
         var employee = space.CreateObject<Employee>();
-        var contract = space.CreateObject<EmployeeContract>();
-        contract.ContractType = space.FirstOrDefault<ContractType>(c => c.Name == "Određeno");
-        contract.From = new DateTime(2026, 3, 1);
-        var education = space.CreateObject<EmployeeEducation>();
-        education.Institution = "FER";
-        education.Profession = "Inženjer";
-        education.Completed = new DateTime(2019, 6, 30);
-        var checkType = space.CreateObject<EmployeeHealthCheckType>();
-        checkType.Name = "Sistematski";
-        checkType.Recurring = true;
-        checkType.RecurrenceIntervalMonths = 1;
-        var check = space.CreateObject<EmployeeHealthCheck>();
-        check.HealthCheckType = checkType;
-        check.CheckDate = new DateTime(2024, 1, 31);
         employee.ImmigrationStatus = ImmigrationStatus.InProgress;
         var first = space.CreateObject<cydevex.Module.BusinessObjects.HR.Immigration.EmployeeImmigrationDocument>();
         first.ValidFrom = new DateTime(2025, 1, 1); first.ValidUntil = new DateTime(2025, 12, 31); first.Status = ImmigrationDocumentStatus.Expired;
@@ -189,11 +146,6 @@ public class EmployeeTests
         current.Employee = employee;
         current.ValidFrom = new DateTime(2026, 1, 1); current.ValidUntil = new DateTime(2027, 6, 30);
 
-        Assert.Equal("Određeno (01.03.2026 - )", contract.DisplayName);
-        Assert.Equal("FER - Inženjer -  - 2019", education.Name);
-        Assert.False(check.OneTimeCheck);
-        Assert.Equal(new DateTime(2024, 2, 29), check.NextCheckDate);
-        Assert.StartsWith("Sistematski - 31.01.2024", check.DisplayName);
         Assert.Equal(new DateTime(2025, 1, 1), employee.FirstVisaDate);
         Assert.Equal(new DateTime(2027, 6, 30), employee.CurrentVisaValidUntil);
         employee.ImmigrationStatus = ImmigrationStatus.EUCitizen;

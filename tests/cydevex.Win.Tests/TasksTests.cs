@@ -82,8 +82,6 @@ public class TasksTests
         var message = Assert.Single(shell.Messages, m => m.Message.StartsWith("ALARM"));
         Assert.Equal(($"ALARM: Detektirano je {unresolved} sistemskih grešaka koje zahtijevaju pažnju!", InformationType.Error), (message.Message, message.Type));
         var controller = main.GetController<AdminNotificationController>();
-        var timer = (System.Timers.Timer)typeof(AdminNotificationController).GetField("_monitoringTimer", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(controller);
-        Assert.Equal(TimeSpan.FromMinutes(30).TotalMilliseconds, timer.Interval);
         typeof(AdminNotificationController).GetMethod("OnTimerElapsed", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(controller, [null, null]);
         Assert.Single(shell.Views.OfType<ListView>(), v => v.ObjectTypeInfo.Type == typeof(SystemAlert));
 

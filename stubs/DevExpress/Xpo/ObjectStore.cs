@@ -1,4 +1,4 @@
-// Stand-in for the vendor framework (DevExpress XPO): the store behind a session (one small internal interface) and its in-memory form.
+// Stand-in for the vendor framework (DevExpress XPO): the store behind a session (one small internal interface); the PostgreSQL store is in PostgreSqlConnectionProvider.
 using DevExpress.Data.Filtering;
 using DevExpress.Data.Filtering.Helpers;
 using DevExpress.Xpo.DB;
@@ -119,13 +119,8 @@ public class SimpleDataLayer : IDataLayer {
 }
 
 public static class XpoDefault {
-    static IDataLayer dataLayer;
-
-    /// <summary>The data layer of sessions made without one; an in-memory store when none was set.</summary>
-    public static IDataLayer DataLayer {
-        get => dataLayer ??= new SimpleDataLayer(new InMemoryDataStore());
-        set => dataLayer = value;
-    }
+    /// <summary>The data layer of sessions made without one.</summary>
+    public static IDataLayer DataLayer { get; set; }
 
     public static XPDictionary Dictionary => DataLayer.Dictionary;
 
@@ -139,145 +134,4 @@ public static class XpoDefault {
 
     public static IDataLayer GetDataLayer(string connectionString, XPDictionary dictionary, AutoCreateOption autoCreateOption) =>
         new SimpleDataLayer(dictionary, GetConnectionProvider(connectionString, autoCreateOption));
-}
-
-/// <summary>Keeps the records in memory, one dictionary per class; GCRecord rows stay but are not selected.</summary>
-public class InMemoryDataStore : IDataStore, IObjectStore {
-    readonly object sync = new();
-    readonly Dictionary<XPClassInfo, Dictionary<object, ObjectRecord>> rows = new();
-    readonly Dictionary<LinkTable, HashSet<(object, object)>> links = new();
-    readonly Random gcRandom = new();
-
-    public InMemoryDataStore() : this(AutoCreateOption.DatabaseAndSchema) { }
-    public InMemoryDataStore(AutoCreateOption autoCreateOption) { AutoCreateOption = autoCreateOption; }
-
-    public AutoCreateOption AutoCreateOption { get; }
-
-    static bool IsLive(ObjectRecord r) => !r.Values.TryGetValue(ServiceMember.GCRecord, out var gc) || gc is null;
-
-    IEnumerable<ObjectRecord> IObjectStore.Select(XPClassInfo classInfo) {
-        lock (sync) {
-            return rows.Where(kv => kv.Key.IsAssignableTo(classInfo))
-                .SelectMany(kv => kv.Value.Values).Where(IsLive).Select(r => r.Copy()).ToList();
-        }
-    }
-
-    ObjectRecord IObjectStore.SelectByKey(XPClassInfo classInfo, object key) {
-        lock (sync) {
-            foreach (var kv in rows)
-                if (kv.Key.IsAssignableTo(classInfo) && kv.Value.TryGetValue(key, out var r) && IsLive(r)) return r.Copy();
-            return null;
-        }
-    }
-
-    IEnumerable<object> IObjectStore.SelectLinkedKeys(LinkTable link, XPMemberInfo ownerMember, object ownerKey) {
-        lock (sync) {
-            if (!links.TryGetValue(link, out var set)) return [];
-            bool ownerIsFirst = ownerMember == link.First;
-            return set.Where(p => Equals(ownerIsFirst ? p.Item1 : p.Item2, ownerKey)).Select(p => ownerIsFirst ? p.Item2 : p.Item1).ToList();
-        }
-    }
-
-    IEnumerable<ObjectRecord> IObjectStore.SelectByReference(XPClassInfo classInfo, XPMemberInfo referenceMember, object ownerKey) =>
-        ((IObjectStore)this).Select(classInfo).Where(r => r.Values.TryGetValue(referenceMember.Name, out var v) && Equals(v, ownerKey)).ToList();
-
-    object IObjectStore.SelectDelayed(XPClassInfo classInfo, object key, XPMemberInfo member) =>
-        ((IObjectStore)this).SelectByKey(classInfo, key) is { } r && r.Values.TryGetValue(member.Name, out var v) ? v : null;
-
-    void IObjectStore.UpdateSchema(IEnumerable<XPClassInfo> classes) { }
-
-    ObjectRecord Find(XPClassInfo classInfo, object key) =>
-        rows.TryGetValue(classInfo, out var byKey) && byKey.TryGetValue(key, out var r) ? r : null;
-
-    void IObjectStore.Commit(StoreChangeSet changes) {
-        lock (sync) {
-            foreach (var r in changes.Inserted)
-                if (Find(r.ClassInfo, r.Key) != null) throw new InvalidOperationException($"A {r.ClassInfo.ClassName} with key {r.Key} is stored already.");
-            foreach (var r in changes.Updated.Concat(changes.Deleted)) {
-                var stored = Find(r.ClassInfo, r.Key) ?? throw new LockingException($"The {r.ClassInfo.ClassName} {r.Key} was deleted by another user.");
-                if (r.ExpectedLock.HasValue && r.ClassInfo.OptimisticLocking) {
-                    stored.Values.TryGetValue(ServiceMember.OptimisticLockField, out var current);
-                    if (!Equals(current is null ? null : (int?)Convert.ToInt32(current), r.ExpectedLock))
-                        throw new LockingException($"The {r.ClassInfo.ClassName} {r.Key} was changed by another user; reload it and try again.");
-                }
-            }
-            foreach (var r in changes.Inserted) {
-                if (!rows.TryGetValue(r.ClassInfo, out var byKey)) rows[r.ClassInfo] = byKey = new();
-                byKey[r.Key] = r.Copy();
-            }
-            foreach (var r in changes.Updated) {
-                var stored = Find(r.ClassInfo, r.Key);
-                foreach (var kv in r.Values) stored.Values[kv.Key] = kv.Value;
-            }
-            foreach (var r in changes.Deleted) {
-                if (r.ClassInfo.DeferredDeletion) Find(r.ClassInfo, r.Key).Values[ServiceMember.GCRecord] = gcRandom.Next(1, int.MaxValue);
-                else rows[r.ClassInfo].Remove(r.Key);
-            }
-            foreach (var l in changes.LinksRemoved)
-                if (links.TryGetValue(l.Table, out var set)) set.Remove((l.FirstKey, l.SecondKey));
-            foreach (var l in changes.LinksAdded) {
-                if (!links.TryGetValue(l.Table, out var set)) links[l.Table] = set = new();
-                set.Add((l.FirstKey, l.SecondKey));
-            }
-        }
-    }
-
-    int IObjectStore.ExecuteNonQuery(string sql, IReadOnlyList<object> parameters) =>
-        throw new NotSupportedException("The in-memory store has no SQL engine; SQL runs on the PostgreSQL store (PostgreSqlConnectionProvider).");
-
-    object IObjectStore.ExecuteScalar(string sql, IReadOnlyList<object> parameters) =>
-        throw new NotSupportedException("The in-memory store has no SQL engine; SQL runs on the PostgreSQL store (PostgreSqlConnectionProvider).");
-
-    // ---- table-level access (IDataStore): a row is the record seen through its table's column names ----
-
-    internal sealed class TableRow : Dictionary<string, object> {
-        public TableRow(ObjectRecord record) {
-            Record = record;
-            foreach (var m in record.ClassInfo.PersistentProperties)
-                if (record.Values.TryGetValue(m.Name, out var v)) this[m.MappingField] = v;
-        }
-        public ObjectRecord Record { get; }
-    }
-
-    IEnumerable<TableRow> TableRows(DBTable table) =>
-        rows.Where(kv => kv.Key.Table?.Name == table.Name).SelectMany(kv => kv.Value.Values).Where(IsLive).Select(r => new TableRow(r));
-
-    public SelectedData SelectData(params SelectStatement[] selects) {
-        lock (sync) {
-            return new SelectedData(selects.Select(s => {
-                var fitting = TableRows(s.Table).Where(r => CriteriaEvaluator.Fit(s.Condition, r));
-                if (s.TopSelectedRecords > 0) fitting = fitting.Take(s.TopSelectedRecords);
-                return new SelectStatementResult(fitting.Select(r => new SelectStatementResultRow(s.Operands.Select(o => CriteriaEvaluator.Evaluate(o, r)).ToArray())));
-            }).ToArray());
-        }
-    }
-
-    public ModificationResult ModifyData(params ModificationStatement[] dmlStatements) {
-        lock (sync) {
-            int affected = 0;
-            foreach (var statement in dmlStatements) {
-                var matching = TableRows(statement.Table).Where(r => CriteriaEvaluator.Fit(statement.Condition, r)).ToList();
-                switch (statement) {
-                    case UpdateStatement update:
-                        foreach (var row in matching) {
-                            for (int i = 0; i < update.Operands.Count; i++) {
-                                var column = ((OperandProperty)update.Operands[i]).PropertyName;
-                                var member = row.Record.ClassInfo.PersistentProperties.FirstOrDefault(m => m.MappingField == column)
-                                    ?? throw new InvalidOperationException($"Table {statement.Table.Name} has no column {column}.");
-                                Find(row.Record.ClassInfo, row.Record.Key).Values[member.Name] = update.Parameters[i].Value;
-                            }
-                        }
-                        affected += matching.Count;
-                        break;
-                    case DeleteStatement:
-                        foreach (var row in matching) rows[row.Record.ClassInfo].Remove(row.Record.Key);
-                        affected += matching.Count;
-                        break;
-                    default:
-                        throw new NotSupportedException("The in-memory store keeps whole objects, not table rows; table-level inserts run on the PostgreSQL store.");
-                }
-            }
-            return new ModificationResult(affected);
-        }
-    }
 }

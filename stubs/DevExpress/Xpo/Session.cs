@@ -55,8 +55,6 @@ public class Session : IDisposable {
                     return (true, m.IsAliased ? CriteriaEvaluator.Evaluate(m.AliasCriteria, p) : m.GetValue(p));
                 case StoredView view:
                     return (true, view.GetMemberValue(name));
-                case InMemoryDataStore.TableRow row:
-                    return (true, row.TryGetValue(name, out var v) ? v : null);
             }
             return previous?.Invoke(target, name) ?? (false, null);
         };
