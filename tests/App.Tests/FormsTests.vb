@@ -118,6 +118,17 @@ Public Class FormsTests
         Assert.Equal("CD456/" & Date.Today.ToString("dd/MM/yyyy") & "/" & Date.Today.AddDays(5).ToString("dd/MM/yyyy"), v("Previsão de hoje.1"))
     End Sub
 
+    <Fact>
+    Public Sub FormatosMostradosEDatasVaziasGravadasComoNulas()
+        Dim v = Roda("formatos")
+        Assert.Equal("Qtde_totovosTextBox", v("saiu"))
+        Assert.Equal("2026-12-15 00:00:00|" & Date.Today.ToString("yyyy-MM-dd") & " 07:30:00|nulo|nulo|nulo|4|Casal calmo", v("gravado"))
+        Assert.Equal("07:30", v("Gala_hora1MaskedTextBox"))
+        Assert.Equal("850,00", v("Adquirido_valorTextBox"))
+        Assert.Equal("R$ 150,00", v("ValortotalTextBox"))
+        Assert.Equal("2020-01-05 07:30:00|850|150", v("regravado"))
+    End Sub
+
     <Theory>
     <InlineData("cantos", "cantos.Canto um=", "depois.Canto um=")>
     <InlineData("subespecies", "subespecies.Sporophila angolensis=Curió", "depois.Sporophila angolensis=Curió")>

@@ -20,7 +20,8 @@ Public Module Formularios
             {"ovosimpossiveis", AddressOf OvosImpossiveis}, {"filhotes", AddressOf Filhotes}, {"totais", AddressOf Totais},
             {"alerta", AddressOf Alerta}, {"cantos", AddressOf Cantos}, {"subespecies", AddressOf Subespecies},
             {"caracteristicas", AddressOf Caracteristicas}, {"despesas", AddressOf Despesas},
-            {"outrocriatorio", AddressOf OutroCriatorio}, {"anilhadoplantel", AddressOf AnilhaDoPlantel}, {"sobre", AddressOf Sobre}}
+            {"outrocriatorio", AddressOf OutroCriatorio}, {"anilhadoplantel", AddressOf AnilhaDoPlantel}, {"sobre", AddressOf Sobre},
+            {"formatos", AddressOf Formatos}}
         If Not cenarios.ContainsKey(cenario) Then Return False
         Dim relogio As New Timer With {.Interval = 100}
         AddHandler relogio.Tick, AddressOf AtendeDialogos
@@ -278,6 +279,43 @@ Public Module Formularios
                 Console.WriteLine(previsao & "." & item.Text & "=" & String.Join("/", item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Select(Function(s) s.Text)))
             Next
         Next
+    End Sub
+
+    ''' <summary>
+    ''' A clutch typed with its 2nd mating and later dates left blank; then, with the mating time moved to
+    ''' another day, the clutch, a bird's Valor pago and a sale's Valor total read back and saved unedited.
+    ''' </summary>
+    Private Sub Formatos()
+        Dim form As Form = Abre("PássarosToolStripMenuItem", "passaros")
+        NovoPassaro(form, "AB123", "Tiziu", "M")
+        NovoPassaro(form, "CD456", "Fofa", "F", "Adquirido_valorTextBox", "850")
+        Fecha(form)
+        NovaVenda(Abre("CadastroDeVendasnfsToolStripMenuItem", "vendas"), "NF001", "Comprador Um")
+        form = Abre("ReToolStripMenuItem", "reproducao")
+        Clica(form, "BindingNavigatorAddNewItem")
+        Digita(form, "N_registroTextBox", "1")
+        Digita(form, "Rep_anilha_paiComboBox", "AB123")
+        Digita(form, "Rep_anilha_maeComboBox", "CD456")
+        Digita(form, "Gala_data1MaskedTextBox", "15/12/2026")
+        Digita(form, "Gala_hora1MaskedTextBox", "07:30")
+        Digita(form, "Gala_data2MaskedTextBox", "")
+        Digita(form, "Qtde_totovosTextBox", "4")
+        Console.WriteLine("saiu=" & form.ActiveControl.Name)
+        Digita(form, "ObsTextBox", "Casal calmo")
+        Clica(form, "ReproducaoBindingNavigatorSaveItem")
+        Fecha(form)
+        Console.WriteLine("gravado=" & CStr(Relatorios.Sql("SELECT gala_data1 || '|' || gala_hora1 || '|' || ifnull(gala_data2, 'nulo') || '|' || ifnull(gala_hora2, 'nulo') || '|' || ifnull(data_sep_pais, 'nulo') || '|' || qtde_totovos || '|' || obs FROM reproducao")))
+        Relatorios.Sql("UPDATE reproducao SET gala_hora1 = '2020-01-05 07:30:00'")
+        For Each releitura As String() In {New String() {"ReToolStripMenuItem", "reproducao", "Gala_hora1MaskedTextBox", "ReproducaoBindingNavigatorSaveItem"},
+                                           New String() {"PássarosToolStripMenuItem", "passaros", "Adquirido_valorTextBox", "PlantelBindingNavigatorSaveItem"},
+                                           New String() {"CadastroDeVendasnfsToolStripMenuItem", "vendas", "ValortotalTextBox", "NfBindingNavigatorSaveItem"}}
+            form = Abre(releitura(0), releitura(1))
+            Clica(form, "BindingNavigatorMoveLastItem")
+            Console.WriteLine(releitura(2) & "=" & Caixa(form, releitura(2)).Text)
+            Clica(form, releitura(3))
+            Fecha(form)
+        Next
+        Console.WriteLine("regravado=" & CStr(Relatorios.Sql("SELECT (SELECT gala_hora1 FROM reproducao) || '|' || (SELECT adquirido_valor FROM plantel WHERE anilha = 'CD456') || '|' || (SELECT valortotal FROM nf)")))
     End Sub
 
     ' ---- The grid forms ----

@@ -78,7 +78,7 @@ Public Module Relatorios
     End Sub
 
     ''' <summary>Runs SQL through the program's OleDb (its stand-in over SQLite) and gives the first value.</summary>
-    Private Function Sql(ByVal texto As String) As Object
+    Friend Function Sql(ByVal texto As String) As Object
         Dim conexao As Object = Activator.CreateInstance(Type.GetType("System.Data.OleDb.OleDbConnection, App"), "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(Pasta, "bdccp.mdb"))
         Dim comando As Object = Activator.CreateInstance(Type.GetType("System.Data.OleDb.OleDbCommand, App"), texto, conexao)
         conexao.Open()

@@ -17,29 +17,62 @@ Friend Module NewRecord
             AndAlso TypeOf source(e.NewIndex) Is DataRowView AndAlso CType(source(e.NewIndex), DataRowView).IsNew Then source.Position = e.NewIndex
     End Sub
 
-    ' Two things Mono's bound boxes do otherwise than Windows. A bound combo whose record holds no value
-    ' shows blank text but keeps the item it had selected, and that item could then not be picked from the
-    ' list (Windows clears the selection). And a Binding does not turn the text given as its NullValue
-    ' back into DBNull: an empty "Adquirido em" was saved as 01/01/0001 and an empty "Valor pago" could
-    ' not be left. Bindings added later (the forms rebind their date boxes) are covered too.
+    ' What Mono's bound boxes do otherwise than Windows. A bound combo whose record holds no value shows
+    ' blank text but keeps the item it had selected, and that item could then not be picked from the list
+    ' (Windows clears the selection). A Binding does not turn the text given as its NullValue back into
+    ' DBNull: an empty "Adquirido em" was saved as 01/01/0001 and an empty "Valor pago" could not be left.
+    ' Its constructor drops formattingEnabled (every binding here passes True), so no FormatString was
+    ' applied: a time "HH:mm" showed the date ("15:12" in the mask), "N2" and "C2" showed "850" and "800".
+    ' With the format on, a box read and left unedited keeps the record's value (07:30 keeps its day), a
+    ' number is read back as Windows reads it ("R$ 800,00"), and a blank date or time mask ("  /  /",
+    ' "  :") is NULL instead of a date that does not parse and holds the focus. And DataBindings.Clear
+    ' leaves the binding at work: it still wrote the box into the record and refused its blank text, so
+    ' Save's own unlinking of blank boxes stopped its Me.Validate() there. Bindings added later (the forms
+    ' rebind their date boxes) are covered too.
     Friend Sub FixBoundBoxes(ByVal parent As Control)
         For Each child As Control In parent.Controls
             If TypeOf child Is ComboBox AndAlso child.DataBindings.Count > 0 Then AddHandler child.TextChanged, AddressOf BlankComboText
             For Each b As Binding In child.DataBindings
-                AddHandler b.Parse, AddressOf NullValueToDBNull
+                FixBinding(b)
             Next
             AddHandler child.DataBindings.CollectionChanged, AddressOf BindingAdded
+            AddHandler child.DataBindings.CollectionChanging, AddressOf BindingRemoved
             FixBoundBoxes(child)
         Next
     End Sub
 
-    Private Sub BindingAdded(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
-        If e.Action = System.ComponentModel.CollectionChangeAction.Add Then AddHandler CType(e.Element, Binding).Parse, AddressOf NullValueToDBNull
+    Private Sub FixBinding(ByVal b As Binding)
+        AddHandler b.Parse, AddressOf ParseText
+        b.FormattingEnabled = True
     End Sub
 
-    Private Sub NullValueToDBNull(ByVal sender As Object, ByVal e As ConvertEventArgs)
+    Private Sub BindingAdded(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        If e.Action = System.ComponentModel.CollectionChangeAction.Add Then FixBinding(CType(e.Element, Binding))
+    End Sub
+
+    Private Sub BindingRemoved(ByVal sender As Object, ByVal e As System.ComponentModel.CollectionChangeEventArgs)
+        If e.Action = System.ComponentModel.CollectionChangeAction.Add Then Exit Sub
+        For Each b As Binding In If(e.Element Is Nothing, CType(sender, BindingsCollection).Cast(Of Binding).ToArray, {CType(e.Element, Binding)})
+            b.DataSourceUpdateMode = DataSourceUpdateMode.Never
+            b.ControlUpdateMode = ControlUpdateMode.Never
+        Next
+    End Sub
+
+    Private Sub ParseText(ByVal sender As Object, ByVal e As ConvertEventArgs)
         Dim b As Binding = CType(sender, Binding)
-        If TypeOf b.NullValue Is String AndAlso TypeOf e.Value Is String AndAlso String.Compare(CStr(e.Value), CStr(b.NullValue), True) = 0 Then e.Value = DBNull.Value
+        If Not TypeOf e.Value Is String Then Exit Sub
+        Dim text As String = CStr(e.Value), number As Decimal
+        Dim mask As MaskedTextBox = TryCast(b.Control, MaskedTextBox)
+        Dim current As Object = b.BindingManagerBase.Current
+        Dim value As IFormattable = TryCast(System.ComponentModel.TypeDescriptor.GetProperties(current).Find(b.BindingMemberInfo.BindingField, True).GetValue(current), IFormattable)
+        If (TypeOf b.NullValue Is String AndAlso String.Compare(text, CStr(b.NullValue), True) = 0) _
+            OrElse (mask IsNot Nothing AndAlso mask.Mask <> "" AndAlso e.DesiredType IsNot GetType(String) AndAlso mask.MaskedTextProvider.AssignedEditPositionCount = 0) Then
+            e.Value = DBNull.Value
+        ElseIf value IsNot Nothing AndAlso b.FormatString <> "" AndAlso value.ToString(b.FormatString, b.FormatInfo) = text Then
+            e.Value = value
+        ElseIf (e.DesiredType Is GetType(Decimal) OrElse e.DesiredType.IsPrimitive) AndAlso Decimal.TryParse(text, Globalization.NumberStyles.Any, b.FormatInfo, number) Then
+            e.Value = Convert.ChangeType(number, e.DesiredType)
+        End If
     End Sub
 
     Private Sub BlankComboText(ByVal sender As Object, ByVal e As EventArgs)
@@ -154,7 +187,7 @@ Partial Class reproducao
     End Sub
 
     ' Mono validates every box of the form before it closes it (Windows only the box with the focus), and
-    ' a blank date box ("  /  /") does not parse as a date, so a record without that date kept the form open.
+    ' a date box whose text is not a date (a date typed in part) kept the form open.
     Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
         e.Cancel = False
         MyBase.OnFormClosing(e)
@@ -186,7 +219,7 @@ Partial Class vendas
     End Sub
 
     ' Mono validates every box of the form before it closes it (Windows only the box with the focus), and
-    ' a blank date box ("  /  /") does not parse as a date, so a record without that date kept the form open.
+    ' a date box whose text is not a date (a date typed in part) kept the form open.
     Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
         e.Cancel = False
         MyBase.OnFormClosing(e)
