@@ -77,6 +77,8 @@ namespace DevExpress.XtraEditors {
         public DateEdit() {
             TextBox.Validating += (s, e) => {
                 var text = TextBox.Text.Trim();
+                // The text as shown leaves the value as it is (with the seconds the text does not show).
+                if (text == Shown(value)) return;
                 if (text.Length == 0) DateTime = null;
                 else if (System.DateTime.TryParse(text, CultureInfo.CurrentCulture, DateTimeStyles.None, out var d)) DateTime = d;
                 else e.Cancel = true;
@@ -88,11 +90,13 @@ namespace DevExpress.XtraEditors {
             get => value;
             set {
                 this.value = value;
-                var format = Properties.DisplayFormat.FormatString is { Length: > 0 } f ? f : value?.TimeOfDay == TimeSpan.Zero ? "d" : "g";
-                TextBox.Text = value?.ToString(format, CultureInfo.CurrentCulture) ?? "";
+                TextBox.Text = Shown(value);
                 EditValueChanged?.Invoke(this, EventArgs.Empty);
             }
         }
+
+        string Shown(DateTime? date) =>
+            date?.ToString(Properties.DisplayFormat.FormatString is { Length: > 0 } f ? f : date.Value.TimeOfDay == TimeSpan.Zero ? "d" : "g", CultureInfo.CurrentCulture) ?? "";
 
         public object EditValue { get => DateTime; set => DateTime = value as DateTime?; }
 

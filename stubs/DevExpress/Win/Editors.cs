@@ -201,15 +201,21 @@ namespace DevExpress.ExpressApp.Win.Editors {
             return box;
         }
 
-        protected override void ShowValue(object value) => Box.Text = value is IFormattable f ? f.ToString(null, CultureInfo.CurrentCulture) : DisplayText.Of(value);
+        // Read-only: the member's DisplayFormat; editable: every digit it holds.
+        protected override void ShowValue(object value) => Box.Text = Box.ReadOnly ? DisplayText.Of(value, MemberInfo) : DisplayText.Of(value);
 
         public override void WriteValue() {
+            if (Box.ReadOnly) return;
             var text = Box.Text.Trim();
             if (text.Length == 0) { Write(Nullable.GetUnderlyingType(MemberInfo.MemberType) != null ? null : Convert.ChangeType(0, ValueType)); return; }
             if (decimal.TryParse(text, NumberStyles.Number, CultureInfo.CurrentCulture, out var d)) Write(Convert.ChangeType(d, ValueType, CultureInfo.CurrentCulture));
         }
 
-        public override void SetReadOnly(bool readOnly) => Box.ReadOnly = readOnly;
+        public override void SetReadOnly(bool readOnly) {
+            if (Box.ReadOnly == readOnly) return;
+            Box.ReadOnly = readOnly;
+            ReadValue();
+        }
     }
 
     public class DatePropertyEditor : WinPropertyEditor {
@@ -349,9 +355,8 @@ namespace DevExpress.ExpressApp.Win.Editors {
     public class ListPropertyEditor : WinPropertyEditor {
         public ListPropertyEditor(IMemberInfo member) : base(member) { }
         DataGridView Grid => (DataGridView)Control;
-        readonly List<object> shown = new();
 
-        /// <summary>Set by the shell: the parts of an aggregated collection are edited inside their owner (New from the grid's menu, a double-click opens a row), in a popup over the owner's object space.</summary>
+        /// <summary>Set by the shell: the parts of an aggregated collection are edited inside their owner (New from the grid's menu, a double-click opens a row), in a popup over the owner's object space; another association's objects are linked and unlinked (the grid's menu).</summary>
         public WinApplication Application { get; set; }
 
         protected override Control CreateControlCore() {
@@ -362,9 +367,29 @@ namespace DevExpress.ExpressApp.Win.Editors {
             if (Application != null && MemberInfo.IsAggregated) {
                 grid.ContextMenuStrip = new ContextMenuStrip();
                 grid.ContextMenuStrip.Items.Add("New", null, (s, e) => EditPart(View.ObjectSpace.CreateObject(MemberInfo.ListElementType), true));
-                grid.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0 && e.RowIndex < shown.Count) EditPart(shown[e.RowIndex], false); };
+                grid.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) EditPart(grid.Rows[e.RowIndex].Tag, false); };
+            } else if (Application != null && MemberInfo.IsAssociation) {
+                grid.ContextMenuStrip = new ContextMenuStrip();
+                grid.ContextMenuStrip.Items.Add("Link", null, (s, e) => Link());
+                grid.ContextMenuStrip.Items.Add("Unlink", null, (s, e) => Change(list => {
+                    foreach (var o in grid.SelectedRows.Cast<DataGridViewRow>().Select(r => r.Tag).ToList()) list.Remove(o);
+                }));
             }
             return grid;
+        }
+
+        /// <summary>Link: the objects of the element class in a popup list over the owner's object space; OK adds the selected ones. Saving the owner saves the links.</summary>
+        void Link() {
+            var list = Application.CreateListView(View.ObjectSpace, MemberInfo.ListElementType, false);
+            Application.ShowViewStrategy.ShowViewInPopupWindow(list, () => Change(items => {
+                foreach (var o in list.SelectedObjects.Cast<object>().Where(o => !items.Contains(o)).ToList()) items.Add(o);
+            }));
+        }
+
+        void Change(Action<IList> change) {
+            change((IList)PropertyValue);
+            View.ObjectSpace.SetModified(CurrentObject);
+            ReadValue();
         }
 
         /// <summary>A new part joins the collection; Cancel drops it again. Saving the owner saves the parts.</summary>
@@ -379,11 +404,8 @@ namespace DevExpress.ExpressApp.Win.Editors {
             var members = ViewMembers.For(XafTypesInfo.Instance.FindTypeInfo(MemberInfo.ListElementType), ViewType.ListView).ToList();
             if (Grid.Columns.Count == 0) foreach (var m in members) Grid.Columns.Add(m.Name, m.DisplayName);
             Grid.Rows.Clear();
-            shown.Clear();
-            foreach (var o in (value as IEnumerable)?.Cast<object>() ?? []) {
-                shown.Add(o);
-                Grid.Rows.Add(members.Select(m => (object)DisplayText.Of(DisplayText.ValueOf(m, o), m)).ToArray());
-            }
+            foreach (var o in (value as IEnumerable)?.Cast<object>() ?? [])
+                Grid.Rows[Grid.Rows.Add(members.Select(m => (object)DisplayText.Of(DisplayText.ValueOf(m, o), m)).ToArray())].Tag = o;
         }
 
         public override void SetReadOnly(bool readOnly) { }

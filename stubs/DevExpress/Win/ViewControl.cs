@@ -131,7 +131,8 @@ namespace DevExpress.ExpressApp.Win.Shell {
                 if (editor.Control is TextBox or ComboBox) editor.Control.BackColor = appearance.BackColor.IsEmpty ? SystemColors.Window : appearance.BackColor;
                 if (caption != null) caption.Font = appearance.Font;
             }
-            form.Text = DisplayText.Of(obj) is { Length: > 0 } title ? $"{detail.Caption} – {title}" : detail.Caption;
+            // A class without a default property is titled with its display name alone.
+            form.Text = detail.ObjectTypeInfo?.DefaultMember != null && DisplayText.Of(obj) is { Length: > 0 } title ? $"{detail.Caption} – {title}" : detail.Caption;
         }
 
         /// <summary>Writes what the editors hold into the object (before an action runs or the window closes).</summary>

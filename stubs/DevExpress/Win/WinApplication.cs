@@ -1,6 +1,8 @@
 // Stand-in for the vendor framework (DevExpress XAF for Windows Forms): the Windows application (logon window, main window, the editors it makes) and how it shows views, popups, messages and report previews.
 using System.Reflection;
 using System.Windows.Forms;
+using Microsoft.Extensions.DependencyInjection;
+using Microsoft.Extensions.Logging;
 using DevExpress.ExpressApp.DC;
 using DevExpress.ExpressApp.Editors;
 using DevExpress.ExpressApp.Security;
@@ -45,6 +47,8 @@ namespace DevExpress.ExpressApp.Win {
         /// <summary>Logon (when the security needs one), then the main window until it is closed.</summary>
         public void Start() {
             Setup();
+            WindowsFormsSynchronizationContext.AutoInstall = false;
+            SynchronizationContext.SetSynchronizationContext(new ShellSynchronizationContext(this));
             if (Security is MiddleTierClientSecurity security && !security.IsAuthenticated) {
                 using var logon = new LogonForm(this, security);
                 if (logon.ShowDialog() != DialogResult.OK || !ChangePasswordOnFirstLogon()) return;
@@ -87,9 +91,11 @@ namespace DevExpress.ExpressApp.Win {
         /// <summary>Closes the splash screen the application shows while it starts (this shell shows none: the program shows its own).</summary>
         public void StopSplash() { }
 
-        /// <summary>Writes the error to the trace log and shows its message.</summary>
+        /// <summary>Writes the error to the trace log and the program's loggers (its ILoggerProvider services) and shows its message.</summary>
         public void HandleException(Exception e) {
             Tracing.Tracer.LogText(e.ToString());
+            foreach (var provider in ServiceProvider?.GetServices<ILoggerProvider>() ?? [])
+                provider.CreateLogger(GetType().FullName).LogError(e, MessageOf(e));
             MessageBox.Show(MessageOf(e), Title, MessageBoxButtons.OK, MessageBoxIcon.Error);
         }
 
@@ -154,6 +160,22 @@ namespace DevExpress.ExpressApp.Win {
                     list.Refresh();
                 }
         }
+    }
+
+    /// <summary>
+    /// The window thread's context (installed by Start in place of the Windows Forms one): what an async void handler throws
+    /// is posted here. Mono's context keeps the error of a posted call in its BeginInvoke result, which nobody reads; this one
+    /// shows it as the application shows every error.
+    /// </summary>
+    sealed class ShellSynchronizationContext : SynchronizationContext {
+        readonly WinApplication application;
+        readonly WindowsFormsSynchronizationContext windows = new();
+        public ShellSynchronizationContext(WinApplication application) { this.application = application; }
+
+        public override void Post(SendOrPostCallback d, object state) =>
+            windows.Post(s => { try { d(s); } catch (Exception e) { application.HandleException(e); } }, state);
+        public override void Send(SendOrPostCallback d, object state) => windows.Send(d, state);
+        public override SynchronizationContext CreateCopy() => this;
     }
 
     /// <summary>Views go to the window that asked (TargetWindow.Current) or to a new window; popups are modal; messages show in the main window's message strip.</summary>

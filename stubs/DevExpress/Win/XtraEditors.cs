@@ -157,8 +157,10 @@ namespace DevExpress.XtraEditors {
             filling = true;
             try {
                 box.Items.Clear();
-                box.Items.Add(NullRow.Item);
-                foreach (var row in (Properties.DataSource as IEnumerable)?.Cast<object>() ?? []) box.Items.Add(row);
+                var rows = (Properties.DataSource as IEnumerable)?.Cast<object>().ToList() ?? [];
+                // The NullText row, unless the data source has its own row of no value.
+                if (!rows.Any(r => Member(r, Properties.ValueMember) is null)) box.Items.Add(NullRow.Item);
+                foreach (var row in rows) box.Items.Add(row);
             } finally { filling = false; }
             Select();
         }
