@@ -150,16 +150,16 @@ public class SecurityTests
     public void A_system_role_cannot_be_renamed_and_its_name_editor_is_locked()
     {
         var space = application.CreateObjectSpace<PermissionPolicyRole>();
-        var role = space.FirstOrDefault<PermissionPolicyRole>(r => r.Name == "HR");
+        var role = space.FirstOrDefault<PermissionPolicyRole>(r => r.Name == "Administrators");
         var view = application.CreateDetailView(space, role);
         Show(application, view);
 
-        role.Name = "Kadrovska";
+        role.Name = "Uprava";
         var refused = Assert.Throws<UserFriendlyException>(() => space.CommitChanges());
 
-        Assert.Contains("'HR'", refused.Message);
+        Assert.Contains("'Administrators'", refused.Message);
         Assert.False(((PropertyEditor)view.FindItem("Name")).AllowEdit.ResultValue);
-        Assert.Equal("HR", application.CreateObjectSpace<PermissionPolicyRole>().GetObjectByKey<PermissionPolicyRole>(role.Oid).Name);
+        Assert.Equal("Administrators", application.CreateObjectSpace<PermissionPolicyRole>().GetObjectByKey<PermissionPolicyRole>(role.Oid).Name);
     }
 
     [Fact]

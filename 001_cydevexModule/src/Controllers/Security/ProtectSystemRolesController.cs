@@ -51,7 +51,7 @@ namespace cydevex.Module.Controllers.Security
         /// Matching is exact and case-sensitive; a role stored as, for example, "hr" is not
         /// protected.
         /// </summary>
-        private readonly string[] _protectedRoles = { "Zaposlenik", "HR", "Voditelj", "Administrator", "Skladištar" };
+        private readonly string[] _protectedRoles = { "Zaposlenik", "HR", "Voditelj", "Administrators", "Skladištar" };
 
         /// <summary>
         /// Fetches the true stored value from the database layer bypass the current memory container.
