@@ -32,16 +32,26 @@ internal sealed class PortalDatabase
     public string Name { get; }
 
     /// <summary>
-    /// Creates the database's schema or brings it up to date and runs the modules' updaters: the
-    /// module's own (roles, default role, column widening) and the update scripts.
+    /// Creates the database's schema or brings it up to date, runs the start-up key migration (values still in the
+    /// previous format are re-encrypted with the current key), then the modules' updaters: the module's own (roles,
+    /// default role, column widening) and the update scripts. The migration comes before the updaters because they
+    /// read the settings, which a value in the previous format makes unreadable; when the migration leaves such values
+    /// (legacy settings missing or wrong), the updaters wait for a start after it and false is returned.
     /// </summary>
-    public void Update()
+    public bool Update()
     {
-        DatabaseUpdater.UpdateDatabase(application);
-        // Then the start-up key migration: values still in the previous format are re-encrypted with the current key.
-        IDataLayer layer = ((XPObjectSpaceProvider)application.ObjectSpaceProvider).DataLayer;
+        var provider = (XPObjectSpaceProvider)application.ObjectSpaceProvider;
+        provider.UpdateSchema();
+        IDataLayer layer = provider.DataLayer;
         var outcome = EncryptionKeyMigration.RunAutomatic(layer.Connection, EncryptionKeyMigration.FindEncryptedColumns(layer.Dictionary), Console.WriteLine);
         Console.WriteLine($"Encryption key migration: {outcome}");
+        if (outcome is EncryptionKeyMigration.AutomaticOutcome.SkippedLegacyKeyMissing or EncryptionKeyMigration.AutomaticOutcome.SkippedFailures)
+        {
+            return false;
+        }
+
+        DatabaseUpdater.UpdateDatabase(application);
+        return true;
     }
 
     /// <summary>

@@ -40,8 +40,9 @@ internal static class Program
 
         database = new PortalDatabase(connectionString);
         Console.WriteLine($"Middle-tier stand-in: updating the database {database.Name}");
-        database.Update();
-        Console.WriteLine("Database is up to date.");
+        Console.WriteLine(database.Update()
+            ? "Database is up to date."
+            : "Database update skipped: values in the old encryption format remain (see above).");
 
         using var listener = new HttpListener();
         listener.Prefixes.Add(prefix);
