@@ -1,8 +1,11 @@
-// Stands in for the portal's middle-tier server (not in the repository): the server's application over the portal's database, its update and the password check.
+// Stands in for the portal's middle-tier server (not in the repository): the server's application over the portal's database, its update, the password check and the Microsoft logon.
+using System.ComponentModel.Design;
 using System.Data.Common;
+using System.Security.Claims;
 using cydevex.Module;
 using cydevex.Module.BusinessObjects;
 using cydevex.Module.Code.Helpers;
+using cydevex.Module.Services;
 using DevExpress.ExpressApp;
 using DevExpress.ExpressApp.Security;
 using DevExpress.ExpressApp.Updating;
@@ -15,9 +18,12 @@ namespace MiddleTierServer;
 internal sealed class PortalDatabase
 {
     private const string WrongCredentials = "Korisničko ime ili lozinka nisu ispravni.";
+    private const string InvalidAzureToken = "Azure AD token nije valjan.";
 
     private readonly XafApplication application;
     private readonly UserManager userManager = new(() => null);
+    private readonly IErrorLoggingService errorLoggingService = new ErrorLoggingService();
+    private readonly ServiceContainer services = new();
 
     public PortalDatabase(string connectionString)
     {
@@ -27,6 +33,7 @@ internal sealed class PortalDatabase
         application.AddModule(new cydevexModule());
         application.ObjectSpaceProviders.Add(new XPObjectSpaceProvider(XpoDefault.GetDataLayer(connectionString, AutoCreateOption.DatabaseAndSchema)));
         application.Setup();
+        services.AddService(typeof(IObjectSpaceProvider), application.ObjectSpaceProvider);
     }
 
     public string Name { get; }
@@ -62,9 +69,34 @@ internal sealed class PortalDatabase
     {
         using IObjectSpace space = application.CreateObjectSpace(typeof(ApplicationUser));
         ApplicationUser user = string.IsNullOrEmpty(userName) ? null : userManager.FindUserByName<ApplicationUser>(space, userName);
-        if (user == null || !user.ComparePassword(password ?? ""))
+        return Accept(user != null && user.ComparePassword(password ?? "") ? user : null, WrongCredentials, out reason);
+    }
+
+    /// <summary>
+    /// The Microsoft logon: the module's CustomAuthenticationProvider finds the user linked to the Azure account of
+    /// the principal (its object id). The user's id when that user is active; else null and the reason (the
+    /// provider's message for an account linked to no user).
+    /// </summary>
+    public Guid? AuthenticateAzureAD(ClaimsPrincipal principal, out string reason)
+    {
+        using IObjectSpace space = application.CreateObjectSpace(typeof(ApplicationUser));
+        var provider = new CustomAuthenticationProvider(new UserManager(() => principal), errorLoggingService, services);
+        try
         {
-            reason = WrongCredentials;
+            return Accept((provider.Authenticate(space) as UserResult<ApplicationUser>)?.User, InvalidAzureToken, out reason);
+        }
+        catch (UserFriendlyException ex)
+        {
+            reason = ex.Message;
+            return null;
+        }
+    }
+
+    private static Guid? Accept(ApplicationUser user, string refusal, out string reason)
+    {
+        if (user == null)
+        {
+            reason = refusal;
             return null;
         }
 

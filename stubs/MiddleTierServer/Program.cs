@@ -1,6 +1,7 @@
-// Stands in for the portal's middle-tier server (not in the repository): updates the database at start, then answers logon and encryption-key requests on loopback.
+// Stands in for the portal's middle-tier server (not in the repository): updates the database at start, then answers logon (password or Azure AD token) and encryption-key requests on loopback.
 using System.Configuration;
 using System.Net;
+using System.Security.Claims;
 using System.Security.Cryptography;
 using System.Text;
 using System.Text.Encodings.Web;
@@ -13,9 +14,14 @@ namespace MiddleTierServer;
 internal static class Program
 {
     /// <summary>
-    /// Issued bearer tokens; a restart forgets them all, so a client must log on again.
+    /// The scheme the Azure AD bearer token comes under at logon (the client's middleTierServer_SchemeName).
     /// </summary>
-    private static readonly HashSet<string> Tokens = new(StringComparer.Ordinal);
+    private const string AzureScheme = "AzureAd";
+
+    /// <summary>
+    /// Issued bearer tokens and the id of the user each was issued to; a restart forgets them all, so a client must log on again.
+    /// </summary>
+    private static readonly Dictionary<string, Guid> Tokens = new(StringComparer.Ordinal);
 
     /// <summary>Letters such as č stay as they are in the answers.</summary>
     private static readonly JsonSerializerOptions ReplyOptions = new() { Encoder = JavaScriptEncoder.Create(UnicodeRanges.All) };
@@ -95,13 +101,24 @@ internal static class Program
                 return;
             }
 
-            if (!HasValidToken(request.Headers["Authorization"]))
+            if (UserOf(request.Headers["Authorization"]) == null)
             {
                 Reply(response, 401, "Prijava je potrebna.");
                 return;
             }
 
             Reply(response, 200, CryptoHelper.GetKeyForClient());
+        }
+        else if (path.Equals("/api/Authentication/CurrentUser", StringComparison.OrdinalIgnoreCase))
+        {
+            if (request.HttpMethod != "GET")
+            {
+                Reply(response, 405, "Use GET.");
+                return;
+            }
+
+            Guid? user = UserOf(request.Headers["Authorization"]);
+            Reply(response, user == null ? 401 : 200, user == null ? "Prijava je potrebna." : user.ToString());
         }
         else
         {
@@ -111,23 +128,36 @@ internal static class Program
 
     /// <summary>
     /// The body is the client's logon parameters as JSON (UserName, Password in any letter case);
-    /// the answer is a JSON string: the bearer token, or on 401 the reason shown at logon.
+    /// the Microsoft logon instead sends the Azure AD token in the Authorization header under the scheme AzureAd.
+    /// The answer is a JSON string: the bearer token, or on 401 the reason shown at logon.
     /// </summary>
     private static void Authenticate(HttpListenerRequest request, HttpListenerResponse response)
     {
-        LogonParameters logon;
-        try
+        string authorization = request.Headers["Authorization"];
+        Guid? user;
+        string reason;
+        if (authorization != null && authorization.StartsWith(AzureScheme + " ", StringComparison.OrdinalIgnoreCase))
         {
-            using var reader = new StreamReader(request.InputStream, Encoding.UTF8);
-            logon = JsonSerializer.Deserialize<LogonParameters>(reader.ReadToEnd(), new JsonSerializerOptions(JsonSerializerDefaults.Web));
+            user = database.AuthenticateAzureAD(ReadAzureToken(authorization.Substring(AzureScheme.Length).Trim()), out reason);
         }
-        catch (JsonException ex)
+        else
         {
-            Reply(response, 400, ex.Message);
-            return;
+            LogonParameters logon;
+            try
+            {
+                using var reader = new StreamReader(request.InputStream, Encoding.UTF8);
+                logon = JsonSerializer.Deserialize<LogonParameters>(reader.ReadToEnd(), new JsonSerializerOptions(JsonSerializerDefaults.Web));
+            }
+            catch (JsonException ex)
+            {
+                Reply(response, 400, ex.Message);
+                return;
+            }
+
+            user = database.Authenticate(logon?.UserName, logon?.Password, out reason);
         }
 
-        if (database.Authenticate(logon?.UserName, logon?.Password, out string reason) == null)
+        if (user == null)
         {
             Reply(response, 401, reason);
             return;
@@ -140,16 +170,37 @@ internal static class Program
         }
 
         string token = Convert.ToBase64String(random).TrimEnd('=').Replace('+', '-').Replace('/', '_');
-        Tokens.Add(token);
+        Tokens[token] = user.Value;
         Reply(response, 200, token);
     }
 
-    private static bool HasValidToken(string authorization)
+    /// <summary>
+    /// The principal of an Azure AD token as the scheme's token validation hands it on. The sign-in stand-in's token
+    /// is a plain one (a JWT with "alg":"none", nothing to verify): its claims are taken as they stand. A token that
+    /// is not one gives a principal that is not signed in.
+    /// </summary>
+    private static ClaimsPrincipal ReadAzureToken(string token)
+    {
+        string[] parts = token.Split('.');
+        try
+        {
+            string payload = parts.Length == 3 ? parts[1].Replace('-', '+').Replace('_', '/') : throw new FormatException();
+            var claims = JsonSerializer.Deserialize<Dictionary<string, string>>(Convert.FromBase64String(payload.PadRight((payload.Length + 3) / 4 * 4, '=')));
+            return new ClaimsPrincipal(new ClaimsIdentity(claims.Select(c => new Claim(c.Key, c.Value)), AzureScheme, "preferred_username", null));
+        }
+        catch (Exception ex) when (ex is FormatException or JsonException)
+        {
+            return new ClaimsPrincipal(new ClaimsIdentity());
+        }
+    }
+
+    /// <summary>The user a bearer token was issued to; null without a valid one.</summary>
+    private static Guid? UserOf(string authorization)
     {
         const string scheme = "Bearer ";
         return authorization != null
             && authorization.StartsWith(scheme, StringComparison.OrdinalIgnoreCase)
-            && Tokens.Contains(authorization.Substring(scheme.Length).Trim());
+            && Tokens.TryGetValue(authorization.Substring(scheme.Length).Trim(), out Guid user) ? user : null;
     }
 
     /// <summary>Every answer, success or not, is one JSON string, as the client reads it.</summary>

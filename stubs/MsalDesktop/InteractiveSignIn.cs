@@ -1,6 +1,7 @@
-// Stand-in for the interactive sign-in of MSAL.NET (Microsoft.Identity.Client) with the Microsoft sign-in service behind it, which this machine cannot reach: AcquireTokenInteractive asks for the account (user name and object id) in a small window and returns them; it issues no access token.
+// Stand-in for the interactive sign-in of MSAL.NET (Microsoft.Identity.Client) with the Microsoft sign-in service behind it, which this machine cannot reach: AcquireTokenInteractive asks for the account (user name and object id) in a small window and returns them, with a plain (unsigned) token of the same claims in place of the service's signed one.
 using System.Drawing;
 using System.Security.Claims;
+using System.Text.Json;
 using System.Windows.Forms;
 
 namespace Microsoft.Identity.Client {
@@ -29,15 +30,15 @@ namespace Microsoft.Identity.Client {
 
     /// <summary>The account signed in: its user name, its object id (UniqueId and the "oid" claim).</summary>
     public class AuthenticationResult {
-        public AuthenticationResult(IAccount account, string uniqueId, string tenantId, ClaimsPrincipal claimsPrincipal) {
-            Account = account; UniqueId = uniqueId; TenantId = tenantId; ClaimsPrincipal = claimsPrincipal;
+        public AuthenticationResult(string accessToken, IAccount account, string uniqueId, string tenantId, ClaimsPrincipal claimsPrincipal) {
+            AccessToken = accessToken; Account = account; UniqueId = uniqueId; TenantId = tenantId; ClaimsPrincipal = claimsPrincipal;
         }
         public IAccount Account { get; }
         public string UniqueId { get; }
         public string TenantId { get; }
         public ClaimsPrincipal ClaimsPrincipal { get; }
-        /// <summary>The stand-in issues no access token.</summary>
-        public string AccessToken => null;
+        /// <summary>A JWT of the account's claims with "alg":"none" and no signature: the sign-in service would sign it.</summary>
+        public string AccessToken { get; }
     }
 
     public interface IPublicClientApplication {
@@ -94,7 +95,12 @@ namespace Microsoft.Identity.Client {
                 new Claim("oid", window.ObjectId), new Claim("tid", tenantId ?? ""), new Claim("aud", clientId),
                 new Claim("preferred_username", window.UserName), new Claim(ClaimTypes.Name, window.UserName)
             }, "AzureAd");
-            return Task.FromResult(new AuthenticationResult(new Account(window.UserName), window.ObjectId, tenantId, new ClaimsPrincipal(claims)));
+            return Task.FromResult(new AuthenticationResult(PlainToken(claims), new Account(window.UserName), window.ObjectId, tenantId, new ClaimsPrincipal(claims)));
+        }
+
+        static string PlainToken(ClaimsIdentity claims) {
+            static string Part(object value) => Convert.ToBase64String(JsonSerializer.SerializeToUtf8Bytes(value)).TrimEnd('=').Replace('+', '-').Replace('/', '_');
+            return Part(new { alg = "none", typ = "JWT" }) + "." + Part(claims.Claims.ToDictionary(c => c.Type, c => c.Value)) + ".";
         }
 
         sealed class Account : IAccount {

@@ -1,25 +1,22 @@
 using System.Reflection;
-using System.Security.Claims;
-using System.Security.Principal;
+using System.Text;
 using cydevex.Module.BusinessObjects;
 using cydevex.Module.BusinessObjects.Communication;
 using cydevex.Module.BusinessObjects.HR;
 using cydevex.Module.BusinessObjects.System;
 using cydevex.Module.Controllers.HR;
 using cydevex.Module.Controllers.Security;
-using cydevex.Module.Services;
 using DevExpress.ExpressApp;
 using DevExpress.ExpressApp.Actions;
 using DevExpress.ExpressApp.Editors;
 using DevExpress.ExpressApp.Security;
 using DevExpress.ExpressApp.Win;
 using DevExpress.Persistent.BaseImpl.PermissionPolicy;
-using Microsoft.Extensions.DependencyInjection;
 using static cydevex.Win.Tests.EmployeeTests;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P7 security: password change and reset under the policy, protected system roles, the M365 authorize URL, SSO init and Azure AD user matching.</summary>
+/// <summary>P7 security: password change and reset under the policy, protected system roles, the M365 authorize URL, SSO init and the Microsoft logon.</summary>
 [Collection(nameof(ServerFixture))]
 public class SecurityTests
 {
@@ -53,11 +50,13 @@ public class SecurityTests
 
     public SecurityTests(ServerFixture server) => application = LogOn(Admin, SeedPassword);
 
-    static WinApplication LogOn(string userName, string password)
+    static WinApplication LogOn(string userName, string password) => LogOn(new AuthenticationStandardLogonParameters { UserName = userName, Password = password });
+
+    static WinApplication LogOn(object logonParameters)
     {
         var app = ApplicationBuilder.BuildApplication();
         app.Setup();
-        app.Logon(new AuthenticationStandardLogonParameters { UserName = userName, Password = password });
+        app.Logon(logonParameters);
         app.ShowViewStrategy = new Messages(app);
         return app;
     }
@@ -191,7 +190,7 @@ public class SecurityTests
     }
 
     [Fact]
-    public void SSO_init_links_the_users_Azure_AD_account_and_the_authentication_provider_finds_the_user_by_that_oid_only()
+    public void SSO_init_links_the_users_Azure_AD_account_and_the_Microsoft_logon_with_that_oid_only_logs_on_as_the_user()
     {
         var employee = NewUser("Pocetna-Lozinka-1");
         var app = LogOn(employee.UserName, "Pocetna-Lozinka-1");
@@ -202,17 +201,13 @@ public class SecurityTests
 
         Assert.IsType<SimpleAction>(window.Actions.Single(a => a.Id == "InitSSOAction")).DoExecute();
 
-        var provider = new CustomAuthenticationProvider(app.ServiceProvider.GetRequiredService<UserManager>(), app.ServiceProvider.GetService<IErrorLoggingService>()!, app.ServiceProvider);
-        object? SignIn(string claimedOid)
-        {
-            var previous = Thread.CurrentPrincipal;
-            Thread.CurrentPrincipal = new ClaimsPrincipal(new ClaimsIdentity(new[] { new Claim("oid", claimedOid) }, "AzureAd"));
-            try { return provider.Authenticate(app.CreateObjectSpace<ApplicationUser>()); } finally { Thread.CurrentPrincipal = previous; }
-        }
-        var known = Assert.IsType<UserResult<ApplicationUser>>(SignIn(oid));
-        var unknown = Assert.Throws<UserFriendlyException>(() => SignIn(Guid.NewGuid().ToString()));
+        // The Microsoft sign-in's token: the account's claims in a JWT without signature, as the sign-in stand-in gives it.
+        static AzureADLogonParameters SignedIn(string claimedOid) =>
+            new() { AccessToken = "e30." + Convert.ToBase64String(Encoding.UTF8.GetBytes($"{{\"oid\":\"{claimedOid}\"}}")).TrimEnd('=') + "." };
+        var known = LogOn(SignedIn(oid));
+        var unknown = Assert.Throws<AuthenticationException>(() => LogOn(SignedIn(Guid.NewGuid().ToString())));
 
-        Assert.Equal(employee.Oid, known.User.Oid);
+        Assert.Equal(employee.Oid, known.Security.UserId);
         Assert.Contains("nije povezan s Azure računom", unknown.Message);
         var logins = app.CreateObjectSpace<ApplicationUserLoginInfo>().GetObjects<ApplicationUserLoginInfo>().Where(l => l.User?.Oid == employee.Oid && l.LoginProviderName == "AzureAd");
         Assert.Equal(oid, Assert.Single(logins).ProviderUserKey);

@@ -1,5 +1,8 @@
-// Stand-in for the vendor framework (DevExpress XAF middle-tier security client): logon through the server's HTTP API, then the user read from the database; framework-wide settings the program sets.
+// Stand-in for the vendor framework (DevExpress XAF middle-tier security client): logon through the server's HTTP API (password or Azure AD), then the user read from the database; framework-wide settings the program sets.
+using System.Net;
 using System.Net.Http;
+using System.Net.Http.Headers;
+using System.Text.Json;
 using DevExpress.Data.Filtering;
 using DevExpress.Xpo;
 
@@ -36,6 +39,11 @@ namespace DevExpress.ExpressApp.Security {
     public class AuthenticationStandardLogonParameters {
         public string UserName { get; set; }
         public string Password { get; set; }
+    }
+
+    /// <summary>The Microsoft sign-in's result at logon: the access token the sign-in service issued.</summary>
+    public class AzureADLogonParameters {
+        public string AccessToken { get; set; }
     }
 
     public class AzureADOptions {
@@ -126,6 +134,10 @@ namespace DevExpress.ExpressApp.Security {
                 HttpClient = new HttpClient { BaseAddress = options.BaseAddress };
                 options.Events.OnHttpClientCreated?.Invoke(HttpClient);
             }
+            if (logonParameters is AzureADLogonParameters azure) {
+                LogonWithAzureAD(azure);
+                return;
+            }
             var args = new CustomAuthenticateEventArgs(logonParameters, HttpClient);
             options.Events.OnCustomAuthenticate?.Invoke(application, this, args);
             if (!args.Handled) throw new NotSupportedException("This client logs on only through the program's OnCustomAuthenticate.");
@@ -135,12 +147,33 @@ namespace DevExpress.ExpressApp.Security {
             LoadUser(userName);
         }
 
-        void LoadUser(string userName) {
+        /// <summary>
+        /// The framework's own logon for the Microsoft sign-in (OnCustomAuthenticate is the program's password logon):
+        /// the token goes to the server under the Azure AD scheme name, the server answers with a bearer token for the
+        /// user it matched and then names that user.
+        /// </summary>
+        void LogonWithAzureAD(AzureADLogonParameters parameters) {
+            var logon = new HttpRequestMessage(HttpMethod.Post, "api/Authentication/Authenticate");
+            logon.Headers.Authorization = new AuthenticationHeaderValue(AzureAD.SchemeName, parameters.AccessToken);
+            HttpClient.DefaultRequestHeaders.Authorization = new AuthenticationHeaderValue("bearer", Send(logon));
+            LoadUser(null, Guid.Parse(Send(new HttpRequestMessage(HttpMethod.Get, "api/Authentication/CurrentUser"))));
+        }
+
+        /// <summary>The server's answer (a JSON string); a 401 throws its reason.</summary>
+        string Send(HttpRequestMessage request) {
+            using var response = HttpClient.SendAsync(request).GetAwaiter().GetResult();
+            var text = JsonSerializer.Deserialize<string>(response.Content.ReadAsStringAsync().GetAwaiter().GetResult());
+            if (response.StatusCode == HttpStatusCode.Unauthorized) XafExceptions.Authentication.ThrowAuthenticationFailedFromResponse(text);
+            response.EnsureSuccessStatusCode();
+            return text;
+        }
+
+        void LoadUser(string userName, object key = null) {
             var userType = UserType ?? throw new InvalidOperationException("The application has no user class.");
             userObjectSpace?.Dispose();
             userObjectSpace = application.CreateObjectSpace(userType);
-            var user = userObjectSpace.FindObject(userType, CriteriaOperator.Parse("UserName = ?", userName)) as ISecurityUser
-                ?? throw new AuthenticationException($"The user '{userName}' is not in the database.");
+            var user = (key != null ? userObjectSpace.GetObjectByKey(userType, key) : userObjectSpace.FindObject(userType, CriteriaOperator.Parse("UserName = ?", userName))) as ISecurityUser
+                ?? throw new AuthenticationException($"The user '{userName ?? key}' is not in the database.");
             User = user;
             UserId = userObjectSpace.GetKeyValue(user);
             UserName = user.UserName;

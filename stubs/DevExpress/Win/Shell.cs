@@ -7,15 +7,19 @@ using DevExpress.ExpressApp.SystemModule;
 using DevExpress.ExpressApp.Win.Controls;
 using DevExpress.XtraBars;
 using DevExpress.XtraReports.UI;
+using Microsoft.Identity.Client;
 
 namespace DevExpress.ExpressApp.Win.Shell {
-    /// <summary>User name and password; a refused logon shows the server's reason and the user may try again.</summary>
+    /// <summary>
+    /// User name and password, and the Microsoft sign-in beside them when the Azure AD client and tenant are set; a
+    /// refused logon shows the server's reason and the user may try again.
+    /// </summary>
     public class LogonForm : Form {
         readonly WinApplication application;
         readonly MiddleTierClientSecurity security;
         readonly TextBox userName = new() { Width = 260 };
         readonly TextBox password = new() { Width = 260, UseSystemPasswordChar = true };
-        readonly Label error = new() { ForeColor = Color.DarkRed, AutoSize = false, Width = 360, Height = 40 };
+        readonly Label error = new() { ForeColor = Color.DarkRed, AutoSize = true, MaximumSize = new Size(360, 0), MinimumSize = new Size(360, 40) };
 
         public LogonForm(WinApplication application, MiddleTierClientSecurity security) {
             this.application = application;
@@ -37,24 +41,53 @@ namespace DevExpress.ExpressApp.Win.Shell {
             var buttons = new FlowLayoutPanel { FlowDirection = FlowDirection.RightToLeft, Dock = DockStyle.Bottom, Height = 40, Padding = new Padding(8) };
             var cancel = new Button { Text = "Odustani", DialogResult = DialogResult.Cancel };
             var ok = new Button { Text = "Prijava" };
-            ok.Click += (s, e) => TryLogon();
+            ok.Click += (s, e) => TryLogon(PasswordParameters);
             buttons.Controls.Add(cancel);
             buttons.Controls.Add(ok);
+            if (security.AzureAD is { } azure && !string.IsNullOrWhiteSpace(azure.ClientId) && !string.IsNullOrWhiteSpace(azure.TenantId)) {
+                var microsoft = new Button { Text = "Prijava Microsoft računom", AutoSize = true };
+                microsoft.Click += (s, e) => TryLogon(() => MicrosoftParameters(azure));
+                buttons.Controls.Add(microsoft);
+            }
             Controls.Add(layout);
             Controls.Add(buttons);
             AcceptButton = ok;
             CancelButton = cancel;
+            // A long reason (the Microsoft logon's refusal is in three languages) makes the window taller.
+            error.SizeChanged += (s, e) => ClientSize = new Size(ClientSize.Width, 170 + error.Height);
         }
 
-        void TryLogon() {
+        object PasswordParameters() {
             var parameters = security.CreateLogonParameters();
             if (parameters is AuthenticationStandardLogonParameters standard) {
                 standard.UserName = userName.Text.Trim();
                 standard.Password = password.Text;
             }
-            Cursor = Cursors.WaitCursor;
+            return parameters;
+        }
+
+        /// <summary>The account signed in through the Microsoft sign-in window; null when the user closed it.</summary>
+        object MicrosoftParameters(AzureADOptions azure) {
             try {
-                application.Logon(parameters);
+                var result = PublicClientApplicationBuilder.Create(azure.ClientId)
+                    .WithAuthority(AzureCloudInstance.AzurePublic, azure.TenantId)
+                    .WithDefaultRedirectUri()
+                    .Build()
+                    .AcquireTokenInteractive(azure.Scopes ?? [])
+                    .WithPrompt(Prompt.SelectAccount)
+                    .WithParentActivityOrWindow(Handle)
+                    .ExecuteAsync().GetAwaiter().GetResult();
+                return new AzureADLogonParameters { AccessToken = result.AccessToken };
+            } catch (MsalClientException e) when (e.ErrorCode == "authentication_canceled") {
+                return null;
+            }
+        }
+
+        void TryLogon(Func<object> parameters) {
+            try {
+                if (parameters() is not { } logonParameters) return;
+                Cursor = Cursors.WaitCursor;
+                application.Logon(logonParameters);
                 DialogResult = DialogResult.OK;
             } catch (Exception e) {
                 error.Text = WinApplication.MessageOf(e);
