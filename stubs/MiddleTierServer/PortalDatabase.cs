@@ -1,8 +1,11 @@
-// Stands in for the portal's middle-tier server (not in the repository): the server's application over the portal's database, its update and the password check.
+// Stands in for the portal's middle-tier server (not in the repository): the server's application over the portal's database, its update, the password check and the Microsoft logon.
+using System.ComponentModel.Design;
 using System.Data.Common;
+using System.Security.Claims;
 using cydevex.Module;
 using cydevex.Module.BusinessObjects;
 using cydevex.Module.Code.Helpers;
+using cydevex.Module.Services;
 using DevExpress.ExpressApp;
 using DevExpress.ExpressApp.Security;
 using DevExpress.ExpressApp.Updating;
@@ -15,9 +18,12 @@ namespace MiddleTierServer;
 internal sealed class PortalDatabase
 {
     private const string WrongCredentials = "Korisničko ime ili lozinka nisu ispravni.";
+    private const string InvalidAzureToken = "Azure AD token nije valjan.";
 
     private readonly XafApplication application;
     private readonly UserManager userManager = new(() => null);
+    private readonly IErrorLoggingService errorLoggingService = new ErrorLoggingService();
+    private readonly ServiceContainer services = new();
 
     public PortalDatabase(string connectionString)
     {
@@ -27,21 +33,32 @@ internal sealed class PortalDatabase
         application.AddModule(new cydevexModule());
         application.ObjectSpaceProviders.Add(new XPObjectSpaceProvider(XpoDefault.GetDataLayer(connectionString, AutoCreateOption.DatabaseAndSchema)));
         application.Setup();
+        services.AddService(typeof(IObjectSpaceProvider), application.ObjectSpaceProvider);
     }
 
     public string Name { get; }
 
     /// <summary>
-    /// Creates the database's schema or brings it up to date and runs the modules' updaters: the
-    /// module's own (roles, default role, column widening) and the update scripts.
+    /// Creates the database's schema or brings it up to date, runs the start-up key migration (values still in the
+    /// previous format are re-encrypted with the current key), then the modules' updaters: the module's own (roles,
+    /// default role, column widening) and the update scripts. The migration comes before the updaters because they
+    /// read the settings, which a value in the previous format makes unreadable; when the migration leaves such values
+    /// (legacy settings missing or wrong), the updaters wait for a start after it and false is returned.
     /// </summary>
-    public void Update()
+    public bool Update()
     {
-        DatabaseUpdater.UpdateDatabase(application);
-        // Then the start-up key migration: values still in the previous format are re-encrypted with the current key.
-        IDataLayer layer = ((XPObjectSpaceProvider)application.ObjectSpaceProvider).DataLayer;
+        var provider = (XPObjectSpaceProvider)application.ObjectSpaceProvider;
+        provider.UpdateSchema();
+        IDataLayer layer = provider.DataLayer;
         var outcome = EncryptionKeyMigration.RunAutomatic(layer.Connection, EncryptionKeyMigration.FindEncryptedColumns(layer.Dictionary), Console.WriteLine);
         Console.WriteLine($"Encryption key migration: {outcome}");
+        if (outcome is EncryptionKeyMigration.AutomaticOutcome.SkippedLegacyKeyMissing or EncryptionKeyMigration.AutomaticOutcome.SkippedFailures)
+        {
+            return false;
+        }
+
+        DatabaseUpdater.UpdateDatabase(application);
+        return true;
     }
 
     /// <summary>
@@ -52,9 +69,34 @@ internal sealed class PortalDatabase
     {
         using IObjectSpace space = application.CreateObjectSpace(typeof(ApplicationUser));
         ApplicationUser user = string.IsNullOrEmpty(userName) ? null : userManager.FindUserByName<ApplicationUser>(space, userName);
-        if (user == null || !user.ComparePassword(password ?? ""))
+        return Accept(user != null && user.ComparePassword(password ?? "") ? user : null, WrongCredentials, out reason);
+    }
+
+    /// <summary>
+    /// The Microsoft logon: the module's CustomAuthenticationProvider finds the user linked to the Azure account of
+    /// the principal (its object id). The user's id when that user is active; else null and the reason (the
+    /// provider's message for an account linked to no user).
+    /// </summary>
+    public Guid? AuthenticateAzureAD(ClaimsPrincipal principal, out string reason)
+    {
+        using IObjectSpace space = application.CreateObjectSpace(typeof(ApplicationUser));
+        var provider = new CustomAuthenticationProvider(new UserManager(() => principal), errorLoggingService, services);
+        try
         {
-            reason = WrongCredentials;
+            return Accept((provider.Authenticate(space) as UserResult<ApplicationUser>)?.User, InvalidAzureToken, out reason);
+        }
+        catch (UserFriendlyException ex)
+        {
+            reason = ex.Message;
+            return null;
+        }
+    }
+
+    private static Guid? Accept(ApplicationUser user, string refusal, out string reason)
+    {
+        if (user == null)
+        {
+            reason = refusal;
             return null;
         }
 
