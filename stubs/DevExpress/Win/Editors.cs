@@ -356,7 +356,7 @@ namespace DevExpress.ExpressApp.Win.Editors {
         public ListPropertyEditor(IMemberInfo member) : base(member) { }
         DataGridView Grid => (DataGridView)Control;
 
-        /// <summary>Set by the shell: the parts of an aggregated collection are edited inside their owner (New from the grid's menu, a double-click opens a row), in a popup over the owner's object space; another association's objects are linked and unlinked (the grid's menu).</summary>
+        /// <summary>Set by the shell: the parts of an aggregated collection are edited inside their owner (New from the grid's menu, a double-click opens a row), in a popup over the owner's object space; another association's objects are linked and unlinked (the grid's menu) and a double-click opens one in its own window.</summary>
         public WinApplication Application { get; set; }
 
         protected override Control CreateControlCore() {
@@ -374,6 +374,7 @@ namespace DevExpress.ExpressApp.Win.Editors {
                 grid.ContextMenuStrip.Items.Add("Unlink", null, (s, e) => Change(list => {
                     foreach (var o in grid.SelectedRows.Cast<DataGridViewRow>().Select(r => r.Tag).ToList()) list.Remove(o);
                 }));
+                grid.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) Open(grid.Rows[e.RowIndex].Tag); };
             }
             return grid;
         }
@@ -384,6 +385,12 @@ namespace DevExpress.ExpressApp.Win.Editors {
             Application.ShowViewStrategy.ShowViewInPopupWindow(list, () => Change(items => {
                 foreach (var o in list.SelectedObjects.Cast<object>().Where(o => !items.Contains(o)).ToList()) items.Add(o);
             }));
+        }
+
+        /// <summary>A linked object opens in a window of its own, over an object space of its own.</summary>
+        void Open(object linked) {
+            var space = Application.CreateObjectSpace(MemberInfo.ListElementType);
+            Application.ShowViewStrategy.ShowView(new ShowViewParameters { CreatedView = Application.CreateDetailView(space, space.GetObject(linked)) }, null);
         }
 
         void Change(Action<IList> change) {
