@@ -123,6 +123,7 @@ Public Class FormsTests
         Dim v = Roda("formatos")
         Assert.Equal("Qtde_totovosTextBox", v("saiu"))
         Assert.Equal("2026-12-15 00:00:00|" & Date.Today.ToString("yyyy-MM-dd") & " 07:30:00|nulo|nulo|nulo|4|Casal calmo", v("gravado"))
+        Assert.Equal("2026-12-16 00:00:00", v("segundo"))
         Assert.Equal("07:30", v("Gala_hora1MaskedTextBox"))
         Assert.Equal("850,00", v("Adquirido_valorTextBox"))
         Assert.Equal("R$ 150,00", v("ValortotalTextBox"))

@@ -85,6 +85,16 @@ Public Module Formularios
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Types into a box key by key, through the box's own handling of each typed character.</summary>
+    Private Sub Tecla(ByVal form As Form, ByVal nome As String, ByVal teclas As String)
+        Dim alvo As Control = Caixa(form, nome)
+        form.ActiveControl = alvo
+        For Each tecla As Char In teclas
+            GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(alvo, {Message.Create(alvo.Handle, &H102, New IntPtr(AscW(tecla)), IntPtr.Zero)})
+        Next
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>Types a row into a grid: each cell is edited in turn, as with Tab between them.</summary>
     Private Sub DigitaLinha(ByVal grade As DataGridView, ByVal linha As Integer, ByVal ParamArray textos() As String)
         grade.Focus()
@@ -296,15 +306,24 @@ Public Module Formularios
         Digita(form, "N_registroTextBox", "1")
         Digita(form, "Rep_anilha_paiComboBox", "AB123")
         Digita(form, "Rep_anilha_maeComboBox", "CD456")
-        Digita(form, "Gala_data1MaskedTextBox", "15/12/2026")
+        Tecla(form, "Gala_data1MaskedTextBox", "15122026")
         Digita(form, "Gala_hora1MaskedTextBox", "07:30")
         Digita(form, "Gala_data2MaskedTextBox", "")
         Digita(form, "Qtde_totovosTextBox", "4")
         Console.WriteLine("saiu=" & form.ActiveControl.Name)
         Digita(form, "ObsTextBox", "Casal calmo")
         Clica(form, "ReproducaoBindingNavigatorSaveItem")
+        ' The next record's date, typed after the save in the box typed before it.
+        Clica(form, "BindingNavigatorAddNewItem")
+        Digita(form, "N_registroTextBox", "2")
+        Digita(form, "Rep_anilha_paiComboBox", "AB123")
+        Digita(form, "Rep_anilha_maeComboBox", "CD456")
+        Tecla(form, "Gala_data1MaskedTextBox", "16122026")
+        Digita(form, "ObsTextBox", "")
+        Clica(form, "ReproducaoBindingNavigatorSaveItem")
         Fecha(form)
-        Console.WriteLine("gravado=" & CStr(Relatorios.Sql("SELECT gala_data1 || '|' || gala_hora1 || '|' || ifnull(gala_data2, 'nulo') || '|' || ifnull(gala_hora2, 'nulo') || '|' || ifnull(data_sep_pais, 'nulo') || '|' || qtde_totovos || '|' || obs FROM reproducao")))
+        Console.WriteLine("gravado=" & CStr(Relatorios.Sql("SELECT gala_data1 || '|' || gala_hora1 || '|' || ifnull(gala_data2, 'nulo') || '|' || ifnull(gala_hora2, 'nulo') || '|' || ifnull(data_sep_pais, 'nulo') || '|' || qtde_totovos || '|' || obs FROM reproducao WHERE n_registro = 1")))
+        Console.WriteLine("segundo=" & CStr(Relatorios.Sql("SELECT ifnull(gala_data1, 'nulo') FROM reproducao WHERE n_registro = 2")))
         Relatorios.Sql("UPDATE reproducao SET gala_hora1 = '2020-01-05 07:30:00'")
         For Each releitura As String() In {New String() {"ReToolStripMenuItem", "reproducao", "Gala_hora1MaskedTextBox", "ReproducaoBindingNavigatorSaveItem"},
                                            New String() {"PássarosToolStripMenuItem", "passaros", "Adquirido_valorTextBox", "PlantelBindingNavigatorSaveItem"},

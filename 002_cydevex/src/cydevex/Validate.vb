@@ -28,10 +28,13 @@ Friend Module NewRecord
     ' "  :") is NULL instead of a date that does not parse and holds the focus. And DataBindings.Clear
     ' leaves the binding at work: it still wrote the box into the record and refused its blank text, so
     ' Save's own unlinking of blank boxes stopped its Me.Validate() there. Bindings added later (the forms
-    ' rebind their date boxes) are covered too.
+    ' rebind their date boxes) are covered too. A mask box keeps its caret where the typing ended when
+    ' the next record blanks it, and entering it again leaves it there: a date typed after a save went
+    ' past the mask's end and was lost. As on Windows, entering the box selects its text.
     Friend Sub FixBoundBoxes(ByVal parent As Control)
         For Each child As Control In parent.Controls
             If TypeOf child Is ComboBox AndAlso child.DataBindings.Count > 0 Then AddHandler child.TextChanged, AddressOf BlankComboText
+            If TypeOf child Is MaskedTextBox Then AddHandler child.Enter, AddressOf SelectMask
             For Each b As Binding In child.DataBindings
                 FixBinding(b)
             Next
@@ -73,6 +76,10 @@ Friend Module NewRecord
         ElseIf (e.DesiredType Is GetType(Decimal) OrElse e.DesiredType.IsPrimitive) AndAlso Decimal.TryParse(text, Globalization.NumberStyles.Any, b.FormatInfo, number) Then
             e.Value = Convert.ChangeType(number, e.DesiredType)
         End If
+    End Sub
+
+    Private Sub SelectMask(ByVal sender As Object, ByVal e As EventArgs)
+        CType(sender, MaskedTextBox).SelectAll()
     End Sub
 
     Private Sub BlankComboText(ByVal sender As Object, ByVal e As EventArgs)

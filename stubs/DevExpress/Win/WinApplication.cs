@@ -91,21 +91,31 @@ namespace DevExpress.ExpressApp.Win {
         /// <summary>Closes the splash screen the application shows while it starts (this shell shows none: the program shows its own).</summary>
         public void StopSplash() { }
 
-        /// <summary>Writes the error to the trace log and the program's loggers (its ILoggerProvider services) and shows its message.</summary>
+        /// <summary>
+        /// Writes the error to the trace log and the program's loggers (its ILoggerProvider services) and shows its message;
+        /// a message meant for the user (a UserFriendlyException, a validation failure) is only shown.
+        /// </summary>
         public void HandleException(Exception e) {
             Tracing.Tracer.LogText(e.ToString());
-            foreach (var provider in ServiceProvider?.GetServices<ILoggerProvider>() ?? [])
-                provider.CreateLogger(GetType().FullName).LogError(e, MessageOf(e));
+            if (CauseOf(e) is not (UserFriendlyException or global::DevExpress.Persistent.Validation.ValidationException))
+                foreach (var provider in ServiceProvider?.GetServices<ILoggerProvider>() ?? [])
+                    provider.CreateLogger(GetType().FullName).LogError(e, MessageOf(e));
             MessageBox.Show(MessageOf(e), Title, MessageBoxButtons.OK, MessageBoxIcon.Error);
         }
 
         /// <summary>The message for the user: the innermost error of wrappers (reflection, tasks), joined with its causes.</summary>
         public static string MessageOf(Exception e) {
-            while (e is TargetInvocationException or AggregateException && e.InnerException != null) e = e.InnerException;
+            e = CauseOf(e);
             var text = e.Message;
             for (var inner = e.InnerException; inner != null && e is not UserFriendlyException; inner = inner.InnerException)
                 if (!text.Contains(inner.Message)) text += Environment.NewLine + inner.Message;
             return text;
+        }
+
+        /// <summary>The innermost error of wrappers (reflection, tasks).</summary>
+        static Exception CauseOf(Exception e) {
+            while (e is TargetInvocationException or AggregateException && e.InnerException != null) e = e.InnerException;
+            return e;
         }
 
         public override DetailView CreateDetailView(IObjectSpace objectSpace, string detailViewId, bool isRoot, object obj) {
