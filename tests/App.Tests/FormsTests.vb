@@ -1,6 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-
 ''' <summary>
 ''' The record forms, their checks, the Menu's alerts and totals, and Sobre: each scenario of Formularios
 ''' runs the program's own forms in a fresh folder with a fresh registry, as ProgramaTests does.
@@ -10,29 +7,7 @@ Public Class FormsTests
     Private Mensagens As New List(Of String)
 
     Private Function Roda(ByVal cenario As String) As Dictionary(Of String, String)
-        Dim pasta As String = Path.Combine(Path.GetTempPath(), "cydevex-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(pasta, "home"))
-        For Each arquivo As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
-            File.Copy(arquivo, Path.Combine(pasta, Path.GetFileName(arquivo)))
-        Next
-        Dim inicio As New ProcessStartInfo("mono", """" & Path.Combine(pasta, "App.Tests.exe") & """ " & cenario)
-        inicio.WorkingDirectory = pasta
-        inicio.UseShellExecute = False
-        inicio.RedirectStandardOutput = True
-        inicio.EnvironmentVariables("HOME") = Path.Combine(pasta, "home")
-        inicio.EnvironmentVariables("MONO_IOMAP") = "all"
-        Dim saida As String
-        Using processo As Process = Process.Start(inicio)
-            saida = processo.StandardOutput.ReadToEnd()
-            processo.WaitForExit()
-        End Using
-        Directory.Delete(pasta, True)
-        Dim valores As New Dictionary(Of String, String)
-        For Each linha As String In saida.Split(ControlChars.Lf)
-            Dim i As Integer = linha.IndexOf("="c)
-            If i > 0 Then valores(linha.Substring(0, i)) = linha.Substring(i + 1).TrimEnd(ControlChars.Cr)
-        Next
-        Assert.False(valores.ContainsKey("erro"), saida)
+        Dim valores = ProgramaTests.Roda(cenario)
         Mensagens = valores.Where(Function(v) v.Key.StartsWith("mensagem.")).Select(Function(v) v.Value).ToList
         Return valores
     End Function
