@@ -24,23 +24,14 @@ public class AbsenceTests
     const string Manager = "ime05.prezime05@firma.example";
     const string SeedPassword = "DEFAULT_PASSWORD_PLACEHOLDER";
 
-    sealed class Messages : ShowViewStrategyBase
-    {
-        public Messages(XafApplication application) : base(application) { }
-        public List<MessageOptions> Shown { get; } = new();
-        public override void ShowMessage(MessageOptions options) => Shown.Add(options);
-        public override void ShowView(ShowViewParameters parameters, Frame sourceFrame) { }
-        public override void ShowViewInPopupWindow(View view, Action? okDelegate = null, Action? cancelDelegate = null) { }
-    }
-
     readonly WinApplication application;
-    readonly Messages messages;
+    readonly RecordingShell shell;
     static readonly int NextYear = DateTime.Today.Year + 1;
 
     public AbsenceTests(ServerFixture server)
     {
         application = LogOn(Admin);
-        messages = (Messages)application.ShowViewStrategy;
+        shell = (RecordingShell)application.ShowViewStrategy;
     }
 
     static WinApplication LogOn(string userName)
@@ -48,7 +39,7 @@ public class AbsenceTests
         var app = ApplicationBuilder.BuildApplication();
         app.Setup();
         app.Logon(new AuthenticationStandardLogonParameters { UserName = userName, Password = SeedPassword });
-        app.ShowViewStrategy = new Messages(app);
+        app.ShowViewStrategy = new RecordingShell(app);
         return app;
     }
 
@@ -323,7 +314,7 @@ public class AbsenceTests
         var request = Assert.Single(made);
         Assert.Equal((enough, AbsenceStatus.Approved), (request.Employee.Oid, request.Status));
         Assert.Equal(2, Balance(enough, NextYear).UsedDays);
-        Assert.Contains("nedostaje dana: 1", messages.Shown.Last().Message);
+        Assert.Contains("nedostaje dana: 1", shell.Messages.Last().Message);
     }
 
     [Fact]

@@ -28,25 +28,14 @@ public class EmployeeTests
     const string Admin = "ime15.prezime15@firma.example";
     const string SeedPassword = "DEFAULT_PASSWORD_PLACEHOLDER";
 
-    /// <summary>Keeps the messages the controllers show.</summary>
-    sealed class Messages : ShowViewStrategyBase
-    {
-        public Messages(XafApplication application) : base(application) { }
-        public List<MessageOptions> Shown { get; } = new();
-        public override void ShowMessage(MessageOptions options) => Shown.Add(options);
-        public override void ShowView(ShowViewParameters parameters, Frame sourceFrame) { }
-        public override void ShowViewInPopupWindow(View view, Action? okDelegate = null, Action? cancelDelegate = null) { }
-    }
-
     readonly ServerFixture server;
     readonly WinApplication application;
-    readonly Messages messages;
 
     public EmployeeTests(ServerFixture server)
     {
         this.server = server;
         application = LogOn(Admin, SeedPassword);
-        application.ShowViewStrategy = messages = new Messages(application);
+        application.ShowViewStrategy = new RecordingShell(application);
     }
 
     static WinApplication LogOn(string userName, string password)

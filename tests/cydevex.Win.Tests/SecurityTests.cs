@@ -23,14 +23,6 @@ public class SecurityTests
     const string Admin = "ime15.prezime15@firma.example";
     const string SeedPassword = "DEFAULT_PASSWORD_PLACEHOLDER";
 
-    sealed class Messages : ShowViewStrategyBase
-    {
-        public Messages(XafApplication application) : base(application) { }
-        public override void ShowMessage(MessageOptions options) { }
-        public override void ShowView(ShowViewParameters parameters, Frame sourceFrame) { }
-        public override void ShowViewInPopupWindow(View view, Action? okDelegate = null, Action? cancelDelegate = null) { }
-    }
-
     /// <summary>SSO init as the Windows controller does it, with the account a sign-in gave.</summary>
     sealed class SignedInSso : EmployeeSSOInitControllerBase
     {
@@ -57,7 +49,7 @@ public class SecurityTests
         var app = ApplicationBuilder.BuildApplication();
         app.Setup();
         app.Logon(logonParameters);
-        app.ShowViewStrategy = new Messages(app);
+        app.ShowViewStrategy = new RecordingShell(app);
         return app;
     }
 
