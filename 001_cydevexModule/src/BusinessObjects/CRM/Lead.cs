@@ -576,7 +576,7 @@ public class Lead : cydevexBaseObject
     public XPCollection<LeadContact> Contacts => GetCollection<LeadContact>();
 
     [XafDisplayName("Razlog gubitka prilike"), RuleRequiredField("Lead_LostReasonObj_Required", DefaultContexts.Save, TargetCriteria = "Status = 'Lost'", CustomMessageTemplate = "Obavezno unesite razlog gubitka prodajne prilike!"), Appearance("HideLostReasonObj", Criteria = "Status != 'Lost'", Visibility = DevExpress.ExpressApp.Editors.ViewItemVisibility.Hide, Context = "DetailView")]
-    [Appearance("HideLostReasonObj", Criteria = "Status != 'Lost'", Visibility = DevExpress.ExpressApp.Editors.ViewItemVisibility.Hide, Context = "DetailView")]
+    [Appearance("HideLostReasonObj_DetailView", Criteria = "Status != 'Lost'", Visibility = DevExpress.ExpressApp.Editors.ViewItemVisibility.Hide, Context = "DetailView")]
     public LostReason? LostReasonObj
     {
         get => _lostReasonObj;
