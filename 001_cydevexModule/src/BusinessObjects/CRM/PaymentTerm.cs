@@ -94,10 +94,10 @@ namespace cydevex.Module.BusinessObjects.CRM
         {
             get 
             { 
-                // This is a lifted comparison on DateTime?, so a null ValidUntil compares as
-                // false. A term with no end date therefore reports IsActive as false. Both bounds
+                // A null ValidUntil is treated as open-ended, so a term with no end date stays
+                // active once ValidFrom is reached. Both bounds
                 // are inclusive, compared to today's date.
-                return this.ValidFrom <= DateTime.Today && this.ValidUntil >= DateTime.Today; 
+                return this.ValidFrom <= DateTime.Today && (!this.ValidUntil.HasValue || this.ValidUntil >= DateTime.Today); 
             }
         }
     }
