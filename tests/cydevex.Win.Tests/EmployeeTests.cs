@@ -143,7 +143,7 @@ public class EmployeeTests
     }
 
     [Fact]
-    public void Moving_the_employment_start_of_a_saved_employee_recalculates_this_years_balance()
+    public void Moving_the_employment_start_of_a_new_or_a_saved_employee_recalculates_this_years_balance()
     {
         var space = application.CreateObjectSpace<Employee>();
         var employee = NewEmployee(space, "Marko" + Unique(), "Pomak");
@@ -159,6 +159,11 @@ public class EmployeeTests
         int expected = (int)Math.Round(annual / 12.0 * (12 - month + 1));
         Assert.Equal(expected, balance.TotalEntitlement);
         Assert.Equal(expected + balance.CarriedOver, balance.TotalInYear);
+
+        var hired = NewEmployee(space, "Ana" + Unique(), "Nova");
+        hired.EmploymentStart = new DateTime(year, month, 1);
+        space.CommitChanges();
+        Assert.Equal(expected, application.CreateObjectSpace<AbsenceBalance>().FirstOrDefault<AbsenceBalance>(b => b.Employee.Oid == hired.Oid && b.Year == year).TotalEntitlement);
     }
 
     [Fact]
@@ -359,6 +364,7 @@ public class EmployeeTests
         Assert.Equal(b.Oid, Assert.Single(root.Children).Oid);
         Assert.Equal(c.Oid, Assert.Single(root.Children[0].Children).Oid);
         Assert.Equal(3, chart.NodeBounds.Count);
+
     }
 
     [Fact]

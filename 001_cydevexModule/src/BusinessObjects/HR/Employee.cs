@@ -274,9 +274,10 @@ public class Employee : ApplicationUser
         UpdateNextYearBalance(currentYear + 1, startDate);
 
 
-        // Unlike the next-year lookup, this one uses the default evaluation behavior. A balance
-        // created in this session but not yet saved may not be found by it.
+        // Like the next-year lookup, this one includes objects created in this session but not
+        // yet saved.
         AbsenceBalance? currentBalance = Session.FindObject<AbsenceBalance>(
+            PersistentCriteriaEvaluationBehavior.InTransaction,
             CriteriaOperator.Parse("Employee = ? AND Year = ?", this, currentYear));
 
         if (currentBalance == null)
