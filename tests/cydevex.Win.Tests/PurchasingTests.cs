@@ -83,6 +83,9 @@ public class PurchasingTests
         evaluation.Supplier = supplier;
         evaluation.PaymentTermsScore = evaluation.PriceScore = evaluation.DeliveryReliabilityScore = evaluation.DeliveryQualityScore = 4;
         evaluation.CommunicationAndFlexibilityScore = 4;
+        evaluation.PriceWeight = 0.30m;
+        evaluation.CommunicationAndFlexibilityWeight = 0.05m;
+        Assert.Equal((1.20m, 0.20m), (evaluation.PriceWeightedScore, evaluation.CommunicationAndFlexibilityWeightedScore));
         space.CommitChanges();
         Assert.Equal((4.00m, SupplierRatingScale.Excellent, ApprovedSupplierType.GPA, ApprovedSupplierType.New),
             (evaluation.TotalScore, evaluation.Rating, evaluation.RecommendedSupplierStatus, evaluation.CurrentSupplierStatus));

@@ -194,7 +194,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
             }
 
             // Uvijeti plaćanja
-            if (propertyName == nameof(PaymentTermsScore))
+            if (propertyName == nameof(PaymentTermsScore) || propertyName == nameof(PaymentTermsWeight))
             {
                 // A weighted score is the score times the criterion weight, for example 4 × 0.25 =
                 // 1.00. A score of zero or less gives 0 instead of a negative contribution.
@@ -213,7 +213,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
 
             // Same rule as payment terms, using the price weight and minimum. With the default
             // 0.20 weight, a score of 5 gives 1.00.
-            if (propertyName == nameof(PriceScore))
+            if (propertyName == nameof(PriceScore) || propertyName == nameof(PriceWeight))
             {
                 if (PriceScore > 0)
                     PriceWeightedScore = PriceScore * PriceWeight;
@@ -227,7 +227,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
             }
 
             // Same rule, using the delivery reliability weight and minimum.
-            if (propertyName == nameof(DeliveryReliabilityScore))
+            if (propertyName == nameof(DeliveryReliabilityScore) || propertyName == nameof(DeliveryReliabilityWeight))
             {
                 if (DeliveryReliabilityScore > 0)
                     DeliveryReliabilityWeightedScore = DeliveryReliabilityScore * DeliveryReliabilityWeight;
@@ -241,7 +241,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
             }
 
             // Same rule, using the delivery quality weight and minimum.
-            if (propertyName == nameof(DeliveryQualityScore))
+            if (propertyName == nameof(DeliveryQualityScore) || propertyName == nameof(DeliveryQualityWeight))
             {
                 if (DeliveryQualityScore > 0)
                     DeliveryQualityWeightedScore = DeliveryQualityScore * DeliveryQualityWeight;
@@ -256,7 +256,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
 
             // Same rule, using the communication weight and minimum. The default minimum here is
             // 2, so a score of 2 already passes.
-            if (propertyName == nameof(CommunicationAndFlexibilityScore))
+            if (propertyName == nameof(CommunicationAndFlexibilityScore) || propertyName == nameof(CommunicationAndFlexibilityWeight))
             {
                 if (CommunicationAndFlexibilityScore > 0)
                     CommunicationAndFlexibilityWeightedScore = CommunicationAndFlexibilityScore * CommunicationAndFlexibilityWeight;
@@ -492,7 +492,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
         }
         /// <summary>
         /// Weights are fractions shown as percentages, so 0.25 appears as 25%. Changing a weight
-        /// alone does not recalculate the weighted score, because OnChanged reacts only to score
+        /// recalculates the weighted score, because OnChanged reacts to score and weight
         /// changes.
         /// </summary>
         [XafDisplayName("Uvijeti plaćanja težina")]
@@ -520,7 +520,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
             set { SetPropertyValue(nameof(PaymentTermsScore), ref _PaymentTermsScore, value); }
         }
         /// <summary>
-        /// This is derived from the score and the weight whenever the score changes.
+        /// This is derived from the score and the weight whenever the score or the weight changes.
         /// </summary>
         [XafDisplayName("Uvijeti plaćanja ponder. ocjena")]
         [ModelDefault("DisplayFormat", "{0:N2}")]
