@@ -101,8 +101,8 @@ namespace cydevex.Module.Code.Common
                     canvas.Scale(1, -1, width / 2f, height / 2f);
                     break;
                 case SKEncodedOrigin.LeftTop:
-                    canvas.RotateDegrees(90, width / 2f, height / 2f);
-                    canvas.Scale(1, -1, width / 2f, height / 2f);
+                    canvas.RotateDegrees(90);
+                    canvas.Scale(1, -1);
                     break;
                 case SKEncodedOrigin.RightTop:
                     // Rotating about the origin moves the image to negative x, and the translate
@@ -112,8 +112,9 @@ namespace cydevex.Module.Code.Common
                     canvas.RotateDegrees(90);
                     break;
                 case SKEncodedOrigin.RightBottom:
-                    canvas.RotateDegrees(270, width / 2f, height / 2f);
-                    canvas.Scale(1, -1, width / 2f, height / 2f);
+                    canvas.Translate(width, height);
+                    canvas.RotateDegrees(270);
+                    canvas.Scale(1, -1);
                     break;
                 case SKEncodedOrigin.LeftBottom:
                     // The same correction as above for 270 degrees, shifting down by the output
