@@ -154,6 +154,21 @@ public class AbsenceTests
         var back = Balance(employee, NextYear);
         Assert.Equal((0, 0, 20), (back.RequestedDays, back.UsedDays, back.Remaining));
         Assert.Equal(AbsenceStatus.Cancelled, Reload(request).Status);
+
+        // Paid leave submitted while its year has no balance yet is counted once, as used, when approved.
+        var paid = Draft(employee, Monday(NextYear + 1, 3), Monday(NextYear + 1, 3));
+        paid.AbsenceType = spaces[paid].FirstOrDefault<AbsenceType>(t => t.Category == AbsenceCategory.PaidLeave);
+        paid.Status = AbsenceStatus.Submitted;
+        spaces[paid].CommitChanges();
+        var later = application.CreateObjectSpace<AbsenceBalance>();
+        var row = later.CreateObject<AbsenceBalance>();
+        row.Employee = later.GetObjectByKey<Employee>(employee);
+        row.Year = NextYear + 1;
+        later.CommitChanges();
+        paid.Status = AbsenceStatus.Approved;
+        spaces[paid].CommitChanges();
+        var counted = Balance(employee, NextYear + 1);
+        Assert.Equal((0, 1), (counted.PaidVacationDaysRequested, counted.PaidVacationDaysUsed));
     }
 
     [Fact]

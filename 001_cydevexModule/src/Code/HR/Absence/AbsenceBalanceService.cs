@@ -450,16 +450,16 @@ public static class AbsenceBalanceService
         var isSickLeave  = r.AbsenceType.Category == AbsenceCategory.SickLeave;
         var isOtherCategory = r.AbsenceType.Category == AbsenceCategory.Other;
 
-        // The old status's amount is taken off before the new one is added, so moving from
+        // The last synced status's amount is taken off before the new one is added, so moving from
         // Submitted to Approved shifts TotalDays from requested to used. Sick leave has no
         // requested counter.
-        if (oldStatus == AbsenceStatus.Submitted)
+        if (r.LastSyncedStatus == AbsenceStatus.Submitted)
         {
             if (isVacation)   row.RequestedDays -= r.TotalDays;
             if (isPaidLeave)  row.PaidVacationDaysRequested -= r.TotalDays;
             if (isOtherCategory) row.OtherDaysRequested -= r.TotalDays;
         }
-        else if (oldStatus == AbsenceStatus.Approved)
+        else if (r.LastSyncedStatus == AbsenceStatus.Approved)
         {
             if (isVacation)   row.UsedDays -= r.TotalDays;
             if (isPaidLeave)  row.PaidVacationDaysUsed -= r.TotalDays;
