@@ -49,6 +49,18 @@ namespace cydevex.Module.Code.Helpers {
                 return Enum.Parse(targetType, clearText);
             }
 
+            if (targetType == typeof(DateTimeOffset)) {
+                return DateTimeOffset.Parse(clearText, CultureInfo.InvariantCulture);
+            }
+
+            if (targetType == typeof(TimeSpan)) {
+                return TimeSpan.Parse(clearText, CultureInfo.InvariantCulture);
+            }
+
+            if (targetType == typeof(Guid)) {
+                return Guid.Parse(clearText);
+            }
+
             return Convert.ChangeType(clearText, targetType, CultureInfo.InvariantCulture);
         }
     }
