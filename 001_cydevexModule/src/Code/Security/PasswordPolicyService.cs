@@ -182,7 +182,7 @@ namespace cydevex.Module.Code.Security
                         // Shuffles by random keys so each call may pick a different unused word of
                         // that length.
                         var match = words
-                            .OrderBy(_ => RandomNumberGenerator.GetInt32(100))
+                            .OrderBy(_ => RandomNumberGenerator.GetInt32(int.MaxValue))
                             .FirstOrDefault(w => !exclude.Contains(w));
                         if (match != null) return match;
                     }
