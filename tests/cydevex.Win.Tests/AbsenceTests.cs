@@ -275,6 +275,24 @@ public class AbsenceTests
         var meOwn = application.CreateObjectSpace<Employee>();
         meOwn.GetObjectByKey<Employee>(mine).Manager = meOwn.GetObjectByKey<Employee>(me.Oid);
         meOwn.CommitChanges();
+
+        // Standing in for a manager who is away today, he also sees the requests that manager decides.
+        var away = NewEmployee(application, null);
+        var holidays = space.GetObjects<Holidays>().Select(h => h.Date.Date).ToList();
+        DateTime from = DateTime.Today, to = DateTime.Today;
+        while (from.DayOfWeek is DayOfWeek.Saturday or DayOfWeek.Sunday || holidays.Contains(from)) from = from.AddDays(-1);
+        while (to.DayOfWeek is DayOfWeek.Saturday or DayOfWeek.Sunday || holidays.Contains(to)) to = to.AddDays(1);
+        var absence = NewRequest(space, away, from, to);
+        absence.AbsenceType = space.FirstOrDefault<AbsenceType>(t => t.Category == AbsenceCategory.SickLeave);
+        absence.Substitute = me;
+        absence.Status = AbsenceStatus.Approved;
+        var staff = NewEmployee(application, null, (NextYear, 20, 0));
+        meOwn.GetObjectByKey<Employee>(staff).Manager = meOwn.GetObjectByKey<Employee>(away);
+        meOwn.CommitChanges();
+        var covered = NewRequest(space, staff, Monday(NextYear, 7), Monday(NextYear, 7));
+        covered.Substitute = me;
+        covered.Status = AbsenceStatus.Submitted;
+
         var requests = new[] { mine, other, me.Oid }.Select(e => {
             var r = NewRequest(space, e, Monday(NextYear, 6), Monday(NextYear, 6));
             // The seeded manager's own manager varies with the seed.
@@ -292,6 +310,7 @@ public class AbsenceTests
         Assert.Contains(requests[0].Oid, shown);
         Assert.DoesNotContain(requests[1].Oid, shown);
         Assert.DoesNotContain(requests[2].Oid, shown);
+        Assert.Contains(covered.Oid, shown);
 
         var all = manager.CreateListView("AbsenceRequestAll_ListView", manager.CreateCollectionSource(listSpace, typeof(AbsenceRequest), "AbsenceRequestAll_ListView"), true);
         window.SetView(all);

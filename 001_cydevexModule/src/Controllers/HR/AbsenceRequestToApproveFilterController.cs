@@ -70,8 +70,8 @@ public class AbsenceRequestToApproveFilterController : ObjectViewController<List
         {
             // Requests where this user is the substitute and whose manager is one of the absent
             // employees, so the substitute approves on their behalf.
-            var substituteFilter = CriteriaOperator.Parse("[Substitute.Oid] = ? AND ([Manager.Oid] IN (?) OR [Employee.Manager.Oid] IN (?))",
-                currentUser.Oid, employeesCurrentlyOutOfOffice, employeesCurrentlyOutOfOffice);
+            var substituteFilter = CriteriaOperator.And(CriteriaOperator.Parse("[Substitute.Oid] = ?", currentUser.Oid),
+                CriteriaOperator.Or(new InOperator("Manager.Oid", employeesCurrentlyOutOfOffice), new InOperator("Employee.Manager.Oid", employeesCurrentlyOutOfOffice)));
             visibilityFilter = CriteriaOperator.Or(normalFilter, substituteFilter);
         }
         else
