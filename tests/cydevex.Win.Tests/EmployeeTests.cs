@@ -228,13 +228,22 @@ public class EmployeeTests
         var settings = CYDEVEX_Settings.GetInstance(settingsSpace);
         string serverUri = settings.ServerUri;
         settings.ActivateMailFunction = true;
-        settings.ServerUri = "http://127.0.0.1/portal";
+        settings.ServerUri = null;
         settingsSpace.CommitChanges();
         try
         {
             var space = application.CreateObjectSpace<Employee>();
             var employee = NewEmployee(space, "Novi" + Unique(), "Zaposlenik");
             space.CommitChanges();
+            // Without the server address the mail cannot be made: neither it nor the new password stays behind.
+            var unsent = Show(application.CreateDetailView(space, employee));
+            Assert.Throws<UserFriendlyException>(() => ((SimpleAction)unsent.Actions.Single(a => a.Id == "SendAccessDataAction")).DoExecute());
+            Assert.False(space.IsModified);
+
+            settings.ServerUri = "http://127.0.0.1/portal";
+            settingsSpace.CommitChanges();
+            space = application.CreateObjectSpace<Employee>();
+            employee = space.GetObject(employee);
             var window = Show(application.CreateDetailView(space, employee));
 
             Assert.IsType<SimpleAction>(window.Actions.Single(a => a.Id == "SendAccessDataAction")).DoExecute();

@@ -226,6 +226,7 @@ namespace cydevex.Module.Controllers.HR {
                 // Shows the inner exception's message when there is one, since persistence errors
                 // usually carry the useful text there; deeper nesting is not unwrapped.
                 var msg = ex.InnerException != null ? ex.InnerException.Message : ex.Message;
+                ObjectSpace.Rollback();
                 throw new UserFriendlyException("Greška prilikom pripreme e-maila za slanje: " + msg);
             }
         }
