@@ -96,7 +96,7 @@ public abstract class EmployeeSSOInitControllerBase : ObjectViewController<Detai
             var context = $"Error during SSO Init/Refresh action for employee: {userName}";
 
             errorService?.LogException(Application?.ObjectSpaceProvider, ex, userName, context);
-            throw new UserFriendlyException($"Greška prilikom povezivanja s Azure AD: {ex.Message}");
+            Application?.ShowViewStrategy?.ShowMessage($"Greška prilikom povezivanja s Azure AD: {ex.Message}", InformationType.Error);
         }
     }
 }
