@@ -10,6 +10,8 @@ namespace cydevex.Module.Controllers.HR.Shifts
     /// </summary>
     public class ShiftDefinitionLockController : ViewController<DetailView>
     {
+        private ShiftDefinition subscribedShift;
+
         public ShiftDefinitionLockController()
         {
             TargetObjectType = typeof(ShiftDefinition);
@@ -19,21 +21,26 @@ namespace cydevex.Module.Controllers.HR.Shifts
         {
             base.OnActivated();
             View.CurrentObjectChanged += View_CurrentObjectChanged;
-            // Subscribes only to the object current at activation; a later replacement object's
-            // Changed is not subscribed.
-            if (View.CurrentObject is ShiftDefinition currentShift) currentShift.Changed += ShiftDefinition_Changed;
+            // Subscribes to the object current at activation; a later replacement object's
+            // Changed is subscribed when the current object changes.
+            subscribedShift = View.CurrentObject as ShiftDefinition;
+            if (subscribedShift != null) subscribedShift.Changed += ShiftDefinition_Changed;
             UpdateNamePropertyState();
         }
 
         protected override void OnDeactivated()
         {
             View.CurrentObjectChanged -= View_CurrentObjectChanged;
-            if (View.CurrentObject is ShiftDefinition currentShift) currentShift.Changed -= ShiftDefinition_Changed;
+            if (subscribedShift != null) subscribedShift.Changed -= ShiftDefinition_Changed;
+            subscribedShift = null;
             base.OnDeactivated();
         }
 
         private void View_CurrentObjectChanged(object sender, EventArgs e)
         {
+            if (subscribedShift != null) subscribedShift.Changed -= ShiftDefinition_Changed;
+            subscribedShift = View.CurrentObject as ShiftDefinition;
+            if (subscribedShift != null) subscribedShift.Changed += ShiftDefinition_Changed;
             UpdateNamePropertyState();
         }
 
