@@ -78,11 +78,18 @@ public class TasksTests
         using (var space = app.CreateObjectSpace(typeof(SystemAlert)))
             unresolved = space.GetObjects<SystemAlert>().Count(a => !a.IsResolved);
 
+        var windowThread = new WindowThread();
+        var previous = SynchronizationContext.Current;
+        SynchronizationContext.SetSynchronizationContext(windowThread);
         using var main = app.CreateWindow(TemplateContext.ApplicationWindow, null, true);
+        SynchronizationContext.SetSynchronizationContext(previous);
         var message = Assert.Single(shell.Messages, m => m.Message.StartsWith("ALARM"));
         Assert.Equal(($"ALARM: Detektirano je {unresolved} sistemskih grešaka koje zahtijevaju pažnju!", InformationType.Error), (message.Message, message.Type));
         var controller = main.GetController<AdminNotificationController>();
-        typeof(AdminNotificationController).GetMethod("OnTimerElapsed", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(controller, [null, null]);
+        // The timer fires on a pool thread; the check and the list it opens wait for the window's thread.
+        Task.Run(() => typeof(AdminNotificationController).GetMethod("OnTimerElapsed", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(controller, [null, null])).Wait();
+        Assert.DoesNotContain(shell.Views.OfType<ListView>(), v => v.ObjectTypeInfo.Type == typeof(SystemAlert));
+        windowThread.RunPosted();
         Assert.Single(shell.Views.OfType<ListView>(), v => v.ObjectTypeInfo.Type == typeof(SystemAlert));
 
         var (employeeApp, employeeShell) = Portal.LogOn("ime01.prezime01@firma.example");
@@ -107,5 +114,13 @@ public class TasksTests
         }
         Assert.NotNull(logged);
         Assert.Equal((Portal.Admin, "Globalni ASP.NET Logger"), (logged.Source, logged.Notes));
+    }
+
+    /// <summary>A window thread's context that keeps what is posted to it until the test runs it.</summary>
+    sealed class WindowThread : SynchronizationContext
+    {
+        readonly List<(SendOrPostCallback Callback, object State)> posted = [];
+        public override void Post(SendOrPostCallback d, object state) { lock (posted) posted.Add((d, state)); }
+        public void RunPosted() { foreach (var (callback, state) in posted) callback(state); }
     }
 }

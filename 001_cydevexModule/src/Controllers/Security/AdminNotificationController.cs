@@ -14,6 +14,7 @@ namespace cydevex.Module.Controllers.Security;
 public class AdminNotificationController : WindowController
 {
     private Timer? _monitoringTimer;
+    private System.Threading.SynchronizationContext? _uiContext;
     private const int TimerIntervalMinutes = 30;
 
     public AdminNotificationController()
@@ -58,6 +59,7 @@ public class AdminNotificationController : WindowController
         
         // System.Timers.Timer raises Elapsed on a thread-pool thread, not the UI thread, so
         // OnTimerElapsed runs off the UI thread.
+        _uiContext = System.Threading.SynchronizationContext.Current;
         _monitoringTimer = new Timer(intervalMs);
         _monitoringTimer.Elapsed += OnTimerElapsed;
         _monitoringTimer.AutoReset = true;
@@ -67,7 +69,21 @@ public class AdminNotificationController : WindowController
     private void OnTimerElapsed(object? sender, ElapsedEventArgs e)
     {
         // Periodic checks also open the alert list; the startup check only shows the message.
-        CheckForActiveAlerts(true);
+        var context = _uiContext;
+        if (context is null)
+        {
+            CheckForActiveAlerts(true);
+        }
+        else
+        {
+            context.Post(_ =>
+            {
+                if (_monitoringTimer is not null)
+                {
+                    CheckForActiveAlerts(true);
+                }
+            }, null);
+        }
     }
 
     private void CheckForActiveAlerts(bool openListView)
