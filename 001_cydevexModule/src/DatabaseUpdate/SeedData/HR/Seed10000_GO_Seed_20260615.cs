@@ -37,7 +37,7 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                 foreach (var empGO in EmployeeData.Employees)
                 {
                     // A. Find the Employee by e-mail
-                    var emp = space.GetObjects<Employee>().Where(x => x.Email.ToLower().Trim() == empGO.Email.ToLower().Trim()).FirstOrDefault();
+                    var emp = space.GetObjects<Employee>().Where(x => x.Email != null && x.Email.ToLower().Trim() == empGO.Email.ToLower().Trim()).FirstOrDefault();
 
                     // Entries whose e-mail matches no employee are skipped without any message.
                     if (emp != null)
