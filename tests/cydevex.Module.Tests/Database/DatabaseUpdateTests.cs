@@ -41,6 +41,7 @@ public class DatabaseUpdateTests
         var failed = db.Scalar("SELECT string_agg(\"Description\" || ': ' || \"Result\", '; ') FROM \"UpdateScriptResult\" WHERE \"Result\" NOT LIKE 'Success%'");
         Assert.Null(failed);
         Assert.Equal(17L, db.Scalar("SELECT count(*) FROM \"UpdateScriptResult\""));
+        Assert.Equal("Ime08, Ime19", db.Scalar("SELECT string_agg(m.\"FirstName\", ', ' ORDER BY e.\"FirstName\") FROM \"PermissionPolicyUser\" e JOIN \"PermissionPolicyUser\" m ON m.\"Oid\" = e.\"Manager\" WHERE e.\"FirstName\" IN ('Ime05', 'Ime43')"));
         Assert.Equal("character varying:50", db.Scalar("SELECT data_type || ':' || character_maximum_length FROM information_schema.columns WHERE table_name = 'CRM_Company' AND column_name = 'Oib'"));
         Assert.Equal("Zaposlenik", db.Scalar("SELECT r.\"Name\" FROM \"System_CYDEVEX_Settings\" s JOIN \"PermissionPolicyRole\" r ON r.\"Oid\" = s.\"DefaultRole\""));
     }
