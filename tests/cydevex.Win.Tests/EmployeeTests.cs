@@ -340,7 +340,7 @@ public class EmployeeTests
     }
 
     [Fact]
-    public void Org_chart_places_staff_under_manager_or_manager2_joins_the_board_and_falls_back_to_one_root_for_a_circular_chain()
+    public void Org_chart_places_staff_under_manager_or_manager2_joins_the_board_and_falls_back_to_one_root_for_each_circular_chain()
     {
         string id = Unique();
         var space = application.CreateObjectSpace<Employee>();
@@ -374,6 +374,14 @@ public class EmployeeTests
         Assert.Equal(c.Oid, Assert.Single(root.Children[0].Children).Oid);
         Assert.Equal(3, chart.NodeBounds.Count);
 
+        var alone = NewEmployee(space, "Sam" + id, "H");
+        var x = NewEmployee(space, "Par1" + id, "I");
+        var y = NewEmployee(space, "Par2" + id, "J");
+        x.Manager = y; y.Manager = x;
+        var beside = OrgChartOf(new[] { alone, x, y }).RootNodes;
+        Assert.Equal(new[] { alone.Oid, x.Oid }, beside.Select(r => r.Oid));
+        Assert.Equal(y.Oid, Assert.Single(beside[1].Children).Oid);
+        Assert.Empty(beside[1].Children[0].Children);
     }
 
     [Fact]

@@ -165,12 +165,24 @@ namespace cydevex.Module.Win.Editors.OrgChart
                 // The board box is always drawn as the first root.
                 if (comboNode != null) realRootNodes.Insert(0, comboNode);
 
-                // If no roots were found, every remaining node is part of a closed manager chain.
-                // The first node is shown as a root so the chart is not empty, and the chain is
-                // logged.
-                if (realRootNodes.Count == 0 && allNodes.Count > 0)
+                // Nodes not reachable from any root belong to (or hang below) a closed manager
+                // chain. One node of each chain is detached from its manager and shown as a root,
+                // and each chain is logged.
+                while (true)
                 {
-                    var fallbackRoot = allNodes.First();
+                    var reachable = new HashSet<EmployeeNode>();
+                    CollectReachable(realRootNodes, reachable);
+                    var orphan = allNodes.FirstOrDefault(n => !reachable.Contains(n));
+                    if (orphan == null) break;
+
+                    var fallbackRoot = orphan;
+                    var visited = new HashSet<EmployeeNode>();
+                    while (visited.Add(fallbackRoot))
+                    {
+                        fallbackRoot = allNodes.First(p => p.Children.Contains(fallbackRoot));
+                    }
+
+                    foreach (var parent in allNodes) parent.Children.Remove(fallbackRoot);
                     fallbackRoot.IsExpanded = true;
                     realRootNodes.Add(fallbackRoot);
 
@@ -260,6 +272,16 @@ namespace cydevex.Module.Win.Editors.OrgChart
             {
                 // A failure to queue the mail is logged and does not stop the chart from loading.
                 errorLogger?.LogException(objectSpaceProvider, ex, SecuritySystem.CurrentUser, "WinOrgChartListEditor - Slanje maila HR-u");
+            }
+        }
+
+        private static void CollectReachable(IEnumerable<EmployeeNode> nodes, HashSet<EmployeeNode> reachable)
+        {
+            foreach (var n in nodes)
+            {
+                if (!reachable.Add(n)) continue;
+                CollectReachable(n.Children, reachable);
+                if (n.ComboMembers != null) CollectReachable(n.ComboMembers, reachable);
             }
         }
 
