@@ -59,7 +59,7 @@ namespace cydevex.Win {
                 var splashImagePath = "cydevex.Win.Images.cyledor_background.jpg";
                 System.Drawing.Image bgImage = null;
                 using (var stream = assembly.GetManifestResourceStream(splashImagePath))
-                { if (stream != null) bgImage = System.Drawing.Image.FromStream(stream); }
+                { if (stream != null) using (var img = System.Drawing.Image.FromStream(stream)) bgImage = new System.Drawing.Bitmap(img); }
                 
                 if (bgImage != null)
                 {
