@@ -201,15 +201,26 @@ public class ModelClass : ModelNode, IModelClass, IModelNode, IModelClassDesigna
         return ((ModelClass)node).GetKeyPropertyDefaultValue();
     }
     /// <summary>
-    /// The key is inherited from the base class. A class with no base class gets null, and a base
-    /// class with no stored key repeats the same lookup one level up the chain.
+    /// A key member declared on the type itself is used first; otherwise the key is inherited from
+    /// the base class. A class with no base class gets its type's key member, and a base class with
+    /// no stored key repeats the same lookup one level up the chain.
     /// </summary>
     private object GetKeyPropertyDefaultValue()
     {
+        ITypeInfo typeInfo = TypeInfo;
+        IMemberInfo keyMember = typeInfo != null ? typeInfo.KeyMember : null;
+        if (keyMember != null && keyMember.Owner == typeInfo)
+        {
+            return keyMember.Name;
+        }
         // BaseClass is itself a computed value, so reading it here can run
         // GetBaseClassDefaultValue.
         IModelClass baseClass = BaseClass;
-        return baseClass != null ? baseClass.KeyProperty : null;
+        if (baseClass != null)
+        {
+            return baseClass.KeyProperty;
+        }
+        return keyMember != null ? keyMember.Name : null;
     }
 
     public static object GetImageNameDefaultValue(ModelNode node)
