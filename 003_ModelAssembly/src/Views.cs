@@ -64,10 +64,10 @@ public class ModelRegisteredViewItems : ModelNodeList<IModelRegisteredViewItem>,
     public static new ModelNode Create(ModelNodeInfo nodeInfo, string nodeId) => new ModelRegisteredViewItems(nodeInfo, nodeId);
 
     public static new void InitializeNodeInfo(ModelNodeInfo nodeInfo) {
-        // PropertyEditor entries are created as ModelRegisteredPropertyEditors, the same class
-        // registered as the single PropertyEditors child, so such an entry can carry the full set
-        // of property editor values.
-        nodeInfo.AddListChildInfo("PropertyEditor", typeof(ModelRegisteredPropertyEditors), typeof(IModelRegisteredViewItems));
+        // PropertyEditor entries are created as ModelRegisteredPropertyEditor, the single
+        // registered property editor class, so such an entry is a view item that carries the
+        // property editor values.
+        nodeInfo.AddListChildInfo("PropertyEditor", typeof(ModelRegisteredPropertyEditor), typeof(IModelRegisteredViewItems));
         nodeInfo.AddListChildInfo("ViewItem", typeof(ModelRegisteredViewItem), typeof(IModelRegisteredViewItems));
         // A single child node, read below through nameof so the getter keeps matching this
         // registration name.
