@@ -1,5 +1,4 @@
 // Stand-in for the vendor's criteria language: parses criteria text into an operator tree.
-using System.Collections;
 using System.Globalization;
 using System.Text;
 
@@ -303,7 +302,7 @@ namespace DevExpress.Data.Filtering
             }
         }
 
-        // In (a, b, c); a parameter that holds a list (not a string) gives one operand per item.
+        // In (a, b, c); a parameter is one operand, even one that holds a list.
         List<CriteriaOperator> ParseInList()
         {
             Expect(Kind.Open, "'(' after In");
@@ -311,14 +310,7 @@ namespace DevExpress.Data.Filtering
             if (Peek.Kind != Kind.Close)
                 while (true)
                 {
-                    if (Peek.Kind == Kind.Param && (tokens[index + 1].Kind == Kind.Comma || tokens[index + 1].Kind == Kind.Close))
-                    {
-                        var value = NextParameter();
-                        if (value is IEnumerable items && value is not string)
-                            list.AddRange(items.Cast<object>().Select(v => v as CriteriaOperator ?? new OperandValue(v)));
-                        else list.Add(value as CriteriaOperator ?? new OperandValue(value));
-                    }
-                    else list.Add(ParseOr());
+                    list.Add(ParseOr());
                     if (Peek.Kind == Kind.Comma) { index++; continue; }
                     break;
                 }
