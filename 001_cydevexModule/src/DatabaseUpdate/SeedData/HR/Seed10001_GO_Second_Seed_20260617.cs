@@ -26,7 +26,7 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                 {
                     // Employees are matched by e-mail, case- and whitespace-insensitive; records
                     // with no matching employee are skipped entirely.
-                    Employee emp = space.GetObjects<Employee>().Where(x => x.Email.ToLower().Trim() == empGO.Email.ToLower().Trim()).FirstOrDefault();
+                    Employee emp = space.GetObjects<Employee>().Where(x => x.Email != null && x.Email.ToLower().Trim() == empGO.Email.ToLower().Trim()).FirstOrDefault();
                     if (emp != null)
                     {
                         // Previous-year leave is added only to the 2026 balance; without one the
