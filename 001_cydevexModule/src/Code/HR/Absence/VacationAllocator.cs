@@ -124,8 +124,8 @@ public static class VacationAllocator {
         // and never to previous or current pools.
         if (rowByYear.TryGetValue(year, out var lockedRow) && lockedRow.IsLocked) {
             // Zaključana pohrana godine: dan se skida s pohrane sljedeće godine ako nije zaključana.
-            if (rowByYear.TryGetValue(year + 1, out var sameYearRow) && !sameYearRow.IsLocked) {
-                yield return (sameYearRow.Year, true);
+            if (rowByYear.TryGetValue(year + 1, out var nextYearRow) && !nextYearRow.IsLocked) {
+                yield return (nextYearRow.Year, true);
             }
             yield break;
         }
@@ -160,6 +160,6 @@ public static class VacationAllocator {
     static bool CarriedOverEligible(RowState row, IReadOnlyDictionary<int, RowState> rowByYear) {
         // Without this check, days carried into a year could be spent alongside the previous
         // year's own row, counting the same days twice.
-        return !rowByYear.TryGetValue(row.Year - 1, out var sameYearRow) || sameYearRow.IsLocked;
+        return !rowByYear.TryGetValue(row.Year - 1, out var previousYearRow) || previousYearRow.IsLocked;
     }
 }
