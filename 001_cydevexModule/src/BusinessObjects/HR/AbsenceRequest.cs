@@ -57,7 +57,7 @@ public class AbsenceRequest : cydevexSecureBaseObject {
 
     // Error from the last balance booking, if any
     private string _bookingError;
-    private string _bookingBroken;
+    private string _releaseError;
     // Set to skip balance re-booking on field edits
     internal bool SuppressBookingSync;
 
@@ -166,7 +166,7 @@ public class AbsenceRequest : cydevexSecureBaseObject {
         }
 
         // A broken booking re-sync or a failed allocation vetoes the save.
-        var bookingFailure = _bookingBroken ?? _bookingError;
+        var bookingFailure = _releaseError ?? _bookingError;
         // Deleted objects are exempt, so a request with a broken booking can still be removed.
         if (bookingFailure != null && !IsDeleted) {
             throw new UserFriendlyException(bookingFailure);
@@ -220,7 +220,7 @@ public class AbsenceRequest : cydevexSecureBaseObject {
             } catch (UserFriendlyException ex) {
                 // The exception is not rethrown here, because that would abort the property set.
                 // The message is kept instead, and OnSaving turns it into a save veto.
-                _bookingBroken = ex.Message;
+                _releaseError = ex.Message;
             }
         }
 
@@ -657,12 +657,12 @@ public class AbsenceRequest : cydevexSecureBaseObject {
                         r.Name.Equals("hr", StringComparison.OrdinalIgnoreCase) || r.IsAdministrative);
                     if (isHrRole) return true;
 
-                    var isManage = this.Manager is not null && this.Manager.Oid == user.Oid;
+                    var isRequestManager = this.Manager is not null && this.Manager.Oid == user.Oid;
                     // Either of the employee's two managers may comment, as well as the approver
                     // set on the request.
-                    var isEmployeeManage = this.Employee is not null && (this.Employee.Manager is not null && this.Employee.Manager.Oid == user.Oid ||this.Employee.Manager2 is not null && this.Employee.Manager2.Oid==user.Oid);
+                    var isEmployeesManager = this.Employee is not null && (this.Employee.Manager is not null && this.Employee.Manager.Oid == user.Oid ||this.Employee.Manager2 is not null && this.Employee.Manager2.Oid==user.Oid);
                     // 3. Dozvola pisanja komentara: Ako uspije bilo koji od ovih uvjeta
-                    if (isManage ||isEmployeeManage)
+                    if (isRequestManager ||isEmployeesManager)
                     {
                         return true;
                     }
@@ -725,15 +725,15 @@ public class AbsenceRequest : cydevexSecureBaseObject {
                 // Paid leave is drawn from the remaining paid vacation days. It must also fit the
                 // subtype's DaysAllowed when that is above zero.
                 bool hasEnoughVacationDays = balance.PaidVacationDaysRemaining >= this.TotalDays;
-                bool validatePickedSubtypeVacationDays = true;
+                bool fitsSubtypeLimit = true;
                 
                 // Ako postoji podtip koji ima svoj definiran limit (npr. "Osobni dan" 3 dana)
                 if (this.AbsenceSubType != null && this.AbsenceSubType.DaysAllowed > 0)
                 {
-                    validatePickedSubtypeVacationDays = this.TotalDays <= this.AbsenceSubType.DaysAllowed;
+                    fitsSubtypeLimit = this.TotalDays <= this.AbsenceSubType.DaysAllowed;
                 }
 
-                return hasEnoughVacationDays && validatePickedSubtypeVacationDays;
+                return hasEnoughVacationDays && fitsSubtypeLimit;
             }
             
             // Svi ostali slučajevi (neplaćeni itd.)
@@ -742,18 +742,18 @@ public class AbsenceRequest : cydevexSecureBaseObject {
     }
 
 
-    private AbsenceType _vacationType;
+    private AbsenceType _absenceType;
     [ImmediatePostData]
     [RuleRequiredField]
     [XafDisplayName("Tip odsustva")]
     [Association("VacationType-VacationRequests")]
     public AbsenceType AbsenceType
     {
-        get { return _vacationType; }
+        get { return _absenceType; }
         set { 
             // Subtypes belong to a type, so a new type clears the subtype. During loading or
             // saving the stored subtype is kept.
-            if (SetPropertyValue(nameof(AbsenceType), ref _vacationType, value)) {
+            if (SetPropertyValue(nameof(AbsenceType), ref _absenceType, value)) {
                 if (!IsLoading && !IsSaving) {
                     AbsenceSubType = null;
                 }
@@ -770,7 +770,7 @@ public class AbsenceRequest : cydevexSecureBaseObject {
         set { SetPropertyValue(nameof(Period), ref _Period, value); }
     }
 
-    private AbsenceSubType _vacationSubType;
+    private AbsenceSubType _absenceSubType;
     [ImmediatePostData]
     [DataSourceProperty(nameof(AbsenceType) + "." + nameof(AbsenceType.AbsenceSubTypes))]
     [XafDisplayName("Podtip odsustva")]
@@ -779,8 +779,8 @@ public class AbsenceRequest : cydevexSecureBaseObject {
     [Association("VacationSubType-VacationRequests")]
     public AbsenceSubType AbsenceSubType
     {
-        get { return _vacationSubType; }
-        set { SetPropertyValue(nameof(AbsenceSubType), ref _vacationSubType, value); }
+        get { return _absenceSubType; }
+        set { SetPropertyValue(nameof(AbsenceSubType), ref _absenceSubType, value); }
     }
 
     private Employee _manager;
