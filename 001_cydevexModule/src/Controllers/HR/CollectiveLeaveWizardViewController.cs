@@ -45,11 +45,11 @@ public class CollectiveLeaveWizardViewController : ViewController<ListView>
         // space attached to it.
         var nonPersistentOS = (NonPersistentObjectSpace)Application.CreateObjectSpace<CollectiveLeaveWizard>();
 
-        var nonPersistentOS2 = nonPersistentOS.AdditionalObjectSpaces.FirstOrDefault(os => os.CanInstantiate(typeof(Employee)));
-        if (nonPersistentOS2 == null)
+        var employeesOS = nonPersistentOS.AdditionalObjectSpaces.FirstOrDefault(os => os.CanInstantiate(typeof(Employee)));
+        if (employeesOS == null)
         {
-            nonPersistentOS2 = Application.CreateObjectSpace<Employee>();
-            nonPersistentOS.AdditionalObjectSpaces.Add(nonPersistentOS2);
+            employeesOS = Application.CreateObjectSpace<Employee>();
+            nonPersistentOS.AdditionalObjectSpaces.Add(employeesOS);
         }
 
         var wizard = nonPersistentOS.CreateObject<CollectiveLeaveWizard>();
@@ -58,7 +58,7 @@ public class CollectiveLeaveWizardViewController : ViewController<ListView>
         wizard.EndDate = DateTime.Today.AddDays(1);
         if (this.Application.Security.User is PermissionPolicyUser user)
         {
-            var currentEmployee = nonPersistentOS2.FindObject<Employee>(CriteriaOperator.Parse("Oid = ?", user.Oid));
+            var currentEmployee = employeesOS.FindObject<Employee>(CriteriaOperator.Parse("Oid = ?", user.Oid));
             if (currentEmployee?.Department != null)
             {
                 wizard.Department = currentEmployee.Department;
