@@ -105,8 +105,8 @@ public sealed class LeadCompanyLookupController : ObjectViewController<DetailVie
 
         try
         {
-            object? view = View?.CurrentObject;
-            if (view is not Lead lead) return;
+            object? currentObject = View?.CurrentObject;
+            if (currentObject is not Lead lead) return;
             if (lead.Status == LeadStatus.Won) throw new UserFriendlyException("Podaci akviziranog Leada ne mogu se mijenjati.");
             string oib = OibValidator.NormalizeOib(lead.Oib);
             if (!OibValidator.IsValidOib(oib)) throw new UserFriendlyException("Unesite ispravan hrvatski OIB.");
