@@ -55,10 +55,10 @@ namespace cydevex.Module.BusinessObjects.PM {
                     // With project code "P1" and prefix "RN" the sequence key is "P1-RN", so each
                     // project keeps its own counter; without a project code all orders share the
                     // bare prefix counter.
-                    string projectCode = Project != null && !string.IsNullOrWhiteSpace(Project.ProjectCode) 
+                    string sequencePrefix = Project != null && !string.IsNullOrWhiteSpace(Project.ProjectCode) 
                         ? Project.ProjectCode + "-" + prefix : prefix;
                         
-                    DocumentNumber = SequenceGenerator.GenerateNextNumber(Session, SequenceDocumentType.GeneralWorkOrder, projectCode);
+                    DocumentNumber = SequenceGenerator.GenerateNextNumber(Session, SequenceDocumentType.GeneralWorkOrder, sequencePrefix);
                 }
             }
 
