@@ -77,7 +77,7 @@ namespace cydevex.Module.BusinessObjects.PM {
             }
         }
 
-         #region Propperties
+         #region Properties
 
         string _DocumentNumber;
         [XafDisplayName("Broj naloga")]
@@ -154,6 +154,6 @@ namespace cydevex.Module.BusinessObjects.PM {
             set { SetPropertyValue(nameof(ResolutionNotes), ref _ResolutionNotes, value); }
         }
 
-        #endregion //Propperties
+        #endregion //Properties
     }
 }
