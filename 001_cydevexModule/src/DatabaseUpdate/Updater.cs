@@ -31,7 +31,7 @@ public class Updater : ModuleUpdater {
 		// commit at the end.
 		CYDEVEX_Settings settings = CYDEVEX_Settings.GetInstance(ObjectSpace);
 		HR_Settings hrSettings = HR_Settings.GetInstance(ObjectSpace);
-		Purchasing_Settings poSettings = Purchasing_Settings.GetInstance(ObjectSpace);
+		Purchasing_Settings purchasingSettings = Purchasing_Settings.GetInstance(ObjectSpace);
 
 		// Only the employee role is kept, because it becomes the default role in settings below.
 		PermissionPolicyRole employeeRole = CreateEmployeeRole();
