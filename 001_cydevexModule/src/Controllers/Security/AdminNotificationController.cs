@@ -115,9 +115,9 @@ public class AdminNotificationController : WindowController
     private void OpenAlertListView()
     {
         // Stvaranje novog ObjectSpace-a za neovisan prikaz podataka
-        IObjectSpace detailOs = Application.CreateObjectSpace(typeof(SystemAlert));
+        IObjectSpace alertsObjectSpace = Application.CreateObjectSpace(typeof(SystemAlert));
         // This object space is not disposed here; it stays with the popup list view that uses it.
-        ListView listView = Application.CreateListView(detailOs, typeof(SystemAlert), true);
+        ListView listView = Application.CreateListView(alertsObjectSpace, typeof(SystemAlert), true);
         
         // Prikaz listView-a u popup prozoru radi očuvanja radnog konteksta administratora
         Application.ShowViewStrategy.ShowViewInPopupWindow(listView);
