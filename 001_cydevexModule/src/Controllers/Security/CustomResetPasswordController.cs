@@ -125,7 +125,7 @@ namespace cydevex.Module.Controllers.Security
         /// Queues an HTML message rather than sending it; the queue item is persisted by the
         /// caller's CommitChanges, so nothing is queued if that commit fails.
         /// </summary>
-        private void SendPasswordResetEmail(Employee user, string defaultPassword)
+        private void SendPasswordResetEmail(Employee user, string temporaryPassword)
         {
             // Look up system settings for the application URL
             var settings = CYDEVEX_Settings.GetInstance(ObjectSpace);
@@ -164,7 +164,7 @@ namespace cydevex.Module.Controllers.Security
             // < or ' cannot break the markup or the quoted attributes.
             string htmlFullName = WebUtility.HtmlEncode(user.FullName);
             string htmlUserName = WebUtility.HtmlEncode(user.UserName);
-            string htmlPassword = WebUtility.HtmlEncode(defaultPassword);
+            string htmlPassword = WebUtility.HtmlEncode(temporaryPassword);
             string htmlServerUri = WebUtility.HtmlEncode(settings.ServerUri);
             string htmlLogoUrl = WebUtility.HtmlEncode(logoUrl);
 
