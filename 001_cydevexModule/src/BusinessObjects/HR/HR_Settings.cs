@@ -114,28 +114,24 @@ namespace cydevex.Module.BusinessObjects.HR
             set { SetPropertyValue(nameof(StandardVacationDaysOff), ref _StandardVacationDaysOff, value); }
         }
 
-        /// <summary>
-        /// The field name differs from the property name. The stored column follows the property
-        /// name.
-        /// </summary>
-        private AbsenceType _DefaultAbsenceType;
+        private AbsenceType _DefaultVacationType;
         [XafDisplayName("Osnovni tip odsustva")]
         [ToolTip("Odaberite zadani tip godišnjeg odmora koji će se automatski postavljati prilikom kreiranja novog zahtjeva za godišnji odmor.")]
         [RuleRequiredField(DefaultContexts.Save)]
         public AbsenceType DefaultVacationType
         {
-            get { return _DefaultAbsenceType; }
-            set { SetPropertyValue(nameof(DefaultVacationType), ref _DefaultAbsenceType, value); }
+            get { return _DefaultVacationType; }
+            set { SetPropertyValue(nameof(DefaultVacationType), ref _DefaultVacationType, value); }
         }
 
-        private AbsenceType _AbsenceTypeForGroupAbsenceSet;
+        private AbsenceType _VacationTypeForGroupAbsenceSet;
         [XafDisplayName("Tip odsustva za grupno odsustvo")]
         [ToolTip("Odaberite tip odsustva koji će se automatski postavljati prilikom kreiranja novog zahtjeva za grupno odsustvo.")]
         [RuleRequiredField(DefaultContexts.Save)]
         public AbsenceType VacationTypeForGroupAbsenceSet
         {
-            get { return _AbsenceTypeForGroupAbsenceSet; }
-            set { SetPropertyValue(nameof(VacationTypeForGroupAbsenceSet), ref _AbsenceTypeForGroupAbsenceSet, value); }
+            get { return _VacationTypeForGroupAbsenceSet; }
+            set { SetPropertyValue(nameof(VacationTypeForGroupAbsenceSet), ref _VacationTypeForGroupAbsenceSet, value); }
         }
 
         /// <summary>
