@@ -32,7 +32,7 @@ namespace cydevex.Module.BusinessObjects.PM
         private Company _Company;
         private CostCenter _CostCenter;
         private decimal _ApprovedBudget;
-        private DateTime? _ApprovalDate;
+        private DateTime? _ApprovedDate;
         private Department _Department;
         private decimal _Material;
         private decimal _Equipment;
@@ -244,10 +244,8 @@ namespace cydevex.Module.BusinessObjects.PM
         [XafDisplayName("Datum odobrenja")]
         public DateTime? ApprovedDate
         {
-            get => _ApprovalDate;
-            // Uses the string "ApprovedDate" because the backing field is named differently; it
-            // must match the property name for change notification.
-            set => SetPropertyValue("ApprovedDate", ref _ApprovalDate, value);
+            get => _ApprovedDate;
+            set => SetPropertyValue(nameof(ApprovedDate), ref _ApprovedDate, value);
         }
 
         [XafDisplayName("Odjel")]
