@@ -341,12 +341,12 @@ namespace cydevex.Module.BusinessObjects.CRM {
             }
         }
 
-        private ApprovedSupplierType _SuplierStatus;
+        private ApprovedSupplierType _SupplierStatus;
         [XafDisplayName("Status dobavljača")]
         public ApprovedSupplierType SupplierStatus {
-            get { return _SuplierStatus; }
+            get { return _SupplierStatus; }
             set {
-                SetPropertyValue(nameof(SupplierStatus), ref _SuplierStatus, value);
+                SetPropertyValue(nameof(SupplierStatus), ref _SupplierStatus, value);
             }
         }
 

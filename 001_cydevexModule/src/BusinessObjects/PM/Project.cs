@@ -25,7 +25,7 @@ namespace cydevex.Module.BusinessObjects.PM
         private ProjectStatus _Status;
         private bool _BudgetTracking;
         private string _Name;
-        private string _ProjecNumber;
+        private string _ProjectNumber;
         private string _projectCode;
         private DateTime? _StartDate;
         private DateTime? _EndDate;
@@ -146,8 +146,8 @@ namespace cydevex.Module.BusinessObjects.PM
         [XafDisplayName("Br. Projekta"), Size(255)]
         public string ProjectNumber
         {
-            get => _ProjecNumber;
-            set => SetPropertyValue(nameof(ProjectNumber), ref _ProjecNumber, value);
+            get => _ProjectNumber;
+            set => SetPropertyValue(nameof(ProjectNumber), ref _ProjectNumber, value);
         }
 
         [XafDisplayName("Oznaka projekta")]

@@ -21,7 +21,7 @@ namespace cydevex.Module.BusinessObjects.PM
         private Project _Project;
         private ProjectStatus _Status;
         private string _Name;
-        private string _ProjecNumber;
+        private string _ProjectNumber;
         private DateTime? _StartDate;
         private DateTime? _EndDate;
         private CostCenter _CostCenter;
@@ -64,8 +64,8 @@ namespace cydevex.Module.BusinessObjects.PM
         [XafDisplayName("Br. podprojekta"), Size(255)]
         public string ProjectNumber
         {
-            get => _ProjecNumber;
-            set => SetPropertyValue(nameof(ProjectNumber), ref _ProjecNumber, value);
+            get => _ProjectNumber;
+            set => SetPropertyValue(nameof(ProjectNumber), ref _ProjectNumber, value);
         }
 
         [XafDisplayName("Datum početka")]

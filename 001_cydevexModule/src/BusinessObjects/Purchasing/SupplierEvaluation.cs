@@ -36,8 +36,8 @@ namespace cydevex.Module.BusinessObjects.Purchasing
         private string _DirectorHash;
         private string _DirectorSignatureInfo;
         private DateTime? _DirectorApprovalDateAndTtime;
-        private ProcurementCategory _Catergory;
-        private ApprovedSupplierType _CurrentSuplierStatus;
+        private ProcurementCategory _Category;
+        private ApprovedSupplierType _CurrentSupplierStatus;
         private DateTime _EvaluationDate;
         private string _EvaluationPeriod;
         private Employee _EvaluatedBy;
@@ -336,14 +336,14 @@ namespace cydevex.Module.BusinessObjects.Purchasing
         [XafDisplayName("Kategorija")]
         public ProcurementCategory Category
         {
-            get { return _Catergory; }
-            set { SetPropertyValue(nameof(Category), ref _Catergory, value); }
+            get { return _Category; }
+            set { SetPropertyValue(nameof(Category), ref _Category, value); }
         }
         [XafDisplayName("Trenutni status dobavljača")]
         public ApprovedSupplierType CurrentSupplierStatus
         {
-            get { return _CurrentSuplierStatus; }
-            set { SetPropertyValue(nameof(CurrentSupplierStatus), ref _CurrentSuplierStatus, value); }
+            get { return _CurrentSupplierStatus; }
+            set { SetPropertyValue(nameof(CurrentSupplierStatus), ref _CurrentSupplierStatus, value); }
         }
         /// <summary>
         /// The status editor is disabled once the status is anything other than Draft.
