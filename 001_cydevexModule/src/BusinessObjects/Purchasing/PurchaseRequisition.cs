@@ -83,8 +83,8 @@ public class PurchaseRequisition( Session session ) : cydevexBaseObject(session)
             // The employee record is looked up by the user's Oid, so the prefill only works when
             // the employee and the user share a key. If no employee is found, Department is left
             // unchanged.
-            var empData = Session.GetObjectByKey<Employee>(Requester.Oid);
-            if( empData != null ) Department = empData.Department;
+            var requesterEmployee = Session.GetObjectByKey<Employee>(Requester.Oid);
+            if( requesterEmployee != null ) Department = requesterEmployee.Department;
         }
     }
 
@@ -381,16 +381,16 @@ public class PurchaseRequisitionItem( Session session ) : cydevexBaseObject(sess
         }
 
         // Najsvježiji upis za ovaj artikl sortiran po datumu narudžbe (PurchaseOrder.OrderDate)
-        var lastOcurrence = query
+        var lastOrderItem = query
             .OrderByDescending(poi => poi.PurchaseOrder.OrderDate)
             .FirstOrDefault();
 
         // When history exists, only Supplier is filled, and only when no supplier was forced.
         // UnitPrice is not taken from that history.
-        if( lastOcurrence != null ) {
+        if( lastOrderItem != null ) {
             // Ako nije prisiljen specifičan dobavljač (dolazimo s Page Itema), popuni dobavljača
             if( specificSupplier == null ) {
-                Supplier = lastOcurrence.PurchaseOrder.Supplier;
+                Supplier = lastOrderItem.PurchaseOrder.Supplier;
             }
         } else {
             // Ako artikl uopće nema povijest narudžbi, osiguraj barem LastPurchasePrice sa šifarnika artikla
