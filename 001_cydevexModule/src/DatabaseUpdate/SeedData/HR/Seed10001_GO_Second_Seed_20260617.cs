@@ -31,10 +31,10 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                     {
                         // Previous-year leave is added only to the 2026 balance; without one the
                         // carry-over is dropped but the request is still created.
-                        var vac = emp.VacationBalances.Where(x => x.Year == 2026).FirstOrDefault();
-                        if (vac != null)
+                        var balance = emp.VacationBalances.Where(x => x.Year == 2026).FirstOrDefault();
+                        if (balance != null)
                         {
-                            vac.CarriedOver += empGO.Value2025;
+                            balance.CarriedOver += empGO.Value2025;
                         }
                         // Committed per employee, so a failure partway leaves earlier employees
                         // already updated.
@@ -42,25 +42,25 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
 
                         if (empGO.to != null)
                         {
-                            var abs = space.CreateObject<AbsenceRequest>();
-                            abs.Employee = emp;
+                            var request = space.CreateObject<AbsenceRequest>();
+                            request.Employee = emp;
                             // A record with an end date but no start date throws here and ends the
                             // run.
-                            abs.StartDate = (DateTime)empGO.from;
-                            abs.EndDate = (DateTime)empGO.to;
-                            abs.AbsenceType = vacationAbsenceType;
-                            abs.Manager = emp.Manager;
-                            abs.DecisionSent = empGO.from;
-                            abs.Status = AbsenceStatus.Approved;
-                            abs.Comment = "Importirano iz Excela!";
-                            abs.RequestDate = empGO.from;
-                            abs.ResponseDate = empGO.from;
-                            abs.EmailSent = empGO.from;
+                            request.StartDate = (DateTime)empGO.from;
+                            request.EndDate = (DateTime)empGO.to;
+                            request.AbsenceType = vacationAbsenceType;
+                            request.Manager = emp.Manager;
+                            request.DecisionSent = empGO.from;
+                            request.Status = AbsenceStatus.Approved;
+                            request.Comment = "Importirano iz Excela!";
+                            request.RequestDate = empGO.from;
+                            request.ResponseDate = empGO.from;
+                            request.EmailSent = empGO.from;
                             // Example: run at noon on 1 June, leave starting 2 June 12:00 gets a
                             // reminder; starting 2 June 00:00 does not.
-                            if (DateTime.Now.AddDays(1) <= abs.StartDate)
+                            if (DateTime.Now.AddDays(1) <= request.StartDate)
                             {
-                                abs.ReminderSent = empGO.from;
+                                request.ReminderSent = empGO.from;
                             }
                             space.CommitChanges();
                         }
