@@ -81,7 +81,7 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                 }
 
                 PermissionPolicyRole hrRole = CreateHRRole(space);
-                PermissionPolicyRole vRole = CreateManagerRole(space);
+                PermissionPolicyRole managerRole = CreateManagerRole(space);
                 // The country is matched by lowercased, trimmed name, so "Hrvatska" and " HRVATSKA
                 // " are treated as the same row.
                 var country = space.GetObjects<Country>().FirstOrDefault(x => x.Name.ToLower().Trim() == "hrvatska");
@@ -199,10 +199,10 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                             }
                             // Every seeded user gets the same contract type, chosen by name. If no
                             // type with that name exists, the field stays empty.
-                            var conT = space.GetObjects<ContractType>().FirstOrDefault(x => x.Name.ToLower().Trim() == "neodređeno");
-                            if (conT != null)
+                            var contractType = space.GetObjects<ContractType>().FirstOrDefault(x => x.Name.ToLower().Trim() == "neodređeno");
+                            if (contractType != null)
                             {
-                                user.ContractType = conT;
+                                user.ContractType = contractType;
                             }
 
                             // kreiraj role za svakog usera
@@ -220,7 +220,7 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                             // record 19 itself. For example, records 3, 7, 8, 15 and 40 qualify,
                             // while record 1 (ManagerId 5) does not.
                             if (item.ManagerId == 19)
-                                user.Roles.Add(vRole);
+                                user.Roles.Add(managerRole);
                         });
                     }
                     // This commit runs for each record, even when the user already existed. The
