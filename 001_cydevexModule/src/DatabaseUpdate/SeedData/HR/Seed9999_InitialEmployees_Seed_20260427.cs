@@ -112,8 +112,8 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                             if (!string.IsNullOrWhiteSpace(item.City))
                             {
                                 pCode = space.CreateObject<PostalCode>();
-                                // The stored code is normalized the same way as the lookup on line
-                                // 93, so a later record with the same code finds it.
+                                // The stored code is normalized the same way as the lookup above,
+                                // so a later record with the same code finds it.
                                 pCode.Code = item.PostalCode.ToLower().Trim();
                                 pCode.City = item.City.Trim();
                                 pCode.Country = country;
@@ -239,8 +239,8 @@ namespace cydevex.Module.DatabaseUpdate.SeedData.HR
                     if (emp != null)
                     {
                         // ManagerId is matched against the string form of EmployeeId, the same
-                        // form that line 115 stores. Record 19 names itself, so it ends up as its
-                        // own manager.
+                        // form that the EmployeeId assignment in CreateUser stores. Record 19
+                        // names itself, so it ends up as its own manager.
                         var mgr = space.GetObjects<Employee>().FirstOrDefault(x => x.EmployeeId == item.ManagerId.ToString());
                         if (mgr != null)
                         {
