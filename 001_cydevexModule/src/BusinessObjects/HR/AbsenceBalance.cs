@@ -74,7 +74,7 @@ namespace cydevex.Module.BusinessObjects.HR {
         /// The four parameters are not read; every total is rebuilt from the employee's requests in
         /// this Year. Does nothing while loading, saving or with no Employee.
         /// </summary>
-        public void RefreshTotals(int totalDays, AbsenceStatus oldStatus, AbsenceStatus newStatus, AbsenceCategory Category)
+        public void RefreshTotals(int totalDays, AbsenceStatus oldStatus, AbsenceStatus newStatus, AbsenceCategory category)
         {
             if (IsLoading || IsSaving || Employee == null) return;
 
