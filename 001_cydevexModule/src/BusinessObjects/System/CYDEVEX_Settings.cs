@@ -142,14 +142,14 @@ namespace cydevex.Module.BusinessObjects.System
         {
             // The key is the static Guid, so every session resolves to the same record, and a
             // second row can never be inserted under another key.
-            CYDEVEX_Settings _settings = session.GetObjectByKey<CYDEVEX_Settings>(oid);
-            if (_settings is null)
+            CYDEVEX_Settings settings = session.GetObjectByKey<CYDEVEX_Settings>(oid);
+            if (settings is null)
             {
                 // AfterConstruction runs here, so the new object already carries the placeholder
                 // values and the fixed key.
-                _settings = new CYDEVEX_Settings(session);
+                settings = new CYDEVEX_Settings(session);
             }
-            return _settings;
+            return settings;
         }
 
         protected override void OnSaving()
