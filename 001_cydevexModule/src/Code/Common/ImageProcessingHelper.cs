@@ -22,8 +22,8 @@ namespace cydevex.Module.Code.Common
             try
             {
                 using var stream = new MemoryStream(sourceBytes);
-                using var sKStream = new SKManagedStream(stream);
-                using var codec = SKCodec.Create(sKStream);
+                using var skStream = new SKManagedStream(stream);
+                using var codec = SKCodec.Create(skStream);
 
                 if (codec == null)
                     return (sourceBytes, null); // Nije podržani format - vrati izvorni
