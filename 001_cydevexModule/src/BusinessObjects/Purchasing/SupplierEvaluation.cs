@@ -108,7 +108,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
             var currentUser = UserHelper.GetCurrentUser(Session);
             if (currentUser != null)
             {
-                EvaluatedBy = Session.GetObjectByKey<Employee>(((DevExpress.Persistent.BaseImpl.BaseObject)currentUser).Oid);
+                EvaluatedBy = Session.GetObjectByKey<Employee>(currentUser.Oid);
             }
 
             // The five default weights are 0.25, 0.20, 0.20, 0.20 and 0.15, which add up to 1.00,
