@@ -67,25 +67,25 @@ namespace cydevex.Module.Controllers.HR {
 
                         // FindItem returns null or another item type when the layout lacks a
                         // matching static text; the pattern match then skips that field.
-                        if (((CompositeView)View).FindItem("AbsenceLeft") is DevExpress.ExpressApp.Editors.StaticText tbLeft) {
+                        if (View.FindItem("AbsenceLeft") is DevExpress.ExpressApp.Editors.StaticText tbLeft) {
                             tbLeft.Text = nextDetail;
                         }
                     }
                 }
                 if (currentBalance != null) {
-                    if (((CompositeView)View).FindItem("AbsenceTotal") is DevExpress.ExpressApp.Editors.StaticText tbTotal) {
+                    if (View.FindItem("AbsenceTotal") is DevExpress.ExpressApp.Editors.StaticText tbTotal) {
                         tbTotal.Text = currentBalance.TotalInYear.ToString();
                     }
-                    if (((CompositeView)View).FindItem("AbsenceCarriedOver") is DevExpress.ExpressApp.Editors.StaticText tbCarried) {
+                    if (View.FindItem("AbsenceCarriedOver") is DevExpress.ExpressApp.Editors.StaticText tbCarried) {
                         tbCarried.Text = currentBalance.CarriedOver.ToString();
                     }
-                    if (((CompositeView)View).FindItem("AbsenceUsed") is DevExpress.ExpressApp.Editors.StaticText tbUsed) {
+                    if (View.FindItem("AbsenceUsed") is DevExpress.ExpressApp.Editors.StaticText tbUsed) {
                         tbUsed.Text = currentBalance.UsedDays.ToString();
                     }
-                    if (((CompositeView)View).FindItem("AbsenceWaiting") is DevExpress.ExpressApp.Editors.StaticText tbWaiting) {
+                    if (View.FindItem("AbsenceWaiting") is DevExpress.ExpressApp.Editors.StaticText tbWaiting) {
                         tbWaiting.Text = currentBalance.RequestedDays.ToString();
                     }
-                    if (((CompositeView)View).FindItem("AbsenceLeft") is DevExpress.ExpressApp.Editors.StaticText tbLeft) {
+                    if (View.FindItem("AbsenceLeft") is DevExpress.ExpressApp.Editors.StaticText tbLeft) {
                         // prikaz ostatka tekućeg odsustva
                         tbLeft.Text = nextDetail != null ? $"{currentBalance.Remaining} ({nextDetail})" : currentBalance.Remaining.ToString();
                     }
