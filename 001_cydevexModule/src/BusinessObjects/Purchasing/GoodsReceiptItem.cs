@@ -114,7 +114,7 @@ namespace cydevex.Module.BusinessObjects.Purchasing
 
 				// Ako artikl nije serijski, validacija prolazi. 
 				// Ako je serijski, broj zapisa u SerialNumbers mora biti identičan BaseQuantity
-				return !Item.RequiresSerialNumber || (decimal)SerialNumbers.Count == BaseQuantity;
+				return !Item.RequiresSerialNumber || SerialNumbers.Count == BaseQuantity;
 			}
 		}
 
