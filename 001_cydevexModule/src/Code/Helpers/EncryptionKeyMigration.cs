@@ -108,7 +108,7 @@ public static class EncryptionKeyMigration
                     new NotOperator(new FunctionOperator(
                         FunctionOperatorType.StartsWith,
                         new QueryOperand(column.Column, "N0"),
-                        new OperandValue("enc2:"))))
+                        new OperandValue(CryptoHelper.CurrentPrefix))))
                 : nonEmpty;
 
             // Values[0] is the key and Values[1] the encrypted value, in the order the two
