@@ -174,9 +174,8 @@ public static class EncryptionKeyMigration
                 converted++;
             }
 
-            var columnResult = new ColumnResult(
-                column.Table, column.Column, nonEmptyCount, alreadyCurrent, converted, failed);
-            results.Add(columnResult);
+            results.Add(new ColumnResult(
+                column.Table, column.Column, nonEmptyCount, alreadyCurrent, converted, failed));
             log($"{column.Table}.{column.Column}: {nonEmptyCount} values, {alreadyCurrent} already current, {converted} {(dryRun ? "to re-encrypt" : "re-encrypted")}, {failed} failed");
         }
 
