@@ -24,7 +24,7 @@ namespace cydevex.Module.Controllers.HR
 
         /// <summary>
         /// These base texts are reused at runtime with a year-split suffix appended, so the
-        /// initializer literals below are overwritten once the view activates.
+        /// initializer values below are overwritten once the view activates.
         /// </summary>
         private const string SubmitConfirmation = "Želite li poslati zahtjev na odobrenje?";
         private const string ApproveConfirmation = "Želite li odobriti ovaj zahtjev?";
@@ -35,7 +35,7 @@ namespace cydevex.Module.Controllers.HR
             submitAction = new SimpleAction(this, "SubmitRequestDetail", DevExpress.Persistent.Base.PredefinedCategory.RecordEdit)
             {
                 Caption = "Pošalji zahtjev",
-                ConfirmationMessage = "Želite li poslati zahtjev na odobrenje?",
+                ConfirmationMessage = SubmitConfirmation,
                 ImageName = "Actions_Send",
                 TargetObjectsCriteria = "Status == 'Draft'",
                 ToolTip = "Validira zahtjev, šalje na odobrenje i zatvara prozor.",
@@ -57,7 +57,7 @@ namespace cydevex.Module.Controllers.HR
             approveAction = new SimpleAction(this, "ApproveRequestDetail", DevExpress.Persistent.Base.PredefinedCategory.RecordEdit)
             {
                 Caption = "Odobri",
-                ConfirmationMessage = "Želite li odobriti ovaj zahtjev?",
+                ConfirmationMessage = ApproveConfirmation,
                 ImageName = "BO_Validation",
                 TargetObjectsCriteria = "Status == 'Submitted' Or Status == 'Draft'",
                 ToolTip = "Odobrava zahtjev i bilježi vrijeme.",
