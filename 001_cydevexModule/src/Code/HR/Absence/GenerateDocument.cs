@@ -194,7 +194,7 @@ public static class GenerateDocument {
 	private static string? GetPropertyValue(AbsenceRequest request, AbsenceBalance? balance, GetTemplate.TemplateMappingRule rule) {
 		try {
 			// An unknown entity name resolves to null and yields an empty value.
-			object? target = rule.Entity switch { "AbsenceRequest" => request, "Employee" => request.Employee, "Company" => CYDEVEX_Settings.GetInstance(request.Session).Company, "AbsenceBalance" => balance, "AbsenceSubType" => request.AbsenceSubType, "AbsenceDocument" => GetDocumentValues(request, balance), _ => null };
+			object? target = rule.Entity switch { "AbsenceRequest" => request, "Employee" => request.Employee, "Company" => CYDEVEX_Settings.GetInstance(request.Session).Company, "AbsenceBalance" => balance, "AbsenceSubType" => request.AbsenceSubType, GetTemplate.DocumentEntity => GetDocumentValues(request, balance), _ => null };
 
 			if (target == null) {
 				return "";

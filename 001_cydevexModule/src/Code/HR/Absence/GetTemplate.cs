@@ -54,11 +54,11 @@ public static class GetTemplate
 		new(5, "{{PunaAdresa}}",                      AbsenceCategory.Vacation, "Employee",        "FullAddress"),
 		new(6, "{{OIB}}",                             AbsenceCategory.Vacation, "Employee",        "OIB"),
 		new(7, "{{UkupnoGO}}",                        AbsenceCategory.Vacation, "AbsenceBalance",  "TotalEntitlement"),
-		new(8, "{{Godina}}",                          AbsenceCategory.Vacation, "AbsenceDocument", "Year"),
+		new(8, "{{Godina}}",                          AbsenceCategory.Vacation, DocumentEntity,    "Year"),
 		new(8, "{{PrenesenoDana}}",                   AbsenceCategory.Vacation, "AbsenceBalance",  "CarriedOver"),
 		new(9, "{{Period}}",                          AbsenceCategory.Vacation, "AbsenceRequest",  "Period"),
 		new(10,"{{UkupnoDana}}",                      AbsenceCategory.Vacation, "AbsenceRequest",  "TotalDays"),
-		new(13,"{{DioZahtjeva}}",                     AbsenceCategory.Vacation, "AbsenceDocument", "SplitPart"),
+		new(13,"{{DioZahtjeva}}",                     AbsenceCategory.Vacation, DocumentEntity,    "SplitPart"),
 		new(11,"{{Datum}}",                           AbsenceCategory.Vacation, "AbsenceRequest",  "ResponseDate"),
 
 		new(101,"{{PoslodavacNaziv}}",                AbsenceCategory.PaidLeave, "Company",        "Name"),
