@@ -236,8 +236,6 @@ namespace cydevex.Module.Controllers.Purchasing
 
             // Helper dates
             DateTime currentMonthStart = new DateTime(today.Year, today.Month, 1);
-            // Unused by the options below.
-            DateTime nextMonthStart = currentMonthStart.AddMonths(1);
 
             // 3. Last 3 Months (Previous Quarter): Month - 2, Month - 1, Month
             DateTime lastQStart = currentMonthStart.AddMonths(-2);
