@@ -98,8 +98,7 @@ public class LeadConversionController : ObjectViewController<DetailView, Lead>
         UpdateActionState();
         View.Refresh(true);
 
-        ShowViewStrategyBase strategy = Application.ShowViewStrategy;
-        strategy.ShowMessage(
+        Application.ShowViewStrategy.ShowMessage(
             $"Lead je uspješno akviziran i povezan s kupcem: {currentLead.CustomerCompany?.Name} " +
             $"(OIB: {currentLead.CustomerCompany?.Oib}).",
             InformationType.Success,
