@@ -92,8 +92,7 @@ namespace cydevex.Module.Controllers.Global
             // unsaved edits with the current view.
             IObjectSpace os = Application.CreateObjectSpace<Employee>();
             CollectionSourceBase cs = Application.CreateCollectionSource(os, typeof(Employee), "EmployeePhoneBook_ListView");
-            ListView lv = Application.CreateListView("EmployeePhoneBook_ListView", cs, true);
-            e.ShowViewParameters.CreatedView = lv;
+            e.ShowViewParameters.CreatedView = Application.CreateListView("EmployeePhoneBook_ListView", cs, true);
             e.ShowViewParameters.TargetWindow = TargetWindow.Current;
             return;
         }
