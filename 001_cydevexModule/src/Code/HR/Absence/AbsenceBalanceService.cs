@@ -610,7 +610,7 @@ public static class AbsenceBalanceService
         if (firstExpiredCarried + firstCarriedRestoreExpired + nextCarriedRestoreExpired > 0)
         {
             Tracing.Tracer.LogText(
-                $"Vacation days expired on release (card 13): employee {b.Employee?.Oid}, booked year {b.Year}, " +
+                $"Vacation days expired on release: employee {b.Employee?.Oid}, booked year {b.Year}, " +
                 $"carried-over days expired on row {b.Year}: {firstExpiredCarried}, " +
                 $"not carried over to {b.Year + 1}: {firstCarriedRestoreExpired}, not carried over to {b.Year + 2}: {nextCarriedRestoreExpired}, " +
                 $"request {r.Oid}, date {today:yyyy-MM-dd}.");
