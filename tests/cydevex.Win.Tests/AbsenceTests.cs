@@ -16,7 +16,7 @@ using UglyToad.PdfPig;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P4 HR absences through the program's application: the request workflow and its balance, the collective leave wizard, the absence document and the Gantt view.</summary>
+/// <summary>HR absences through the program's application: the request workflow and its balance, the collective leave wizard, the absence document and the Gantt view.</summary>
 [Collection(nameof(ServerFixture))]
 public class AbsenceTests
 {

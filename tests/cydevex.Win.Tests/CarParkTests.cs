@@ -7,7 +7,7 @@ using SkiaSharp;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P10: handover protocols (photos, signatures, finalizing) through the program's controllers.</summary>
+/// <summary>Handover protocols (photos, signatures, finalizing) through the program's controllers.</summary>
 [Collection(nameof(ServerFixture))]
 public class CarParkTests
 {

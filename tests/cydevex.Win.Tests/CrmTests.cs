@@ -15,7 +15,7 @@ using DevExpress.Persistent.Validation;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P3 CRM: court-register lookup (against the register stand-in), lead conversion, lead and company rules, global search.</summary>
+/// <summary>CRM: court-register lookup (against the register stand-in), lead conversion, lead and company rules, global search.</summary>
 [Collection(nameof(ServerFixture))]
 public class CrmTests : IClassFixture<CrmTests.CourtRegister>
 {

@@ -21,7 +21,7 @@ using Npgsql;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P5 employees (rules, lists, phonebook, My profile, send access data, org chart) and P6 shifts, through the program's application.</summary>
+/// <summary>Employees (rules, lists, phonebook, My profile, send access data, org chart) and shifts, through the program's application.</summary>
 [Collection(nameof(ServerFixture))]
 public class EmployeeTests
 {

@@ -6,7 +6,7 @@ using DevExpress.ExpressApp.Security;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P1: the program's application builder, and logon through the middle-tier stand-in as Program.cs wires it.</summary>
+/// <summary>The program's application builder, and logon through the middle-tier stand-in as Program.cs wires it.</summary>
 [Collection(nameof(ServerFixture))]
 public class PortalClientTests
 {

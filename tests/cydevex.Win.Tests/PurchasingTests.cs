@@ -15,7 +15,7 @@ using DevExpress.XtraReports.UI;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P8, P9: requisitions, supplier evaluations, goods receipts and BOM requirements through the program's controllers.</summary>
+/// <summary>Requisitions, supplier evaluations, goods receipts and BOM requirements through the program's controllers.</summary>
 [Collection(nameof(ServerFixture))]
 public class PurchasingTests
 {

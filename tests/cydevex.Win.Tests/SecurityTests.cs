@@ -16,7 +16,7 @@ using static cydevex.Win.Tests.EmployeeTests;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P7 security: password change and reset under the policy, protected system roles, the M365 authorize URL, SSO init and the Microsoft logon.</summary>
+/// <summary>Security: password change and reset under the policy, protected system roles, the M365 authorize URL, SSO init and the Microsoft logon.</summary>
 [Collection(nameof(ServerFixture))]
 public class SecurityTests
 {

@@ -14,7 +14,7 @@ using Microsoft.Extensions.Logging;
 
 namespace cydevex.Win.Tests;
 
-/// <summary>P11: calendar invitations queued as e-mails, the administrators' alert check, the error log, the mail flag.</summary>
+/// <summary>Calendar invitations queued as e-mails, the administrators' alert check, the error log, the mail flag.</summary>
 [Collection(nameof(ServerFixture))]
 public class TasksTests
 {

@@ -28,7 +28,7 @@ namespace DevExpress.ExpressApp {
         public IModelView Model { get; protected set; }
         public bool IsDisposed { get; private set; }
         public bool IsControlsCreated => isControlsCreated;
-        /// <summary>The control the shell made for the view (issue 8 fills it).</summary>
+        /// <summary>The control the shell made for the view (set by CreateControls).</summary>
         public object Control { get; protected set; }
         public Utils.BoolList AllowEdit { get; } = new(true);
 
