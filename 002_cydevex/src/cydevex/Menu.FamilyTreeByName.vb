@@ -10,138 +10,138 @@ Partial Public Class Menu
 
     ''' <summary>
     ''' Draws one page holding a five-generation tree of 1 + 2 + 4 + 8 + 16 = 31 boxes. Each box
-    ''' shows a ring number and, after " - ", a name, all read from a single row of PROCARVGEN2.
+    ''' shows a name and, after " - ", a ring number, all read from a single row of PROCARVGEN2.
     ''' </summary>
     Private Sub pa_RelatoriosNOME_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
 
-        Dim strANILHA As String
+        Dim varNpsq As String
         ' Every field starts as a single space. If the lookup fails partway, the fields not yet
         ' read stay blank and their boxes still print as " -  ".
-        strANILHA = " "
-        Dim strNOME_SO As String
-        strNOME_SO = " "
-        Dim strNOME_TO As String
-        strNOME_TO = " "
-        Dim strANILHA_1 As String
-        strANILHA_1 = " "
-        Dim strANILHA_2 As String
-        strANILHA_2 = " "
-        Dim strANILHA_3 As String
-        strANILHA_3 = " "
-        Dim strANILHA_4 As String
-        strANILHA_4 = " "
-        Dim strANILHA_5 As String
-        strANILHA_5 = " "
-        Dim strANILHA_6 As String
-        strANILHA_6 = " "
-        Dim strANILHA_7 As String
-        strANILHA_7 = " "
-        Dim strANILHA_8 As String
-        strANILHA_8 = " "
-        Dim strANILHA_A As String
-        strANILHA_A = " "
-        Dim strANILHA_B As String
-        strANILHA_B = " "
-        Dim strANILHA_C As String
-        strANILHA_C = " "
-        Dim strANILHA_D As String
-        strANILHA_D = " "
-        Dim strANILHA_E As String
-        strANILHA_E = " "
-        Dim strANILHA_F As String
-        strANILHA_F = " "
-        Dim strANILHA_G As String
-        strANILHA_G = " "
-        Dim strANILHA_H As String
-        strANILHA_H = " "
-        Dim strANILHA_I As String
-        strANILHA_I = " "
-        Dim strANILHA_J As String
-        strANILHA_J = " "
-        Dim strANILHA_K As String
-        strANILHA_K = " "
-        Dim strANILHA_L As String
-        strANILHA_L = " "
-        Dim strANILHA_N As String
-        strANILHA_N = " "
-        Dim strANILHA_O As String
-        strANILHA_O = " "
-        Dim strANILHA_P As String
-        strANILHA_P = " "
-        Dim strANILHA_Q As String
-        strANILHA_Q = " "
-        Dim strANILHA_R As String
-        strANILHA_R = " "
-        Dim strANILHA_S As String
-        strANILHA_S = " "
-        Dim strANILHA_T As String
-        strANILHA_T = " "
-        Dim strANILHA_U As String
-        strANILHA_U = " "
-        Dim strANILHA_X As String
-        strANILHA_X = " "
-        Dim strANILHA_Y As String
-        strANILHA_Y = " "
-        Dim strANILHA_W As String
-        strANILHA_W = " "
-        Dim strANILHA_Z As String
-        strANILHA_Z = " "
-        Dim strANILHA_AA As String
-        strANILHA_AA = " "
-        Dim strANILHA_BB As String
-        strANILHA_BB = " "
-        Dim strANILHA_CC As String
-        strANILHA_CC = " "
-        Dim strANILHA_DD As String
-        strANILHA_DD = " "
-        Dim strANILHA_EE As String
-        strANILHA_EE = " "
-        Dim strANILHA_FF As String
-        strANILHA_FF = " "
-        Dim strNOME_A As String
-        strNOME_A = " "
-        Dim strNOME_B As String
-        strNOME_B = " "
-        Dim strNOME_C As String
-        strNOME_C = " "
-        Dim strNOME_D As String
-        strNOME_D = " "
-        Dim strNOME_E As String
-        strNOME_E = " "
-        Dim strNOME_F As String
-        strNOME_F = " "
-        Dim strNOME_I As String
-        strNOME_I = " "
-        Dim strNOME_J As String
-        strNOME_J = " "
-        Dim strNOME_K As String
-        strNOME_K = " "
-        Dim strNOME_L As String
-        strNOME_L = " "
-        Dim strNOME_N As String
-        strNOME_N = " "
-        Dim strNOME_O As String
-        strNOME_O = " "
-        Dim strNOME_P As String
-        strNOME_P = " "
-        Dim strNOME_Q As String
-        strNOME_Q = " "
-        Dim strNOME_R As String
-        strNOME_R = " "
-        Dim strNOME_S As String
-        strNOME_S = " "
-        Dim strNOME_T As String
-        strNOME_T = " "
-        Dim strNOME_U As String
-        strNOME_U = " "
-        Dim strNOME_X As String
-        strNOME_X = " "
-        Dim strNOME_Y As String
-        strNOME_Y = " "
-        Dim strNOME_W As String
-        strNOME_W = " "
-        Dim strNOME_Z As String
-        strNOME_Z = " "
+        varNpsq = " "
+        Dim varApsq As String
+        varApsq = " "
+        Dim Sexo As String
+        Sexo = " "
+        Dim varNome_Pai As String
+        varNome_Pai = " "
+        Dim varNome_Mae As String
+        varNome_Mae = " "
+        Dim varNome_Avo1 As String
+        varNome_Avo1 = " "
+        Dim varNome_Avo2 As String
+        varNome_Avo2 = " "
+        Dim varNome_Avo3 As String
+        varNome_Avo3 = " "
+        Dim varNome_Avo4 As String
+        varNome_Avo4 = " "
+        Dim varNome_Bisavo1 As String
+        varNome_Bisavo1 = " "
+        Dim varNome_Bisavo2 As String
+        varNome_Bisavo2 = " "
+        Dim varNome_Bisavo3 As String
+        varNome_Bisavo3 = " "
+        Dim varNome_Bisavo4 As String
+        varNome_Bisavo4 = " "
+        Dim varNome_Bisavo5 As String
+        varNome_Bisavo5 = " "
+        Dim varNome_Bisavo6 As String
+        varNome_Bisavo6 = " "
+        Dim varNome_Bisavo7 As String
+        varNome_Bisavo7 = " "
+        Dim varNome_Bisavo8 As String
+        varNome_Bisavo8 = " "
+        Dim varAnilha_Bisavo1 As String
+        varAnilha_Bisavo1 = " "
+        Dim varAnilha_Bisavo2 As String
+        varAnilha_Bisavo2 = " "
+        Dim varNome_Trisavo1 As String
+        varNome_Trisavo1 = " "
+        Dim varNome_Trisavo2 As String
+        varNome_Trisavo2 = " "
+        Dim varNome_Trisavo3 As String
+        varNome_Trisavo3 = " "
+        Dim varNome_Trisavo4 As String
+        varNome_Trisavo4 = " "
+        Dim varNome_Trisavo5 As String
+        varNome_Trisavo5 = " "
+        Dim varNome_Trisavo6 As String
+        varNome_Trisavo6 = " "
+        Dim varNome_Trisavo7 As String
+        varNome_Trisavo7 = " "
+        Dim varNome_Trisavo8 As String
+        varNome_Trisavo8 = " "
+        Dim varNome_Trisavo9 As String
+        varNome_Trisavo9 = " "
+        Dim varNome_Trisavo10 As String
+        varNome_Trisavo10 = " "
+        Dim varNome_Trisavo11 As String
+        varNome_Trisavo11 = " "
+        Dim varNome_Trisavo12 As String
+        varNome_Trisavo12 = " "
+        Dim varNome_Trisavo13 As String
+        varNome_Trisavo13 = " "
+        Dim varNome_Trisavo14 As String
+        varNome_Trisavo14 = " "
+        Dim varNome_Trisavo15 As String
+        varNome_Trisavo15 = " "
+        Dim varNome_Trisavo16 As String
+        varNome_Trisavo16 = " "
+        Dim varAnilha_Pai As String
+        varAnilha_Pai = " "
+        Dim varAnilha_Mae As String
+        varAnilha_Mae = " "
+        Dim varAnilha_Avo1 As String
+        varAnilha_Avo1 = " "
+        Dim varAnilha_Avo2 As String
+        varAnilha_Avo2 = " "
+        Dim varAnilha_Avo3 As String
+        varAnilha_Avo3 = " "
+        Dim varAnilha_Avo4 As String
+        varAnilha_Avo4 = " "
+        Dim varAnilha_Bisavo3 As String
+        varAnilha_Bisavo3 = " "
+        Dim varAnilha_Bisavo4 As String
+        varAnilha_Bisavo4 = " "
+        Dim varAnilha_Bisavo5 As String
+        varAnilha_Bisavo5 = " "
+        Dim varAnilha_Bisavo6 As String
+        varAnilha_Bisavo6 = " "
+        Dim varAnilha_Bisavo7 As String
+        varAnilha_Bisavo7 = " "
+        Dim varAnilha_Bisavo8 As String
+        varAnilha_Bisavo8 = " "
+        Dim varAnilha_Trisavo1 As String
+        varAnilha_Trisavo1 = " "
+        Dim varAnilha_Trisavo2 As String
+        varAnilha_Trisavo2 = " "
+        Dim varAnilha_Trisavo3 As String
+        varAnilha_Trisavo3 = " "
+        Dim varAnilha_Trisavo4 As String
+        varAnilha_Trisavo4 = " "
+        Dim varAnilha_Trisavo5 As String
+        varAnilha_Trisavo5 = " "
+        Dim varAnilha_Trisavo6 As String
+        varAnilha_Trisavo6 = " "
+        Dim varAnilha_Trisavo7 As String
+        varAnilha_Trisavo7 = " "
+        Dim varAnilha_Trisavo8 As String
+        varAnilha_Trisavo8 = " "
+        Dim varAnilha_Trisavo9 As String
+        varAnilha_Trisavo9 = " "
+        Dim varAnilha_Trisavo10 As String
+        varAnilha_Trisavo10 = " "
+        Dim varAnilha_Trisavo11 As String
+        varAnilha_Trisavo11 = " "
+        Dim varAnilha_Trisavo12 As String
+        varAnilha_Trisavo12 = " "
+        Dim varAnilha_Trisavo13 As String
+        varAnilha_Trisavo13 = " "
+        Dim varAnilha_Trisavo14 As String
+        varAnilha_Trisavo14 = " "
+        Dim varAnilha_Trisavo15 As String
+        varAnilha_Trisavo15 = " "
+        Dim varAnilha_Trisavo16 As String
+        varAnilha_Trisavo16 = " "
         Dim xPosL As Single
         Dim yPosL As Single
         Dim xSizeL As Single
@@ -241,78 +241,78 @@ Partial Public Class Menu
                 .Fill(varDtSt7, "Plantel")
             End With
             ' Only the first row is used, and the column order is the contract with PROCARVGEN2.
-            ' Column 0 is the ring, 1 the name and 2 the sex, and columns 3 to 62 are ring and
-            ' name pairs in drawing order, 63 columns in all. With no matching row, Rows(0) throws
+            ' Column 0 is the name, 1 the ring and 2 the sex, and columns 3 to 62 are name and
+            ' ring pairs in drawing order, 63 columns in all. With no matching row, Rows(0) throws
             ' and the tree prints blank. A NULL column turns into an empty string through
             ' ToString.
-            strANILHA = varDtSt7.Tables(0).Rows(0).Item(0).ToString
-            strNOME_SO = varDtSt7.Tables(0).Rows(0).Item(1).ToString
-            strNOME_TO = varDtSt7.Tables(0).Rows(0).Item(2).ToString
-            strANILHA_1 = varDtSt7.Tables(0).Rows(0).Item(3).ToString
-            strANILHA_AA = varDtSt7.Tables(0).Rows(0).Item(4).ToString
-            strANILHA_2 = varDtSt7.Tables(0).Rows(0).Item(5).ToString
-            strANILHA_BB = varDtSt7.Tables(0).Rows(0).Item(6).ToString
-            strANILHA_3 = varDtSt7.Tables(0).Rows(0).Item(7).ToString
-            strANILHA_CC = varDtSt7.Tables(0).Rows(0).Item(8).ToString
-            strANILHA_4 = varDtSt7.Tables(0).Rows(0).Item(9).ToString
-            strANILHA_DD = varDtSt7.Tables(0).Rows(0).Item(10).ToString
-            strANILHA_5 = varDtSt7.Tables(0).Rows(0).Item(11).ToString
-            strANILHA_EE = varDtSt7.Tables(0).Rows(0).Item(12).ToString
-            strANILHA_6 = varDtSt7.Tables(0).Rows(0).Item(13).ToString
-            strANILHA_FF = varDtSt7.Tables(0).Rows(0).Item(14).ToString
-            strANILHA_7 = varDtSt7.Tables(0).Rows(0).Item(15).ToString
+            varNpsq = varDtSt7.Tables(0).Rows(0).Item(0).ToString
+            varApsq = varDtSt7.Tables(0).Rows(0).Item(1).ToString
+            Sexo = varDtSt7.Tables(0).Rows(0).Item(2).ToString
+            varNome_Pai = varDtSt7.Tables(0).Rows(0).Item(3).ToString
+            varAnilha_Pai = varDtSt7.Tables(0).Rows(0).Item(4).ToString
+            varNome_Mae = varDtSt7.Tables(0).Rows(0).Item(5).ToString
+            varAnilha_Mae = varDtSt7.Tables(0).Rows(0).Item(6).ToString
+            varNome_Avo1 = varDtSt7.Tables(0).Rows(0).Item(7).ToString
+            varAnilha_Avo1 = varDtSt7.Tables(0).Rows(0).Item(8).ToString
+            varNome_Avo2 = varDtSt7.Tables(0).Rows(0).Item(9).ToString
+            varAnilha_Avo2 = varDtSt7.Tables(0).Rows(0).Item(10).ToString
+            varNome_Avo3 = varDtSt7.Tables(0).Rows(0).Item(11).ToString
+            varAnilha_Avo3 = varDtSt7.Tables(0).Rows(0).Item(12).ToString
+            varNome_Avo4 = varDtSt7.Tables(0).Rows(0).Item(13).ToString
+            varAnilha_Avo4 = varDtSt7.Tables(0).Rows(0).Item(14).ToString
+            varNome_Bisavo1 = varDtSt7.Tables(0).Rows(0).Item(15).ToString
             ' Columns 15 to 18 fill the first two fourth-generation boxes. The other six come from
             ' columns 19 to 30.
-            strANILHA_G = varDtSt7.Tables(0).Rows(0).Item(16).ToString
-            strANILHA_8 = varDtSt7.Tables(0).Rows(0).Item(17).ToString
-            strANILHA_H = varDtSt7.Tables(0).Rows(0).Item(18).ToString
+            varAnilha_Bisavo1 = varDtSt7.Tables(0).Rows(0).Item(16).ToString
+            varNome_Bisavo2 = varDtSt7.Tables(0).Rows(0).Item(17).ToString
+            varAnilha_Bisavo2 = varDtSt7.Tables(0).Rows(0).Item(18).ToString
 
-            strANILHA_A = varDtSt7.Tables(0).Rows(0).Item(19).ToString
-            strNOME_A = varDtSt7.Tables(0).Rows(0).Item(20).ToString
-            strANILHA_B = varDtSt7.Tables(0).Rows(0).Item(21).ToString
-            strNOME_B = varDtSt7.Tables(0).Rows(0).Item(22).ToString
-            strANILHA_C = varDtSt7.Tables(0).Rows(0).Item(23).ToString
-            strNOME_C = varDtSt7.Tables(0).Rows(0).Item(24).ToString
+            varNome_Bisavo3 = varDtSt7.Tables(0).Rows(0).Item(19).ToString
+            varAnilha_Bisavo3 = varDtSt7.Tables(0).Rows(0).Item(20).ToString
+            varNome_Bisavo4 = varDtSt7.Tables(0).Rows(0).Item(21).ToString
+            varAnilha_Bisavo4 = varDtSt7.Tables(0).Rows(0).Item(22).ToString
+            varNome_Bisavo5 = varDtSt7.Tables(0).Rows(0).Item(23).ToString
+            varAnilha_Bisavo5 = varDtSt7.Tables(0).Rows(0).Item(24).ToString
 
-            strANILHA_D = varDtSt7.Tables(0).Rows(0).Item(25).ToString
-            strNOME_D = varDtSt7.Tables(0).Rows(0).Item(26).ToString
-            strANILHA_E = varDtSt7.Tables(0).Rows(0).Item(27).ToString
-            strNOME_E = varDtSt7.Tables(0).Rows(0).Item(28).ToString
-            strANILHA_F = varDtSt7.Tables(0).Rows(0).Item(29).ToString
-            strNOME_F = varDtSt7.Tables(0).Rows(0).Item(30).ToString
-            strANILHA_I = varDtSt7.Tables(0).Rows(0).Item(31).ToString
-            strNOME_I = varDtSt7.Tables(0).Rows(0).Item(32).ToString
-            strANILHA_J = varDtSt7.Tables(0).Rows(0).Item(33).ToString
-            strNOME_J = varDtSt7.Tables(0).Rows(0).Item(34).ToString
-            strANILHA_K = varDtSt7.Tables(0).Rows(0).Item(35).ToString
-            strNOME_K = varDtSt7.Tables(0).Rows(0).Item(36).ToString
-            strANILHA_L = varDtSt7.Tables(0).Rows(0).Item(37).ToString
-            strNOME_L = varDtSt7.Tables(0).Rows(0).Item(38).ToString
+            varNome_Bisavo6 = varDtSt7.Tables(0).Rows(0).Item(25).ToString
+            varAnilha_Bisavo6 = varDtSt7.Tables(0).Rows(0).Item(26).ToString
+            varNome_Bisavo7 = varDtSt7.Tables(0).Rows(0).Item(27).ToString
+            varAnilha_Bisavo7 = varDtSt7.Tables(0).Rows(0).Item(28).ToString
+            varNome_Bisavo8 = varDtSt7.Tables(0).Rows(0).Item(29).ToString
+            varAnilha_Bisavo8 = varDtSt7.Tables(0).Rows(0).Item(30).ToString
+            varNome_Trisavo1 = varDtSt7.Tables(0).Rows(0).Item(31).ToString
+            varAnilha_Trisavo1 = varDtSt7.Tables(0).Rows(0).Item(32).ToString
+            varNome_Trisavo2 = varDtSt7.Tables(0).Rows(0).Item(33).ToString
+            varAnilha_Trisavo2 = varDtSt7.Tables(0).Rows(0).Item(34).ToString
+            varNome_Trisavo3 = varDtSt7.Tables(0).Rows(0).Item(35).ToString
+            varAnilha_Trisavo3 = varDtSt7.Tables(0).Rows(0).Item(36).ToString
+            varNome_Trisavo4 = varDtSt7.Tables(0).Rows(0).Item(37).ToString
+            varAnilha_Trisavo4 = varDtSt7.Tables(0).Rows(0).Item(38).ToString
 
-            strANILHA_N = varDtSt7.Tables(0).Rows(0).Item(39).ToString
-            strNOME_N = varDtSt7.Tables(0).Rows(0).Item(40).ToString
-            strANILHA_O = varDtSt7.Tables(0).Rows(0).Item(41).ToString
-            strNOME_O = varDtSt7.Tables(0).Rows(0).Item(42).ToString
-            strANILHA_P = varDtSt7.Tables(0).Rows(0).Item(43).ToString
-            strNOME_P = varDtSt7.Tables(0).Rows(0).Item(44).ToString
-            strANILHA_Q = varDtSt7.Tables(0).Rows(0).Item(45).ToString
-            strNOME_Q = varDtSt7.Tables(0).Rows(0).Item(46).ToString
-            strANILHA_R = varDtSt7.Tables(0).Rows(0).Item(47).ToString
-            strNOME_R = varDtSt7.Tables(0).Rows(0).Item(48).ToString
-            strANILHA_S = varDtSt7.Tables(0).Rows(0).Item(49).ToString
-            strNOME_S = varDtSt7.Tables(0).Rows(0).Item(50).ToString
-            strANILHA_T = varDtSt7.Tables(0).Rows(0).Item(51).ToString
-            strNOME_T = varDtSt7.Tables(0).Rows(0).Item(52).ToString
-            strANILHA_U = varDtSt7.Tables(0).Rows(0).Item(53).ToString
-            strNOME_U = varDtSt7.Tables(0).Rows(0).Item(54).ToString
-            strANILHA_X = varDtSt7.Tables(0).Rows(0).Item(55).ToString
-            strNOME_X = varDtSt7.Tables(0).Rows(0).Item(56).ToString
-            strANILHA_Y = varDtSt7.Tables(0).Rows(0).Item(57).ToString
-            strNOME_Y = varDtSt7.Tables(0).Rows(0).Item(58).ToString
-            strANILHA_W = varDtSt7.Tables(0).Rows(0).Item(59).ToString
-            strNOME_W = varDtSt7.Tables(0).Rows(0).Item(60).ToString
-            strANILHA_Z = varDtSt7.Tables(0).Rows(0).Item(61).ToString
-            strNOME_Z = varDtSt7.Tables(0).Rows(0).Item(62).ToString
+            varNome_Trisavo5 = varDtSt7.Tables(0).Rows(0).Item(39).ToString
+            varAnilha_Trisavo5 = varDtSt7.Tables(0).Rows(0).Item(40).ToString
+            varNome_Trisavo6 = varDtSt7.Tables(0).Rows(0).Item(41).ToString
+            varAnilha_Trisavo6 = varDtSt7.Tables(0).Rows(0).Item(42).ToString
+            varNome_Trisavo7 = varDtSt7.Tables(0).Rows(0).Item(43).ToString
+            varAnilha_Trisavo7 = varDtSt7.Tables(0).Rows(0).Item(44).ToString
+            varNome_Trisavo8 = varDtSt7.Tables(0).Rows(0).Item(45).ToString
+            varAnilha_Trisavo8 = varDtSt7.Tables(0).Rows(0).Item(46).ToString
+            varNome_Trisavo9 = varDtSt7.Tables(0).Rows(0).Item(47).ToString
+            varAnilha_Trisavo9 = varDtSt7.Tables(0).Rows(0).Item(48).ToString
+            varNome_Trisavo10 = varDtSt7.Tables(0).Rows(0).Item(49).ToString
+            varAnilha_Trisavo10 = varDtSt7.Tables(0).Rows(0).Item(50).ToString
+            varNome_Trisavo11 = varDtSt7.Tables(0).Rows(0).Item(51).ToString
+            varAnilha_Trisavo11 = varDtSt7.Tables(0).Rows(0).Item(52).ToString
+            varNome_Trisavo12 = varDtSt7.Tables(0).Rows(0).Item(53).ToString
+            varAnilha_Trisavo12 = varDtSt7.Tables(0).Rows(0).Item(54).ToString
+            varNome_Trisavo13 = varDtSt7.Tables(0).Rows(0).Item(55).ToString
+            varAnilha_Trisavo13 = varDtSt7.Tables(0).Rows(0).Item(56).ToString
+            varNome_Trisavo14 = varDtSt7.Tables(0).Rows(0).Item(57).ToString
+            varAnilha_Trisavo14 = varDtSt7.Tables(0).Rows(0).Item(58).ToString
+            varNome_Trisavo15 = varDtSt7.Tables(0).Rows(0).Item(59).ToString
+            varAnilha_Trisavo15 = varDtSt7.Tables(0).Rows(0).Item(60).ToString
+            varNome_Trisavo16 = varDtSt7.Tables(0).Rows(0).Item(61).ToString
+            varAnilha_Trisavo16 = varDtSt7.Tables(0).Rows(0).Item(62).ToString
 
         Catch err As Exception
             ' Any failure ends up here: no row, fewer than 63 columns, or a missing database.
@@ -327,10 +327,10 @@ Partial Public Class Menu
 
         ' Only the bird itself is coloured from data. The match is exact and case-sensitive, so
         ' anything other than "F" or "M", including the blank default, draws in black.
-        If strNOME_TO = "F" Then
+        If Sexo = "F" Then
             myBrush9L2 = Color.Pink
             myBrush_N1L2 = Color.DarkRed
-        ElseIf strNOME_TO = "M" Then
+        ElseIf Sexo = "M" Then
             myBrush9L2 = Color.Blue
             myBrush_N1L2 = Color.DarkBlue
         Else
@@ -350,7 +350,7 @@ Partial Public Class Menu
         Dim myBrushL4 As New System.Drawing.SolidBrush(Drawing.Color.DarkRed)
 
         e.Graphics.DrawRectangle(myPenL3, xPosL + 294, 180, 380, 30)
-        e.Graphics.DrawString(strANILHA.ToString & " - " & strNOME_SO.ToString, myFont, myBrushL1, myCoord_01L, DrawStringFormatL)
+        e.Graphics.DrawString(varNpsq.ToString & " - " & varApsq.ToString, myFont, myBrushL1, myCoord_01L, DrawStringFormatL)
 
         ' The connector coordinates are absolute and ignore xPosL. They meet the box centres only
         ' when the left margin is about 100. For example, the bird's centre is 100 + 294 + 190 =
@@ -361,10 +361,10 @@ Partial Public Class Menu
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.DarkGray), 580, 220, 390, 260)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 65, 270, 350, 30)
-        e.Graphics.DrawString(strANILHA_1.ToString & " - " & strANILHA_AA.ToString, myFont, myBrushL2, myCoord_02L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Pai.ToString & " - " & varAnilha_Pai.ToString, myFont, myBrushL2, myCoord_02L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 548, 270, 350, 30)
-        e.Graphics.DrawString(strANILHA_2.ToString & " - " & strANILHA_BB.ToString, myFont, myBrushL4, myCoord_03L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Mae.ToString & " - " & varAnilha_Mae.ToString, myFont, myBrushL4, myCoord_03L, DrawStringFormatL)
 
 
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.DarkGray), 342, 310, 410, 350)
@@ -377,16 +377,16 @@ Partial Public Class Menu
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.DarkGray), 825, 310, 757, 350)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 10, 360, 220, 30)
-        e.Graphics.DrawString(strANILHA_3.ToString & " - " & strANILHA_CC.ToString, myFont, myBrushL2, myCoord_04L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Avo1.ToString & " - " & varAnilha_Avo1.ToString, myFont, myBrushL2, myCoord_04L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 252, 360, 220, 30)
-        e.Graphics.DrawString(strANILHA_4.ToString & " - " & strANILHA_DD.ToString, myFont, myBrushL4, myCoord_05L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Avo2.ToString & " - " & varAnilha_Avo2.ToString, myFont, myBrushL4, myCoord_05L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 495, 360, 220, 30)
-        e.Graphics.DrawString(strANILHA_5.ToString & " - " & strANILHA_EE.ToString, myFont, myBrushL2, myCoord_06L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Avo3.ToString & " - " & varAnilha_Avo3.ToString, myFont, myBrushL2, myCoord_06L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 740, 360, 220, 30)
-        e.Graphics.DrawString(strANILHA_6.ToString & " - " & strANILHA_FF.ToString, myFont, myBrushL4, myCoord_07L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Avo4.ToString & " - " & varAnilha_Avo4.ToString, myFont, myBrushL4, myCoord_07L, DrawStringFormatL)
 
 
         ' Each pair of lines fans out from just under a third-generation box toward the two
@@ -410,28 +410,28 @@ Partial Public Class Menu
 
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 0, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_7.ToString & " - " & strANILHA_G.ToString, myFont, myBrushL2, myCoord_08L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo1.ToString & " - " & varAnilha_Bisavo1.ToString, myFont, myBrushL2, myCoord_08L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 122, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_8.ToString & " - " & strANILHA_H.ToString, myFont, myBrushL4, myCoord_09L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo2.ToString & " - " & varAnilha_Bisavo2.ToString, myFont, myBrushL4, myCoord_09L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 244, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_A.ToString & " - " & strNOME_A.ToString, myFont, myBrushL2, myCoord_10L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo3.ToString & " - " & varAnilha_Bisavo3.ToString, myFont, myBrushL2, myCoord_10L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 366, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_B.ToString & " - " & strNOME_B.ToString, myFont, myBrushL4, myCoord_11L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo4.ToString & " - " & varAnilha_Bisavo4.ToString, myFont, myBrushL4, myCoord_11L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 488, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_C.ToString & " - " & strNOME_C.ToString, myFont, myBrushL2, myCoord_12L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo5.ToString & " - " & varAnilha_Bisavo5.ToString, myFont, myBrushL2, myCoord_12L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 610, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_D.ToString & " - " & strNOME_D.ToString, myFont, myBrushL4, myCoord_13L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo6.ToString & " - " & varAnilha_Bisavo6.ToString, myFont, myBrushL4, myCoord_13L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 732, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_E.ToString & " - " & strNOME_E.ToString, myFont, myBrushL2, myCoord_14L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo7.ToString & " - " & varAnilha_Bisavo7.ToString, myFont, myBrushL2, myCoord_14L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 852, 450, 118, 60)
-        e.Graphics.DrawString(strANILHA_F.ToString & " - " & strNOME_F.ToString, myFont, myBrushL4, myCoord_15L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Bisavo8.ToString & " - " & varAnilha_Bisavo8.ToString, myFont, myBrushL4, myCoord_15L, DrawStringFormatL)
 
         ' The rotation turns about the page origin, not about a box. A world point (X, Y) lands on
         ' the page at (-Y, X). The rotation stays in effect for the rest of this handler, so
@@ -442,52 +442,52 @@ Partial Public Class Menu
         ' vertical strip at page x 120 to 150 and y 540 to 760, just below the fourth row, which
         ' ends at y 510. Boxes within a pair are 46 apart, and pairs are 76 apart.
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -150, 220, 30)
-        e.Graphics.DrawString(strANILHA_I.ToString & " - " & strNOME_I.ToString, myFont, myBrushL2, myCoord_16L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo1.ToString & " - " & varAnilha_Trisavo1.ToString, myFont, myBrushL2, myCoord_16L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -196, 220, 30)
-        e.Graphics.DrawString(strANILHA_J.ToString & " - " & strNOME_J.ToString, myFont, myBrushL4, myCoord_17L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo2.ToString & " - " & varAnilha_Trisavo2.ToString, myFont, myBrushL4, myCoord_17L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -272, 220, 30)
-        e.Graphics.DrawString(strANILHA_K.ToString & " - " & strNOME_K.ToString, myFont, myBrushL2, myCoord_18L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo3.ToString & " - " & varAnilha_Trisavo3.ToString, myFont, myBrushL2, myCoord_18L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -318, 220, 30)
-        e.Graphics.DrawString(strANILHA_L.ToString & " - " & strNOME_L.ToString, myFont, myBrushL4, myCoord_19L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo4.ToString & " - " & varAnilha_Trisavo4.ToString, myFont, myBrushL4, myCoord_19L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -394, 220, 30)
-        e.Graphics.DrawString(strANILHA_N.ToString & " - " & strNOME_N.ToString, myFont, myBrushL2, myCoord_21L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo5.ToString & " - " & varAnilha_Trisavo5.ToString, myFont, myBrushL2, myCoord_21L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -440, 220, 30)
-        e.Graphics.DrawString(strANILHA_O.ToString & " - " & strNOME_O.ToString, myFont, myBrushL4, myCoord_22L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo6.ToString & " - " & varAnilha_Trisavo6.ToString, myFont, myBrushL4, myCoord_22L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -516, 220, 30)
-        e.Graphics.DrawString(strANILHA_P.ToString & " - " & strNOME_P.ToString, myFont, myBrushL2, myCoord_23L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo7.ToString & " - " & varAnilha_Trisavo7.ToString, myFont, myBrushL2, myCoord_23L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -562, 220, 30)
-        e.Graphics.DrawString(strANILHA_Q.ToString & " - " & strNOME_Q.ToString, myFont, myBrushL4, myCoord_24L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo8.ToString & " - " & varAnilha_Trisavo8.ToString, myFont, myBrushL4, myCoord_24L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -638, 220, 30)
-        e.Graphics.DrawString(strANILHA_R.ToString & " - " & strNOME_R.ToString, myFont, myBrushL2, myCoord_25L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo9.ToString & " - " & varAnilha_Trisavo9.ToString, myFont, myBrushL2, myCoord_25L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -684, 220, 30)
-        e.Graphics.DrawString(strANILHA_S.ToString & " - " & strNOME_S.ToString, myFont, myBrushL4, myCoord_26L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo10.ToString & " - " & varAnilha_Trisavo10.ToString, myFont, myBrushL4, myCoord_26L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -760, 220, 30)
-        e.Graphics.DrawString(strANILHA_T.ToString & " - " & strNOME_T.ToString, myFont, myBrushL2, myCoord_27L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo11.ToString & " - " & varAnilha_Trisavo11.ToString, myFont, myBrushL2, myCoord_27L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -806, 220, 30)
-        e.Graphics.DrawString(strANILHA_U.ToString & " - " & strNOME_U.ToString, myFont, myBrushL4, myCoord_28L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo12.ToString & " - " & varAnilha_Trisavo12.ToString, myFont, myBrushL4, myCoord_28L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -882, 220, 30)
-        e.Graphics.DrawString(strANILHA_X.ToString & " - " & strNOME_X.ToString, myFont, myBrushL2, myCoord_29L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo13.ToString & " - " & varAnilha_Trisavo13.ToString, myFont, myBrushL2, myCoord_29L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -928, 220, 30)
-        e.Graphics.DrawString(strANILHA_Y.ToString & " - " & strNOME_Y.ToString, myFont, myBrushL4, myCoord_30L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo14.ToString & " - " & varAnilha_Trisavo14.ToString, myFont, myBrushL4, myCoord_30L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -1004, 220, 30)
-        e.Graphics.DrawString(strANILHA_W.ToString & " - " & strNOME_W.ToString, myFont, myBrushL2, myCoord_31L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo15.ToString & " - " & varAnilha_Trisavo15.ToString, myFont, myBrushL2, myCoord_31L, DrawStringFormatL)
 
         e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -1050, 220, 30)
-        e.Graphics.DrawString(strANILHA_Z.ToString & " - " & strNOME_Z.ToString, myFont, myBrushL4, myCoord_32L, DrawStringFormatL)
+        e.Graphics.DrawString(varNome_Trisavo16.ToString & " - " & varAnilha_Trisavo16.ToString, myFont, myBrushL4, myCoord_32L, DrawStringFormatL)
 
     End Sub
 
