@@ -322,35 +322,35 @@ Partial Public Class Menu
         mySqlDtAdp7 = Nothing
         varDtSt7 = Nothing
         prm7 = Nothing
-        Dim myBrush9L2 As Color
-        Dim myBrush_N1L2 As Color
+        Dim Cor1 As Color
+        Dim Cor2 As Color
 
         ' Only the bird itself is coloured from data. The match is exact and case-sensitive, so
         ' anything other than "F" or "M", including the blank default, draws in black.
         If Sexo = "F" Then
-            myBrush9L2 = Color.Pink
-            myBrush_N1L2 = Color.DarkRed
+            Cor1 = Color.Pink
+            Cor2 = Color.DarkRed
         ElseIf Sexo = "M" Then
-            myBrush9L2 = Color.Blue
-            myBrush_N1L2 = Color.DarkBlue
+            Cor1 = Color.Blue
+            Cor2 = Color.DarkBlue
         Else
-            myBrush9L2 = Color.Black
-            myBrush_N1L2 = Color.Black
+            Cor1 = Color.Black
+            Cor2 = Color.Black
         End If
 
-        Dim myPenL3 As New System.Drawing.Pen(myBrush9L2)
-        Dim myBrushL1 As New System.Drawing.SolidBrush(myBrush_N1L2)
+        Dim printPenLinha As New System.Drawing.Pen(Cor1)
+        Dim drawBrush As New System.Drawing.SolidBrush(Cor2)
 
         ' The ancestor colours depend on position, not on data. In every pair the left box uses
         ' blue with dark-blue text, and the right box uses pink with dark-red text.
-        Dim myPenL5 As New System.Drawing.Pen(Drawing.Color.Blue)
-        Dim myBrushL2 As New System.Drawing.SolidBrush(Drawing.Color.DarkBlue)
+        Dim blue As New System.Drawing.Pen(Drawing.Color.Blue)
+        Dim blueBrush As New System.Drawing.SolidBrush(Drawing.Color.DarkBlue)
 
-        Dim myPenL8 As New System.Drawing.Pen(Drawing.Color.Pink)
-        Dim myBrushL4 As New System.Drawing.SolidBrush(Drawing.Color.DarkRed)
+        Dim rosa As New System.Drawing.Pen(Drawing.Color.Pink)
+        Dim rosaBrush As New System.Drawing.SolidBrush(Drawing.Color.DarkRed)
 
-        e.Graphics.DrawRectangle(myPenL3, xPosL + 294, 180, 380, 30)
-        e.Graphics.DrawString(varNpsq.ToString & " - " & varApsq.ToString, myFont, myBrushL1, myCoord_01L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(printPenLinha, xPosL + 294, 180, 380, 30)
+        e.Graphics.DrawString(varNpsq.ToString & " - " & varApsq.ToString, myFont, drawBrush, myCoord_01L, DrawStringFormatL)
 
         ' The connector coordinates are absolute and ignore xPosL. They meet the box centres only
         ' when the left margin is about 100. For example, the bird's centre is 100 + 294 + 190 =
@@ -360,11 +360,11 @@ Partial Public Class Menu
 
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.DarkGray), 580, 220, 390, 260)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 65, 270, 350, 30)
-        e.Graphics.DrawString(varNome_Pai.ToString & " - " & varAnilha_Pai.ToString, myFont, myBrushL2, myCoord_02L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 65, 270, 350, 30)
+        e.Graphics.DrawString(varNome_Pai.ToString & " - " & varAnilha_Pai.ToString, myFont, blueBrush, myCoord_02L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 548, 270, 350, 30)
-        e.Graphics.DrawString(varNome_Mae.ToString & " - " & varAnilha_Mae.ToString, myFont, myBrushL4, myCoord_03L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 548, 270, 350, 30)
+        e.Graphics.DrawString(varNome_Mae.ToString & " - " & varAnilha_Mae.ToString, myFont, rosaBrush, myCoord_03L, DrawStringFormatL)
 
 
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.DarkGray), 342, 310, 410, 350)
@@ -376,17 +376,17 @@ Partial Public Class Menu
 
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.DarkGray), 825, 310, 757, 350)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 10, 360, 220, 30)
-        e.Graphics.DrawString(varNome_Avo1.ToString & " - " & varAnilha_Avo1.ToString, myFont, myBrushL2, myCoord_04L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 10, 360, 220, 30)
+        e.Graphics.DrawString(varNome_Avo1.ToString & " - " & varAnilha_Avo1.ToString, myFont, blueBrush, myCoord_04L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 252, 360, 220, 30)
-        e.Graphics.DrawString(varNome_Avo2.ToString & " - " & varAnilha_Avo2.ToString, myFont, myBrushL4, myCoord_05L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 252, 360, 220, 30)
+        e.Graphics.DrawString(varNome_Avo2.ToString & " - " & varAnilha_Avo2.ToString, myFont, rosaBrush, myCoord_05L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 495, 360, 220, 30)
-        e.Graphics.DrawString(varNome_Avo3.ToString & " - " & varAnilha_Avo3.ToString, myFont, myBrushL2, myCoord_06L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 495, 360, 220, 30)
+        e.Graphics.DrawString(varNome_Avo3.ToString & " - " & varAnilha_Avo3.ToString, myFont, blueBrush, myCoord_06L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 740, 360, 220, 30)
-        e.Graphics.DrawString(varNome_Avo4.ToString & " - " & varAnilha_Avo4.ToString, myFont, myBrushL4, myCoord_07L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 740, 360, 220, 30)
+        e.Graphics.DrawString(varNome_Avo4.ToString & " - " & varAnilha_Avo4.ToString, myFont, rosaBrush, myCoord_07L, DrawStringFormatL)
 
 
         ' Each pair of lines fans out from just under a third-generation box toward the two
@@ -409,29 +409,29 @@ Partial Public Class Menu
         e.Graphics.DrawLine(New System.Drawing.Pen(System.Drawing.Color.DarkGray), 952, 400, 884, 440)
 
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 0, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo1.ToString & " - " & varAnilha_Bisavo1.ToString, myFont, myBrushL2, myCoord_08L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 0, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo1.ToString & " - " & varAnilha_Bisavo1.ToString, myFont, blueBrush, myCoord_08L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 122, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo2.ToString & " - " & varAnilha_Bisavo2.ToString, myFont, myBrushL4, myCoord_09L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 122, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo2.ToString & " - " & varAnilha_Bisavo2.ToString, myFont, rosaBrush, myCoord_09L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 244, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo3.ToString & " - " & varAnilha_Bisavo3.ToString, myFont, myBrushL2, myCoord_10L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 244, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo3.ToString & " - " & varAnilha_Bisavo3.ToString, myFont, blueBrush, myCoord_10L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 366, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo4.ToString & " - " & varAnilha_Bisavo4.ToString, myFont, myBrushL4, myCoord_11L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 366, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo4.ToString & " - " & varAnilha_Bisavo4.ToString, myFont, rosaBrush, myCoord_11L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 488, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo5.ToString & " - " & varAnilha_Bisavo5.ToString, myFont, myBrushL2, myCoord_12L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 488, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo5.ToString & " - " & varAnilha_Bisavo5.ToString, myFont, blueBrush, myCoord_12L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 610, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo6.ToString & " - " & varAnilha_Bisavo6.ToString, myFont, myBrushL4, myCoord_13L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 610, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo6.ToString & " - " & varAnilha_Bisavo6.ToString, myFont, rosaBrush, myCoord_13L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 732, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo7.ToString & " - " & varAnilha_Bisavo7.ToString, myFont, myBrushL2, myCoord_14L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 732, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo7.ToString & " - " & varAnilha_Bisavo7.ToString, myFont, blueBrush, myCoord_14L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 852, 450, 118, 60)
-        e.Graphics.DrawString(varNome_Bisavo8.ToString & " - " & varAnilha_Bisavo8.ToString, myFont, myBrushL4, myCoord_15L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 852, 450, 118, 60)
+        e.Graphics.DrawString(varNome_Bisavo8.ToString & " - " & varAnilha_Bisavo8.ToString, myFont, rosaBrush, myCoord_15L, DrawStringFormatL)
 
         ' The rotation turns about the page origin, not about a box. A world point (X, Y) lands on
         ' the page at (-Y, X). The rotation stays in effect for the rest of this handler, so
@@ -441,53 +441,53 @@ Partial Public Class Menu
         ' Example for a left margin of 100: X from 540 to 760 and Y from -150 to -120 land as a
         ' vertical strip at page x 120 to 150 and y 540 to 760, just below the fourth row, which
         ' ends at y 510. Boxes within a pair are 46 apart, and pairs are 76 apart.
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -150, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo1.ToString & " - " & varAnilha_Trisavo1.ToString, myFont, myBrushL2, myCoord_16L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -150, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo1.ToString & " - " & varAnilha_Trisavo1.ToString, myFont, blueBrush, myCoord_16L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -196, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo2.ToString & " - " & varAnilha_Trisavo2.ToString, myFont, myBrushL4, myCoord_17L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -196, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo2.ToString & " - " & varAnilha_Trisavo2.ToString, myFont, rosaBrush, myCoord_17L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -272, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo3.ToString & " - " & varAnilha_Trisavo3.ToString, myFont, myBrushL2, myCoord_18L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -272, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo3.ToString & " - " & varAnilha_Trisavo3.ToString, myFont, blueBrush, myCoord_18L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -318, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo4.ToString & " - " & varAnilha_Trisavo4.ToString, myFont, myBrushL4, myCoord_19L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -318, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo4.ToString & " - " & varAnilha_Trisavo4.ToString, myFont, rosaBrush, myCoord_19L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -394, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo5.ToString & " - " & varAnilha_Trisavo5.ToString, myFont, myBrushL2, myCoord_21L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -394, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo5.ToString & " - " & varAnilha_Trisavo5.ToString, myFont, blueBrush, myCoord_21L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -440, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo6.ToString & " - " & varAnilha_Trisavo6.ToString, myFont, myBrushL4, myCoord_22L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -440, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo6.ToString & " - " & varAnilha_Trisavo6.ToString, myFont, rosaBrush, myCoord_22L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -516, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo7.ToString & " - " & varAnilha_Trisavo7.ToString, myFont, myBrushL2, myCoord_23L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -516, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo7.ToString & " - " & varAnilha_Trisavo7.ToString, myFont, blueBrush, myCoord_23L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -562, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo8.ToString & " - " & varAnilha_Trisavo8.ToString, myFont, myBrushL4, myCoord_24L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -562, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo8.ToString & " - " & varAnilha_Trisavo8.ToString, myFont, rosaBrush, myCoord_24L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -638, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo9.ToString & " - " & varAnilha_Trisavo9.ToString, myFont, myBrushL2, myCoord_25L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -638, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo9.ToString & " - " & varAnilha_Trisavo9.ToString, myFont, blueBrush, myCoord_25L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -684, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo10.ToString & " - " & varAnilha_Trisavo10.ToString, myFont, myBrushL4, myCoord_26L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -684, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo10.ToString & " - " & varAnilha_Trisavo10.ToString, myFont, rosaBrush, myCoord_26L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -760, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo11.ToString & " - " & varAnilha_Trisavo11.ToString, myFont, myBrushL2, myCoord_27L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -760, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo11.ToString & " - " & varAnilha_Trisavo11.ToString, myFont, blueBrush, myCoord_27L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -806, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo12.ToString & " - " & varAnilha_Trisavo12.ToString, myFont, myBrushL4, myCoord_28L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -806, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo12.ToString & " - " & varAnilha_Trisavo12.ToString, myFont, rosaBrush, myCoord_28L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -882, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo13.ToString & " - " & varAnilha_Trisavo13.ToString, myFont, myBrushL2, myCoord_29L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -882, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo13.ToString & " - " & varAnilha_Trisavo13.ToString, myFont, blueBrush, myCoord_29L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -928, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo14.ToString & " - " & varAnilha_Trisavo14.ToString, myFont, myBrushL4, myCoord_30L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -928, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo14.ToString & " - " & varAnilha_Trisavo14.ToString, myFont, rosaBrush, myCoord_30L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL5, xPosL + 440, -1004, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo15.ToString & " - " & varAnilha_Trisavo15.ToString, myFont, myBrushL2, myCoord_31L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(blue, xPosL + 440, -1004, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo15.ToString & " - " & varAnilha_Trisavo15.ToString, myFont, blueBrush, myCoord_31L, DrawStringFormatL)
 
-        e.Graphics.DrawRectangle(myPenL8, xPosL + 440, -1050, 220, 30)
-        e.Graphics.DrawString(varNome_Trisavo16.ToString & " - " & varAnilha_Trisavo16.ToString, myFont, myBrushL4, myCoord_32L, DrawStringFormatL)
+        e.Graphics.DrawRectangle(rosa, xPosL + 440, -1050, 220, 30)
+        e.Graphics.DrawString(varNome_Trisavo16.ToString & " - " & varAnilha_Trisavo16.ToString, myFont, rosaBrush, myCoord_32L, DrawStringFormatL)
 
     End Sub
 
