@@ -144,12 +144,12 @@ Partial Public Class Menu
         varAnilha_Trisavo16 = " "
         Dim xPosL As Single
         Dim yPosL As Single
-        Dim xSizeL As Single
+        Dim margemDireita As Single
         Dim ySizeL As Single
         ' Figures out the Margin values
         xPosL = e.MarginBounds.Left
         yPosL = e.MarginBounds.Top + 100
-        xSizeL = e.MarginBounds.Right
+        margemDireita = e.MarginBounds.Right
         ySizeL = e.MarginBounds.Bottom
         Dim myPenL2 As New System.Drawing.Pen(Drawing.Color.Black, 1.0)
         Dim myFontL As New Font("Arial", 10, FontStyle.Bold)
@@ -200,8 +200,8 @@ Partial Public Class Menu
         Dim myCoord_32L As New RectangleF(xPosL + 440, -1050, 220, 30)
         ' The rules at y 60 and 160 frame the header band that holds the picture and the two title
         ' lines at y 90 and 110.
-        e.Graphics.DrawLine(myPenL2, xPosL, 60, xSizeL, 60)
-        e.Graphics.DrawLine(myPenL2, xPosL, 160, xSizeL, 160)
+        e.Graphics.DrawLine(myPenL2, xPosL, 60, margemDireita, 60)
+        e.Graphics.DrawLine(myPenL2, xPosL, 160, margemDireita, 160)
         ' The exists check covers only criatorio.jpg. The fallback is opened without a check,
         ' outside the Try, so if it is missing the exception leaves this handler.
         If System.IO.File.Exists(Application.StartupPath & "\criatorio.jpg") = True Then
