@@ -173,127 +173,127 @@ Namespace CYDEVEX
             Dim vagaLarguraH1 As Single = 150
 
 
-            Dim Pai1Descritor1 As RectangleF
-            Dim Mae1Descritor1 As RectangleF
+            Dim caixaPassaro As RectangleF
+            Dim caixaPai As RectangleF
 
-            Dim MaeX As RectangleF
+            Dim caixaMae As RectangleF
 
-            Dim Caixa1mae1Descritor1 As RectangleF
+            Dim caixaAvo1 As RectangleF
 
-            Dim avos12pai1Descritor1 As RectangleF
+            Dim caixaAvo2 As RectangleF
 
-            Dim avos34pai1Descritor1 As RectangleF
+            Dim caixaAvo3 As RectangleF
 
-            Dim bisavos14pai1Descritor1 As RectangleF
-            Dim bisavos14mae1Descritor1 As RectangleF
+            Dim caixaBisavo1 As RectangleF
+            Dim caixaBisavo5 As RectangleF
 
-            Dim bisavos58pai1Descritor1 As RectangleF
-            Dim bisavos58mae1Descritor1 As RectangleF
+            Dim caixaBisavo2 As RectangleF
+            Dim caixaBisavo6 As RectangleF
 
-            Dim avos12pai2Descritor1 As RectangleF
+            Dim caixaAvo4 As RectangleF
 
-            Dim bisavos14pai2Descritor1 As RectangleF
-            Dim bisavos14mae2Descritor1 As RectangleF
+            Dim caixaBisavo3 As RectangleF
+            Dim caixaBisavo7 As RectangleF
 
-            Dim bisavos58pai2Descritor1 As RectangleF
-            Dim bisavos58mae2Descritor1 As RectangleF
+            Dim caixaBisavo4 As RectangleF
+            Dim caixaBisavo8 As RectangleF
 
 
             ' Each descriptor rectangle repeats the coordinates of a DrawRectangle call below. The
             ' border is drawn from the literal numbers and the text inside the descriptor, so both
             ' must change together.
-            Pai1Descritor1 = New RectangleF(RecEsquerda1 + 294, 180, 380, 30)
+            caixaPassaro = New RectangleF(RecEsquerda1 + 294, 180, 380, 30)
 
-            Mae1Descritor1 = New RectangleF(RecEsquerda1 + 65, 270, 350, 30)
+            caixaPai = New RectangleF(RecEsquerda1 + 65, 270, 350, 30)
 
-            MaeX = New RectangleF(RecEsquerda1 + 548, 270, 350, 30)
+            caixaMae = New RectangleF(RecEsquerda1 + 548, 270, 350, 30)
 
 
 
-            Caixa1mae1Descritor1 = New RectangleF(RecEsquerda1 + 10, 360, 220, 30)
+            caixaAvo1 = New RectangleF(RecEsquerda1 + 10, 360, 220, 30)
 
-            avos12pai1Descritor1 = New RectangleF(RecEsquerda1 + 252, 360, 220, 30)
+            caixaAvo2 = New RectangleF(RecEsquerda1 + 252, 360, 220, 30)
 
-            avos34pai1Descritor1 = New RectangleF(RecEsquerda1 + 495, 360, 220, 30)
+            caixaAvo3 = New RectangleF(RecEsquerda1 + 495, 360, 220, 30)
 
-            avos12pai2Descritor1 = New RectangleF(RecEsquerda1 + 740, 360, 220, 30)
+            caixaAvo4 = New RectangleF(RecEsquerda1 + 740, 360, 220, 30)
 
             ' Generation rows sit 90 apart at 180, 270, 360 and 450. Boxes narrow from 380 to 350,
             ' 220 and 118 so that 1, 2, 4 and 8 of them fit across. The eighth box, at
             ' RecEsquerda1 + 852, ends at + 970.
-            bisavos14pai1Descritor1 = New RectangleF(RecEsquerda1, 450, 118, 60)
+            caixaBisavo1 = New RectangleF(RecEsquerda1, 450, 118, 60)
 
-            bisavos58pai1Descritor1 = New RectangleF(RecEsquerda1 + 122, 450, 118, 60)
+            caixaBisavo2 = New RectangleF(RecEsquerda1 + 122, 450, 118, 60)
 
-            bisavos14pai2Descritor1 = New RectangleF(RecEsquerda1 + 244, 450, 118, 60)
+            caixaBisavo3 = New RectangleF(RecEsquerda1 + 244, 450, 118, 60)
 
-            bisavos58pai2Descritor1 = New RectangleF(RecEsquerda1 + 366, 450, 118, 60)
+            caixaBisavo4 = New RectangleF(RecEsquerda1 + 366, 450, 118, 60)
 
-            bisavos14mae1Descritor1 = New RectangleF(RecEsquerda1 + 488, 450, 118, 60)
+            caixaBisavo5 = New RectangleF(RecEsquerda1 + 488, 450, 118, 60)
 
-            bisavos58mae1Descritor1 = New RectangleF(RecEsquerda1 + 610, 450, 118, 60)
+            caixaBisavo6 = New RectangleF(RecEsquerda1 + 610, 450, 118, 60)
 
-            bisavos14mae2Descritor1 = New RectangleF(RecEsquerda1 + 732, 450, 118, 60)
+            caixaBisavo7 = New RectangleF(RecEsquerda1 + 732, 450, 118, 60)
 
-            bisavos58mae2Descritor1 = New RectangleF(RecEsquerda1 + 852, 450, 118, 60)
+            caixaBisavo8 = New RectangleF(RecEsquerda1 + 852, 450, 118, 60)
 
 
-            Dim Pai1 As RectangleF
+            Dim caixaTrisavo1 As RectangleF
             ' In rotated space, y from -150 to -120 becomes page x 120 to 150, and x from
             ' RecEsquerda1 + 440 to + 660 becomes the vertical extent, so the text runs down the
             ' page. Boxes come in pairs 46 apart with 76 between pairs. The last pair, at -1004
             ' and -1050, ends at page x 1050.
-            Pai1 = New RectangleF(RecEsquerda1 + 440, -150, 220, 30)
+            caixaTrisavo1 = New RectangleF(RecEsquerda1 + 440, -150, 220, 30)
 
-            Dim Pai1_1 As RectangleF
-            Pai1_1 = New RectangleF(RecEsquerda1 + 440, -196, 220, 30)
+            Dim caixaTrisavo2 As RectangleF
+            caixaTrisavo2 = New RectangleF(RecEsquerda1 + 440, -196, 220, 30)
 
-            Dim Pai1_2 As RectangleF
-            Pai1_2 = New RectangleF(RecEsquerda1 + 440, -272, 220, 30)
+            Dim caixaTrisavo3 As RectangleF
+            caixaTrisavo3 = New RectangleF(RecEsquerda1 + 440, -272, 220, 30)
 
-            Dim Pai1_3 As RectangleF
-            Pai1_3 = New RectangleF(RecEsquerda1 + 440, -318, 220, 30)
-
-
-            Dim Pai2_2 As RectangleF
-            Pai2_2 = New RectangleF(RecEsquerda1 + 440, -394, 220, 30)
-
-            Dim Pai2_3 As RectangleF
-            Pai2_3 = New RectangleF(RecEsquerda1 + 440, -440, 220, 30)
+            Dim caixaTrisavo4 As RectangleF
+            caixaTrisavo4 = New RectangleF(RecEsquerda1 + 440, -318, 220, 30)
 
 
-            Dim Pai3_1 As RectangleF
-            Pai3_1 = New RectangleF(RecEsquerda1 + 440, -516, 220, 30)
+            Dim caixaTrisavo5 As RectangleF
+            caixaTrisavo5 = New RectangleF(RecEsquerda1 + 440, -394, 220, 30)
 
-            Dim Pai3_2 As RectangleF
-            Pai3_2 = New RectangleF(RecEsquerda1 + 440, -562, 220, 30)
-
-            Dim Pai3_3 As RectangleF
-            Pai3_3 = New RectangleF(RecEsquerda1 + 440, -638, 220, 30)
+            Dim caixaTrisavo6 As RectangleF
+            caixaTrisavo6 = New RectangleF(RecEsquerda1 + 440, -440, 220, 30)
 
 
-            Dim Pai3_4 As RectangleF
-            Pai3_4 = New RectangleF(RecEsquerda1 + 440, -684, 220, 30)
+            Dim caixaTrisavo7 As RectangleF
+            caixaTrisavo7 = New RectangleF(RecEsquerda1 + 440, -516, 220, 30)
 
-            Dim Pai4_1 As RectangleF
-            Pai4_1 = New RectangleF(RecEsquerda1 + 440, -760, 220, 30)
+            Dim caixaTrisavo8 As RectangleF
+            caixaTrisavo8 = New RectangleF(RecEsquerda1 + 440, -562, 220, 30)
 
-            Dim Pai4_2 As RectangleF
-            Pai4_2 = New RectangleF(RecEsquerda1 + 440, -806, 220, 30)
-
-            Dim Pai4_3 As RectangleF
-            Pai4_3 = New RectangleF(RecEsquerda1 + 440, -882, 220, 30)
+            Dim caixaTrisavo9 As RectangleF
+            caixaTrisavo9 = New RectangleF(RecEsquerda1 + 440, -638, 220, 30)
 
 
-            Dim Pai4_4 As RectangleF
-            Pai4_4 = New RectangleF(RecEsquerda1 + 440, -928, 220, 30)
+            Dim caixaTrisavo10 As RectangleF
+            caixaTrisavo10 = New RectangleF(RecEsquerda1 + 440, -684, 220, 30)
+
+            Dim caixaTrisavo11 As RectangleF
+            caixaTrisavo11 = New RectangleF(RecEsquerda1 + 440, -760, 220, 30)
+
+            Dim caixaTrisavo12 As RectangleF
+            caixaTrisavo12 = New RectangleF(RecEsquerda1 + 440, -806, 220, 30)
+
+            Dim caixaTrisavo13 As RectangleF
+            caixaTrisavo13 = New RectangleF(RecEsquerda1 + 440, -882, 220, 30)
 
 
-            Dim Pai3_5 As RectangleF
-            Pai3_5 = New RectangleF(RecEsquerda1 + 440, -1004, 220, 30)
+            Dim caixaTrisavo14 As RectangleF
+            caixaTrisavo14 = New RectangleF(RecEsquerda1 + 440, -928, 220, 30)
 
-            Dim Pai3_6 As RectangleF
-            Pai3_6 = New RectangleF(RecEsquerda1 + 440, -1050, 220, 30)
+
+            Dim caixaTrisavo15 As RectangleF
+            caixaTrisavo15 = New RectangleF(RecEsquerda1 + 440, -1004, 220, 30)
+
+            Dim caixaTrisavo16 As RectangleF
+            caixaTrisavo16 = New RectangleF(RecEsquerda1 + 440, -1050, 220, 30)
 
 
             e.Graphics.DrawLine(printPen1, RecEsquerda1, 60, RecDireita1, 60)
@@ -446,7 +446,7 @@ Namespace CYDEVEX
             ' Fazendo Caixa Inicial
 
             e.Graphics.DrawRectangle(printPenLinha, RecEsquerda1 + 294, 180, 380, 30)
-            e.Graphics.DrawString(varNpsq.ToString() + " - " & varApsq.ToString, drawFontP, drawBrush, Pai1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNpsq.ToString() + " - " & varApsq.ToString, drawFontP, drawBrush, caixaPassaro, drawFormat)
             ' Connector lines use fixed page coordinates and are not offset by RecEsquerda1,
             ' unlike the boxes, so a different left margin moves the boxes but not the lines.
             e.Graphics.DrawLine(New Pen(Color.DarkGray), 580, 220, 780, 260)
@@ -454,9 +454,9 @@ Namespace CYDEVEX
 
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 65, 270, 350, 30)
-            e.Graphics.DrawString(varNome_Pai.ToString() + " - " & varAnilha_Pai.ToString, drawFontP, blueBrush, Mae1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Pai.ToString() + " - " & varAnilha_Pai.ToString, drawFontP, blueBrush, caixaPai, drawFormat)
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 548, 270, 350, 30)
-            e.Graphics.DrawString(varNome_Mae.ToString() + " - " & varAnilha_Mae.ToString, drawFontP, rosaBrush, MaeX, drawFormat)
+            e.Graphics.DrawString(varNome_Mae.ToString() + " - " & varAnilha_Mae.ToString, drawFontP, rosaBrush, caixaMae, drawFormat)
 
             e.Graphics.DrawLine(New Pen(Color.DarkGray), 342, 310, 410, 350)
             e.Graphics.DrawLine(New Pen(Color.DarkGray), 342, 310, 274, 350)
@@ -465,16 +465,16 @@ Namespace CYDEVEX
             e.Graphics.DrawLine(New Pen(Color.DarkGray), 825, 310, 757, 350)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 10, 360, 220, 30)
-            e.Graphics.DrawString(varNome_Avo1.ToString() + " - " & varAnilha_Avo1.ToString, drawFontP, blueBrush, Caixa1mae1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Avo1.ToString() + " - " & varAnilha_Avo1.ToString, drawFontP, blueBrush, caixaAvo1, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 252, 360, 220, 30)
-            e.Graphics.DrawString(varNome_Avo2.ToString() + " - " & varAnilha_Avo2.ToString, drawFontP, rosaBrush, avos12pai1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Avo2.ToString() + " - " & varAnilha_Avo2.ToString, drawFontP, rosaBrush, caixaAvo2, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 495, 360, 220, 30)
-            e.Graphics.DrawString(varNome_Avo3.ToString() + " - " & varAnilha_Avo3.ToString, drawFontP, blueBrush, avos34pai1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Avo3.ToString() + " - " & varAnilha_Avo3.ToString, drawFontP, blueBrush, caixaAvo3, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 740, 360, 220, 30)
-            e.Graphics.DrawString(varNome_Avo4.ToString() + " - " & varAnilha_Avo4.ToString, drawFontP, rosaBrush, avos12pai2Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Avo4.ToString() + " - " & varAnilha_Avo4.ToString, drawFontP, rosaBrush, caixaAvo4, drawFormat)
 
 
             'inferior
@@ -493,28 +493,28 @@ Namespace CYDEVEX
             e.Graphics.DrawLine(New Pen(Color.DarkGray), 952, 400, 884, 440)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo1.ToString() + " - " & varAnilha_Bisavo1.ToString, drawFontP, blueBrush, bisavos14pai1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo1.ToString() + " - " & varAnilha_Bisavo1.ToString, drawFontP, blueBrush, caixaBisavo1, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 122, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo2.ToString() + " - " & varAnilha_Bisavo2.ToString, drawFontP, rosaBrush, bisavos58pai1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo2.ToString() + " - " & varAnilha_Bisavo2.ToString, drawFontP, rosaBrush, caixaBisavo2, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 244, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo3.ToString() + " - " & varAnilha_Bisavo3.ToString, drawFontP, blueBrush, bisavos14pai2Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo3.ToString() + " - " & varAnilha_Bisavo3.ToString, drawFontP, blueBrush, caixaBisavo3, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 366, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo4.ToString() + " - " & varAnilha_Bisavo4.ToString, drawFontP, rosaBrush, bisavos58pai2Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo4.ToString() + " - " & varAnilha_Bisavo4.ToString, drawFontP, rosaBrush, caixaBisavo4, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 488, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo5.ToString() + " - " & varAnilha_Bisavo5.ToString, drawFontP, blueBrush, bisavos14mae1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo5.ToString() + " - " & varAnilha_Bisavo5.ToString, drawFontP, blueBrush, caixaBisavo5, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 610, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo6.ToString() + " - " & varAnilha_Bisavo6.ToString, drawFontP, rosaBrush, bisavos58mae1Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo6.ToString() + " - " & varAnilha_Bisavo6.ToString, drawFontP, rosaBrush, caixaBisavo6, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 732, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo7.ToString() + " - " & varAnilha_Bisavo7.ToString, drawFontP, blueBrush, bisavos14mae2Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo7.ToString() + " - " & varAnilha_Bisavo7.ToString, drawFontP, blueBrush, caixaBisavo7, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 852, 450, 118, 60)
-            e.Graphics.DrawString(varNome_Bisavo8.ToString() + " - " & varAnilha_Bisavo8.ToString, drawFontP, rosaBrush, bisavos58mae2Descritor1, drawFormat)
+            e.Graphics.DrawString(varNome_Bisavo8.ToString() + " - " & varAnilha_Bisavo8.ToString, drawFontP, rosaBrush, caixaBisavo8, drawFormat)
 
 
             ' Rotates all later drawing by 90 degrees clockwise about the page origin, so a point
@@ -526,55 +526,55 @@ Namespace CYDEVEX
 
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -150, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo1.ToString() + " - " & varAnilha_Trisavo1.ToString, drawFontP, blueBrush, Pai1, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo1.ToString() + " - " & varAnilha_Trisavo1.ToString, drawFontP, blueBrush, caixaTrisavo1, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -196, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo2.ToString() + " - " & varAnilha_Trisavo2.ToString, drawFontP, rosaBrush, Pai1_1, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo2.ToString() + " - " & varAnilha_Trisavo2.ToString, drawFontP, rosaBrush, caixaTrisavo2, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -272, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo3.ToString() + " - " & varAnilha_Trisavo3.ToString, drawFontP, blueBrush, Pai1_2, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo3.ToString() + " - " & varAnilha_Trisavo3.ToString, drawFontP, blueBrush, caixaTrisavo3, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -318, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo4.ToString() + " - " & varAnilha_Trisavo4.ToString, drawFontP, rosaBrush, Pai1_3, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo4.ToString() + " - " & varAnilha_Trisavo4.ToString, drawFontP, rosaBrush, caixaTrisavo4, drawFormat)
 
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -394, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo5.ToString() + " - " & varAnilha_Trisavo5.ToString, drawFontP, blueBrush, Pai2_2, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo5.ToString() + " - " & varAnilha_Trisavo5.ToString, drawFontP, blueBrush, caixaTrisavo5, drawFormat)
 
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -440, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo6.ToString() + " - " & varAnilha_Trisavo6.ToString, drawFontP, rosaBrush, Pai2_3, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo6.ToString() + " - " & varAnilha_Trisavo6.ToString, drawFontP, rosaBrush, caixaTrisavo6, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -516, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo7.ToString() + " - " & varAnilha_Trisavo7.ToString, drawFontP, blueBrush, Pai3_1, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo7.ToString() + " - " & varAnilha_Trisavo7.ToString, drawFontP, blueBrush, caixaTrisavo7, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -562, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo8.ToString() + " - " & varAnilha_Trisavo8.ToString, drawFontP, rosaBrush, Pai3_2, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo8.ToString() + " - " & varAnilha_Trisavo8.ToString, drawFontP, rosaBrush, caixaTrisavo8, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -638, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo9.ToString() + " - " & varAnilha_Trisavo9.ToString, drawFontP, blueBrush, Pai3_3, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo9.ToString() + " - " & varAnilha_Trisavo9.ToString, drawFontP, blueBrush, caixaTrisavo9, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -684, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo10.ToString() + " - " & varAnilha_Trisavo10.ToString, drawFontP, rosaBrush, Pai3_4, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo10.ToString() + " - " & varAnilha_Trisavo10.ToString, drawFontP, rosaBrush, caixaTrisavo10, drawFormat)
 
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -760, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo11.ToString() + " - " & varAnilha_Trisavo11.ToString, drawFontP, blueBrush, Pai4_1, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo11.ToString() + " - " & varAnilha_Trisavo11.ToString, drawFontP, blueBrush, caixaTrisavo11, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -806, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo12.ToString() + " - " & varAnilha_Trisavo12.ToString, drawFontP, rosaBrush, Pai4_2, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo12.ToString() + " - " & varAnilha_Trisavo12.ToString, drawFontP, rosaBrush, caixaTrisavo12, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -882, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo13.ToString() + " - " & varAnilha_Trisavo13.ToString, drawFontP, blueBrush, Pai4_3, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo13.ToString() + " - " & varAnilha_Trisavo13.ToString, drawFontP, blueBrush, caixaTrisavo13, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -928, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo14.ToString() + " - " & varAnilha_Trisavo14.ToString, drawFontP, rosaBrush, Pai4_4, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo14.ToString() + " - " & varAnilha_Trisavo14.ToString, drawFontP, rosaBrush, caixaTrisavo14, drawFormat)
 
             e.Graphics.DrawRectangle(blue, RecEsquerda1 + 440, -1004, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo15.ToString() + " - " & varAnilha_Trisavo15.ToString, drawFontP, blueBrush, Pai3_5, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo15.ToString() + " - " & varAnilha_Trisavo15.ToString, drawFontP, blueBrush, caixaTrisavo15, drawFormat)
 
             e.Graphics.DrawRectangle(rosa, RecEsquerda1 + 440, -1050, 220, 30)
-            e.Graphics.DrawString(varNome_Trisavo16.ToString() + " - " & varAnilha_Trisavo16.ToString, drawFontP, rosaBrush, Pai3_6, drawFormat)
+            e.Graphics.DrawString(varNome_Trisavo16.ToString() + " - " & varAnilha_Trisavo16.ToString, drawFontP, rosaBrush, caixaTrisavo16, drawFormat)
 
 
         End Sub
