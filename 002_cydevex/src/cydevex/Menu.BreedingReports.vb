@@ -106,8 +106,8 @@ Partial Public Class Menu
 
         ' Set useful page coordinates.
         Dim counter As Integer = 0
-        Dim newCost As String
-        Dim newFone As String
+        Dim newNascimento As String
+        Dim newSepPais As String
         Dim newAnilha1 As String
         Dim newAnilha2 As String
         Dim newAnilha3 As String
@@ -200,14 +200,14 @@ Partial Public Class Menu
                 newAnilha6 = Leitor.GetString(6)
             End If
             If Leitor.IsDBNull(7) Then
-                newCost = " "
+                newNascimento = " "
             Else
-                newCost = Leitor.GetString(7)
+                newNascimento = Leitor.GetString(7)
             End If
             If Leitor.IsDBNull(8) Then
-                newFone = " "
+                newSepPais = " "
             Else
-                newFone = Leitor.GetString(8)
+                newSepPais = Leitor.GetString(8)
             End If
 
             yPos = topMargin + counter * myfont3.GetHeight(e.Graphics)
@@ -218,8 +218,8 @@ Partial Public Class Menu
             e.Graphics.DrawString(newAnilha4.ToString, myfont3, Brushes.Black, leftMargin + 430, yPos, New StringFormat())
             e.Graphics.DrawString(newAnilha5.ToString, myfont3, Brushes.Black, leftMargin + 540, yPos, New StringFormat())
             e.Graphics.DrawString(newAnilha6.ToString, myfont3, Brushes.Black, leftMargin + 650, yPos, New StringFormat())
-            e.Graphics.DrawString(newCost.ToString, myfont3, Brushes.Black, leftMargin + 780, yPos, New StringFormat())
-            e.Graphics.DrawString(newFone.ToString, myfont3, Brushes.Black, leftMargin + 880, yPos, New StringFormat())
+            e.Graphics.DrawString(newNascimento.ToString, myfont3, Brushes.Black, leftMargin + 780, yPos, New StringFormat())
+            e.Graphics.DrawString(newSepPais.ToString, myfont3, Brushes.Black, leftMargin + 880, yPos, New StringFormat())
 
             counter += 1
         End While
