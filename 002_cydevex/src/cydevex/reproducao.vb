@@ -247,9 +247,9 @@ Public Class reproducao
         End If
     End Sub
     Private Sub Rep_anilha_maeo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rep_anilha_maeComboBox.Leave
-        Dim rep_anilha_paiLeitor, rep_anilha_maeLeitor As String
+        Dim maeDoPai, paiDoPai As String
 
-        Dim anilha_pai, anilha_mae As String
+        Dim maeDaMae, paiDaMae As String
         ' Runs only when both parents are filled. It runs again each time the mother box is left;
         ' changing the father afterwards does not trigger it.
         If Rep_anilha_paiComboBox.Text <> "" And Rep_anilha_maeComboBox.Text <> "" Then
@@ -267,8 +267,8 @@ Public Class reproducao
                 ' father's father and the next one holds the father's mother. If several rows
                 ' match, the last row read wins. If none match, both stay Nothing, which compares
                 ' equal to "".
-                rep_anilha_maeLeitor = Leitor.Item(0).ToString
-                rep_anilha_paiLeitor = Leitor.Item(1).ToString
+                paiDoPai = Leitor.Item(0).ToString
+                maeDoPai = Leitor.Item(1).ToString
             Loop
             Leitor.Close()
             MyConnection.Close()
@@ -277,8 +277,8 @@ Public Class reproducao
             MyConnection.Open()
             Leitor = comando1.ExecuteReader
             Do While Leitor.Read
-                anilha_mae = Leitor.Item(0).ToString
-                anilha_pai = Leitor.Item(1).ToString
+                paiDaMae = Leitor.Item(0).ToString
+                maeDaMae = Leitor.Item(1).ToString
             Loop
 
             Leitor.Close()
@@ -286,11 +286,11 @@ Public Class reproducao
             ' Column 0 of both lookups is pai_anilha, so this test flags a shared father. Equal
             ' values with at least one of them non-empty means both hold the same band, so two
             ' unknown fathers never count as a match.
-            If rep_anilha_maeLeitor = anilha_mae And (rep_anilha_maeLeitor <> "" Or anilha_mae <> "") Then
+            If paiDoPai = paiDaMae And (paiDoPai <> "" Or paiDaMae <> "") Then
                 MessageBox.Show("O Casal possui o mesmo Pai", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             ' The same test on column 1, mae_anilha, flags a shared mother.
-            If rep_anilha_paiLeitor = anilha_pai And (rep_anilha_paiLeitor <> "" Or anilha_pai <> "") Then
+            If maeDoPai = maeDaMae And (maeDoPai <> "" Or maeDaMae <> "") Then
                 MessageBox.Show("O Casal possui a mesma Mãe", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If
