@@ -16,7 +16,7 @@ Partial Public Class Menu
     ''' </summary>
     Private Sub erRelatorios_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim DefinirPen As Pen   'Declara o objeto pen que será utilizado para determinados riscavéis 
-        Dim Filhotes_max, Filhotes_min, Filhotes_ex, Filhotes_ex2, Filhotes_ex3, Filhotes_ex4 As Integer
+        Dim Filhote1, Filhote2, Filhote3, Filhote4, Filhote5, Filhote6 As Integer
         Dim FonteTítulo As Font
         Dim FonteTítulo2 As Font
         Dim FonteCabeçalho As Font
@@ -24,7 +24,7 @@ Partial Public Class Menu
         Dim FonteConteúdo As Font
         Dim Acumulador_Ninho As Integer
         Dim totLinhasImpressas As Integer 'totLinhasImpressas : Declara que a variável controla o total de linhas impressas
-        Dim NumLinhasMarSuperior As Single = 0
+        Dim linhasPorPagina As Single = 0
         Dim MargemEsquerda As Single
         Dim MargemSuperior As Single
         Dim MargemDireita As Single
@@ -36,12 +36,12 @@ Partial Public Class Menu
         Dim Total_Eclosao As Double
         Dim Total_Mortalidade As Double
         Dim Total_Natalidade As Double
-        Dim Gov As Double = 0
+        Dim ninhadasNaPagina As Double = 0
         Dim Media_Total_Eclosao As Double
         Dim Media_Total_Mortalidade As Double
         Dim Media_Total_Natalidade As Double
         Dim Tot_Geral_Filhote As Double = 0
-        Dim Tot_Geral_Ovos, Tot_Geral_OvosMole, Tot_Geral_Ovosquebinfer, Tot_Geral_OvosInfer As Double
+        Dim Tot_Geral_Ovos, Tot_Geral_OvosMole, Tot_Geral_OvosQueb, Tot_Geral_OvosInfer As Double
         totLinhasImpressas = 0
         MargemEsquerda = e.MarginBounds.Left  'Rectangle área de impressão : x
         ' Rows start 100 units below the top margin, which leaves room for the logo, the title and
@@ -60,7 +60,7 @@ Partial Public Class Menu
         Total_Natalidade = 0
         Media_Total_Natalidade = 0
         Tot_Geral_OvosMole = 0
-        Tot_Geral_Ovosquebinfer = 0
+        Tot_Geral_OvosQueb = 0
         Tot_Geral_OvosInfer = 0
         Tot_Geral_Ovos = 0
         FonteTítulo = New Font("Arial", 9, FontStyle.Bold)        ' Declara o tipo da fonte associada ao objeto FonteTítulo,"Arial",9,Bold
@@ -95,12 +95,12 @@ Partial Public Class Menu
         ' Rows per page is the margin height divided by the line height, minus 15 lines kept for
         ' the header and totals. Example: 1000 / 14.5 = 68.97, minus 15 = 53.97, and CInt rounds
         ' that to 54.
-        NumLinhasMarSuperior = CInt(e.MarginBounds.Height / FonteConteúdo.GetHeight(e.Graphics) - 15) 'retorna a altura da fonte contido no objeto. A altura é medida em pixels
+        linhasPorPagina = CInt(e.MarginBounds.Height / FonteConteúdo.GetHeight(e.Graphics) - 15) 'retorna a altura da fonte contido no objeto. A altura é medida em pixels
         ' AndAlso checks the row count before calling Read, so when the page is full no record is
         ' pulled from Leitor and lost. The next PrintPage call resumes from the same reader
         ' position.
-        While (totLinhasImpressas < NumLinhasMarSuperior AndAlso Leitor.Read())    'Verifica se o número de linhas impressas é menor que o número de linhas por página e se o método Read do objeto OleDbDataReader avançar para o próximo registro
-            Dim br As Integer = Leitor.GetInt32(0)
+        While (totLinhasImpressas < linhasPorPagina AndAlso Leitor.Read())    'Verifica se o número de linhas impressas é menor que o número de linhas por página e se o método Read do objeto OleDbDataReader avançar para o próximo registro
+            Dim nRegistro As Integer = Leitor.GetInt32(0)
             If Leitor.IsDBNull(1) = True Then
                 Ovos = 0
             Else
@@ -124,36 +124,36 @@ Partial Public Class Menu
             ' Columns 5 to 10 are counted as presence flags: each non-null column adds one chick
             ' whatever it holds, so a clutch counts at most 6 chicks.
             If Leitor.IsDBNull(5) = True Then
-                Filhotes_max = 0
+                Filhote1 = 0
             Else
-                Filhotes_max = 1
+                Filhote1 = 1
             End If
             If Leitor.IsDBNull(6) = True Then
-                Filhotes_min = 0
+                Filhote2 = 0
             Else
-                Filhotes_min = 1
+                Filhote2 = 1
             End If
             If Leitor.IsDBNull(7) = True Then
-                Filhotes_ex = 0
+                Filhote3 = 0
             Else
-                Filhotes_ex = 1
+                Filhote3 = 1
             End If
             If Leitor.IsDBNull(8) = True Then
-                Filhotes_ex2 = 0
+                Filhote4 = 0
             Else
-                Filhotes_ex2 = 1
+                Filhote4 = 1
             End If
             If Leitor.IsDBNull(9) = True Then
-                Filhotes_ex3 = 0
+                Filhote5 = 0
             Else
-                Filhotes_ex3 = 1
+                Filhote5 = 1
             End If
             If Leitor.IsDBNull(10) = True Then
-                Filhotes_ex4 = 0
+                Filhote6 = 0
             Else
-                Filhotes_ex4 = 1
+                Filhote6 = 1
             End If
-            Filhotes = Filhotes_max + Filhotes_min + Filhotes_ex + Filhotes_ex2 + Filhotes_ex3 + Filhotes_ex4
+            Filhotes = Filhote1 + Filhote2 + Filhote3 + Filhote4 + Filhote5 + Filhote6
             ' A null in column 11 zeroes all three rates even when eggs and chicks are recorded.
             ' The column's value is never read, only whether it is null. Zero eggs also zeroes the
             ' rates, which avoids dividing by Ovos.
@@ -185,14 +185,14 @@ Partial Public Class Menu
             Total_Eclosao = Total_Eclosao + Eclosao
             Total_Mortalidade = Total_Mortalidade + Mortalidade
             Total_Natalidade = Total_Natalidade + Natalidade
-            Gov = Gov + 1
+            ninhadasNaPagina = ninhadasNaPagina + 1
             Tot_Geral_Filhote = Tot_Geral_Filhote + Filhotes
             Tot_Geral_Ovos = Tot_Geral_Ovos + Ovos
             Tot_Geral_OvosMole = Tot_Geral_OvosMole + Ovos_casca_mole
-            Tot_Geral_Ovosquebinfer = Tot_Geral_Ovosquebinfer + Ovos_queb
+            Tot_Geral_OvosQueb = Tot_Geral_OvosQueb + Ovos_queb
             Tot_Geral_OvosInfer = Tot_Geral_OvosInfer + Ovos_infer
             PosicaoAtual = MargemSuperior + (totLinhasImpressas * FonteConteúdo.GetHeight(e.Graphics))
-            e.Graphics.DrawString(br.ToString, FonteConteúdo, Brushes.Black, MargemEsquerda + 15, PosicaoAtual, New StringFormat())
+            e.Graphics.DrawString(nRegistro.ToString, FonteConteúdo, Brushes.Black, MargemEsquerda + 15, PosicaoAtual, New StringFormat())
             e.Graphics.DrawString(Ovos.ToString, FonteConteúdo, Brushes.Black, MargemEsquerda + 133, PosicaoAtual, New StringFormat())
             e.Graphics.DrawString(Ovos_casca_mole.ToString, FonteConteúdo, Brushes.Black, MargemEsquerda + 240, PosicaoAtual, New StringFormat())
             e.Graphics.DrawString(Ovos_queb.ToString, FonteConteúdo, Brushes.Black, MargemEsquerda + 347, PosicaoAtual, New StringFormat())
@@ -204,16 +204,16 @@ Partial Public Class Menu
             e.Graphics.DrawString("_______________", FonteConteúdo, Brushes.Black, MargemEsquerda + 860, PosicaoAtual, New StringFormat())
             totLinhasImpressas += 1
         End While
-        ' Gov counts only the rows printed on this page. The averages and the totals below
+        ' ninhadasNaPagina counts only the rows printed on this page. The averages and the totals below
         ' therefore cover this page alone, not the whole report.
-        Media_Total_Eclosao = Math.Round(Total_Eclosao / Gov, 2)
-        Media_Total_Mortalidade = Math.Round(Total_Mortalidade / Gov, 2)
-        Media_Total_Natalidade = Math.Round(Total_Natalidade / Gov, 2)
+        Media_Total_Eclosao = Math.Round(Total_Eclosao / ninhadasNaPagina, 2)
+        Media_Total_Mortalidade = Math.Round(Total_Mortalidade / ninhadasNaPagina, 2)
+        Media_Total_Natalidade = Math.Round(Total_Natalidade / ninhadasNaPagina, 2)
         ' The totals block is drawn at fixed heights 640 to 685 whatever number of rows were
         ' printed.
         e.Graphics.DrawString("Total de ovos: " & Tot_Geral_Ovos.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 640, New StringFormat())
         e.Graphics.DrawString("Total de ovos casca mole: " & Tot_Geral_OvosMole.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 655, New StringFormat())
-        e.Graphics.DrawString("Total de ovos quebrados: " & Tot_Geral_Ovosquebinfer.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 670, New StringFormat())
+        e.Graphics.DrawString("Total de ovos quebrados: " & Tot_Geral_OvosQueb.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 670, New StringFormat())
         e.Graphics.DrawString("Total de ovos inférteis: " & Tot_Geral_OvosInfer.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 685, New StringFormat())
         e.Graphics.DrawString("Total Geral de Filhotes: " & Tot_Geral_Filhote.ToString, FonteTítulo, Brushes.Black, MargemEsquerda + 350, 640, New StringFormat())
         e.Graphics.DrawString("Média Total de Eclosão: " & Media_Total_Eclosao.ToString & "%", FonteTítulo, Brushes.Black, MargemEsquerda + 350, 655, New StringFormat())
@@ -229,7 +229,7 @@ Partial Public Class Menu
         ' paginaAtual lives on the form and is only ever incremented here, so numbering continues
         ' from wherever the previous print run left it.
         paginaAtual = paginaAtual + 1
-        If totLinhasImpressas > NumLinhasMarSuperior Then      'se o total de linhas for maior que o total de linhas por página
+        If totLinhasImpressas > linhasPorPagina Then      'se o total de linhas for maior que o total de linhas por página
             e.HasMorePages = True           'imprime mais uma página
         Else                       'se não
             e.HasMorePages = False          ' não há mais páginas a imprimir
