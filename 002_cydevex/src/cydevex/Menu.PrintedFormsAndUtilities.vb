@@ -381,12 +381,12 @@ Partial Public Class Menu
             MessageBox.Show("Previsão não selecionada!!!")
         Else
 
-            Dim query, hoje_1, hoje_2, hoje_5 As String
+            Dim query, texto_treze_dias, texto_dezoito_dias, texto_vinte_dias As String
             Dim DataPriOvo As Date
 
-            Dim data_quinze_dias As Date
-            Dim data_vinte_dois_dias As Date
-            Dim data_vinte_quatro_dias As Date
+            Dim data_treze_dias As Date
+            Dim data_dezoito_dias As Date
+            Dim data_vinte_dias As Date
 
             Dim da As OleDbDataAdapter
             Dim ds As DataSet
@@ -399,24 +399,24 @@ Partial Public Class Menu
             ' Hatch alerts count back from today: 13 days for the expected hatch and 18 for the
             ' second check. Clutches whose first egg was more than 20 days ago are left out of the
             ' general list.
-            data_quinze_dias = Now.AddDays(-13) ' Pegando a data de hoje e diminuindo 13 dias
-            data_vinte_dois_dias = Now.AddDays(-18)
-            data_vinte_quatro_dias = Now.AddDays(-20)
+            data_treze_dias = Now.AddDays(-13) ' Pegando a data de hoje e diminuindo 13 dias
+            data_dezoito_dias = Now.AddDays(-18)
+            data_vinte_dias = Now.AddDays(-20)
 
             ' Jet's CDATE parses this text with the regional date settings, so the dd/MM/yyyy text
             ' assumes a day-first locale.
-            hoje_1 = Format(data_quinze_dias, "dd/MM/yyyy") 'Inserindo a variavel na string SQL que vai receber
-            hoje_2 = Format(data_vinte_dois_dias, "dd/MM/yyyy")
-            hoje_5 = Format(data_vinte_quatro_dias, "dd/MM/yyyy")
+            texto_treze_dias = Format(data_treze_dias, "dd/MM/yyyy") 'Inserindo a variavel na string SQL que vai receber
+            texto_dezoito_dias = Format(data_dezoito_dias, "dd/MM/yyyy")
+            texto_vinte_dias = Format(data_vinte_dias, "dd/MM/yyyy")
 
             If Alerta_ComboBox.Text = "Previsão de hoje" Then
                 ' Only clutches whose first egg fell exactly 13 or 18 days ago and that have not
                 ' left the nest are listed for today.
-                query = "Select n_registro, rep_anilha_mae, data_pri_ovo, data_nascimento from reproducao WHERE (data_pri_ovo = CDATE('" & hoje_1 & "') OR data_pri_ovo = CDATE('" & hoje_2 & "')) AND data_saida_ninho IS NULL ORDER BY data_pri_ovo" ' Setando a SQL com a variavel passada
+                query = "Select n_registro, rep_anilha_mae, data_pri_ovo, data_nascimento from reproducao WHERE (data_pri_ovo = CDATE('" & texto_treze_dias & "') OR data_pri_ovo = CDATE('" & texto_dezoito_dias & "')) AND data_saida_ninho IS NULL ORDER BY data_pri_ovo" ' Setando a SQL com a variavel passada
             ElseIf Alerta_ComboBox.Text = "Previsão geral" Then
                 ' The comparison is strict, so a clutch whose first egg was exactly 20 days ago is
                 ' not listed.
-                query = "Select n_registro, rep_anilha_mae, data_pri_ovo, data_nascimento from reproducao WHERE data_pri_ovo IS NOT NULL AND data_pri_ovo > CDATE('" & hoje_5 & "') AND data_saida_ninho IS NULL ORDER BY data_pri_ovo" ' Setando a SQL com a variavel passada
+                query = "Select n_registro, rep_anilha_mae, data_pri_ovo, data_nascimento from reproducao WHERE data_pri_ovo IS NOT NULL AND data_pri_ovo > CDATE('" & texto_vinte_dias & "') AND data_saida_ninho IS NULL ORDER BY data_pri_ovo" ' Setando a SQL com a variavel passada
             End If
 
             da = New OleDbDataAdapter(query, MyConnection)
