@@ -470,10 +470,10 @@ Partial Public Class Menu
 
         MyConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\bdccp.mdb")
         Dim SqlTotal As Integer
-        Dim totaduirido As String = "SELECT Count(*) from plantel WHERE adquirido_nome <> ''"
-        Dim comandosqltotaduirido As New OleDbCommand(totaduirido, MyConnection)
+        Dim totadquirido As String = "SELECT Count(*) from plantel WHERE adquirido_nome <> ''"
+        Dim comandosqltotadquirido As New OleDbCommand(totadquirido, MyConnection)
         MyConnection.Open()
-        SqlTotal = Convert.ToInt32(comandosqltotaduirido.ExecuteScalar())
+        SqlTotal = Convert.ToInt32(comandosqltotadquirido.ExecuteScalar())
         MyConnection.Close()
 
         MessageBox.Show("Total de pássaros adquiridos: " & SqlTotal.ToString, "Totais", MessageBoxButtons.OK, MessageBoxIcon.Information)
