@@ -294,7 +294,7 @@ Partial Public Class Menu
 
 #Region "O Menu Copiar o Banco de dados, Restaurar a última Cópia e Salvar Cópia Banco de Dados "
 
-    Private Sub BackupDoBancoDeDadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopiarBancoDeDadosToolStripMenuItem.Click
+    Private Sub CopiarBancoDeDadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopiarBancoDeDadosToolStripMenuItem.Click
         Dim path As String = Application.StartupPath & "\bdccp.mdb"
         Dim backuppath As String = Application.StartupPath & "\backup.mdb"
         Dim dbe As New DBEngine
@@ -494,7 +494,7 @@ Partial Public Class Menu
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_totalObitos.Click
+    Private Sub bt_totalObitos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_totalObitos.Click
 
         MyConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\bdccp.mdb")
         Dim SqlTotal As Integer

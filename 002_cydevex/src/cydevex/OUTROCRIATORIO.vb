@@ -41,7 +41,7 @@ Public Class outrocriatorio
         sobre.Close()
     End Sub
 
-    Private Sub OutrocriatorioDataGridView_CellLeave(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles OutrocriatorioDataGridView.CellEndEdit
+    Private Sub OutrocriatorioDataGridView_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles OutrocriatorioDataGridView.CellEndEdit
         If e.ColumnIndex = 0 Then
             ' The ring is normalised the same way the save handler stores it before the lookup.
             ' Find returns -1 when no row has that ring.

@@ -246,7 +246,7 @@ Public Class reproducao
 
         End If
     End Sub
-    Private Sub Rep_anilha_maeo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rep_anilha_maeComboBox.Leave
+    Private Sub Rep_anilha_maeComboBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Rep_anilha_maeComboBox.Leave
         Dim maeDoPai, paiDoPai As String
 
         Dim maeDaMae, paiDaMae As String

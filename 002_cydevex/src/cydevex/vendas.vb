@@ -179,7 +179,7 @@ Public Class vendas
     End Sub
 
 
-    Private Sub CValortotalTextBox_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValortotalTextBox.Leave
+    Private Sub ValortotalTextBox_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ValortotalTextBox.Leave
 
         ' An empty total is accepted. Any other text must be numeric.
         If Not IsNumeric(ValortotalTextBox.Text) And Not (ValortotalTextBox.Text = "") Then
