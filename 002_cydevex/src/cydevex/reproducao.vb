@@ -227,7 +227,7 @@ Public Class reproducao
         PrintForm.Print()
     End Sub
     Private Sub Num_N_registro_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles N_registroTextBox.Leave
-        Dim PY As Integer
+        Dim posicao As Integer
         ' Blank text is not numeric, so leaving the box empty always shows this message.
         If Not IsNumeric(N_registroTextBox.Text) Then
             MessageBox.Show("Número para controle de reprodução incorreta", "Gravação", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -236,8 +236,8 @@ Public Class reproducao
             'verifica se o registro já existe, caso esteja me inserindo um novo
             If varPsqDupl = 1 Then
                 'faz a pesquisa exata para ver se já existe
-                PY = ReproducaoBindingSource.Find("n_registro", N_registroTextBox.Text)
-                If PY <> -1 Then
+                posicao = ReproducaoBindingSource.Find("n_registro", N_registroTextBox.Text)
+                If posicao <> -1 Then
                     MessageBox.Show("O número para controle de reprodução já esta cadastrada", "Duplicidade")
                     N_registroTextBox.Focus()
                     Exit Sub

@@ -156,13 +156,13 @@ Public Class vendas
 
         NfTextBox.Text = NfTextBox.Text.Trim.Replace(" ", "").ToUpper
         'Query que verifica se a NF já foi cadastrada, pesquisa 'NfTextBox.Text'
-        Dim count As Integer
+        Dim posicao As Integer
 
         If varPsqDupl = 1 Then
             ' Leave fires before validation copies the text into the new row, so Find matches only
             ' invoices already in the table. It returns -1 when none match.
-            count = NfBindingSource.Find("nf", NfTextBox.Text)
-            If Not count = -1 Then
+            posicao = NfBindingSource.Find("nf", NfTextBox.Text)
+            If Not posicao = -1 Then
                 MessageBox.Show("NF já esta cadastrada", "Duplicidade", MessageBoxButtons.OK)
                 NfTextBox.Focus()
             End If
