@@ -277,15 +277,15 @@ Namespace CYDEVEX
         'Imprime relatório
         Private Sub Relatorios_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
             Dim fonte As Font
-            Dim ts04r As Font, t05br As Font, t06l As Font, t06r As Font
-            Dim tam As Single = 0F
+            Dim fonteCabecalho As Font, t05br As Font, t06l As Font, fonteRodape As Font
+            Dim linhasPorPagina As Single = 0F
             Dim quantLinhas As Integer = 0
             Dim LeftMargin As Single
             Dim TopMargin As Single
             Dim RightMargin As Single
             Dim BottomMargin As Single
             Dim yTotalLinha As Single = 0F
-            Dim circulo As Pen
+            Dim caneta As Pen
             LeftMargin = e.MarginBounds.Left
             ' Rows start 100 units below the top margin, leaving room for the header block drawn
             ' above.
@@ -293,11 +293,11 @@ Namespace CYDEVEX
             RightMargin = e.MarginBounds.Right
             BottomMargin = e.MarginBounds.Bottom
 
-            circulo = New Pen(Color.Black, 1)
-            ts04r = New Font("Arial", 9, FontStyle.Bold)
+            caneta = New Pen(Color.Black, 1)
+            fonteCabecalho = New Font("Arial", 9, FontStyle.Bold)
             t05br = New Font("Arial", 14, FontStyle.Bold)
             t06l = New Font("Arial", 12, FontStyle.Bold)
-            t06r = New Font("Arial", 8)
+            fonteRodape = New Font("Arial", 8)
             fonte = New Font("Arial", 9)
 
             quantLinhas = 0
@@ -306,8 +306,8 @@ Namespace CYDEVEX
 
             ' The header lines, logo and titles use fixed y positions, not margin-relative ones,
             ' so a change to the paper or margins can make them overlap.
-            e.Graphics.DrawLine(circulo, LeftMargin, 60, RightMargin, 60)
-            e.Graphics.DrawLine(circulo, LeftMargin, 160, RightMargin, 160)
+            e.Graphics.DrawLine(caneta, LeftMargin, 60, RightMargin, 60)
+            e.Graphics.DrawLine(caneta, LeftMargin, 160, RightMargin, 160)
 
             'caregar imagem do criatório s existir
             If File.Exists(Application.StartupPath & "\criatorio.jpg") Then
@@ -319,19 +319,19 @@ Namespace CYDEVEX
 
             e.Graphics.DrawString("Controle para Criação", fonte, Brushes.Black, LeftMargin + 465, 90, New StringFormat())
             e.Graphics.DrawString("de Passeriformes", fonte, Brushes.Black, LeftMargin + 478, 110, New StringFormat())
-            e.Graphics.DrawString("Anilha", ts04r, Brushes.Black, LeftMargin + 5, 170, New StringFormat())
-            e.Graphics.DrawString("Nome", ts04r, Brushes.Black, LeftMargin + 100, 170, New StringFormat())
-            e.Graphics.DrawString("Sexo", ts04r, Brushes.Black, LeftMargin + 510, 170, New StringFormat())
-            e.Graphics.DrawString("Nascimento", ts04r, Brushes.Black, LeftMargin + 550, 170, New StringFormat())
-            e.Graphics.DrawLine(circulo, LeftMargin, 190, RightMargin, 190)
+            e.Graphics.DrawString("Anilha", fonteCabecalho, Brushes.Black, LeftMargin + 5, 170, New StringFormat())
+            e.Graphics.DrawString("Nome", fonteCabecalho, Brushes.Black, LeftMargin + 100, 170, New StringFormat())
+            e.Graphics.DrawString("Sexo", fonteCabecalho, Brushes.Black, LeftMargin + 510, 170, New StringFormat())
+            e.Graphics.DrawString("Nascimento", fonteCabecalho, Brushes.Black, LeftMargin + 550, 170, New StringFormat())
+            e.Graphics.DrawLine(caneta, LeftMargin, 190, RightMargin, 190)
 
             ' Rows per page are the margin height divided by the line height, minus 9 lines kept
             ' for header and footer, e.g. 900 / 15 - 9 = 51.
-            tam = CInt(e.MarginBounds.Height / fonte.GetHeight(e.Graphics) - 9)
+            linhasPorPagina = CInt(e.MarginBounds.Height / fonte.GetHeight(e.Graphics) - 9)
             '*************
             Dim anilha, nome, nascimento, sexo As String
             '*************
-            While quantLinhas < tam AndAlso Leitor.Read()
+            While quantLinhas < linhasPorPagina AndAlso Leitor.Read()
                 ' GetString needs text columns. The birth date is text here only because the query
                 ' formats it.
                 anilha = Leitor.GetString(0)
@@ -347,13 +347,13 @@ Namespace CYDEVEX
             End While
 
             'rodape
-            e.Graphics.DrawLine(circulo, LeftMargin, BottomMargin, RightMargin, BottomMargin)
-            e.Graphics.DrawString(DateTime.Now.ToString & " - " & TituloRel.ToString, t06r, Brushes.Black, LeftMargin, BottomMargin, New StringFormat())
+            e.Graphics.DrawLine(caneta, LeftMargin, BottomMargin, RightMargin, BottomMargin)
+            e.Graphics.DrawString(DateTime.Now.ToString & " - " & TituloRel.ToString, fonteRodape, Brushes.Black, LeftMargin, BottomMargin, New StringFormat())
             quantLinhas = quantLinhas + CInt(fonte.GetHeight(e.Graphics))
             quantLinhas = quantLinhas + 1
-            e.Graphics.DrawString("Página : " & paginaAtual, t06r, Brushes.Black, RightMargin - 50, BottomMargin, New StringFormat())
+            e.Graphics.DrawString("Página : " & paginaAtual, fonteRodape, Brushes.Black, RightMargin - 50, BottomMargin, New StringFormat())
             paginaAtual = paginaAtual + 1
-            If quantLinhas > tam Then
+            If quantLinhas > linhasPorPagina Then
                 e.HasMorePages = True
             Else
                 e.HasMorePages = False
