@@ -362,7 +362,7 @@ Namespace CYDEVEX
         End Sub
 
         'Finaliza a impressão
-        Private Sub End_Print(ByVal sender As Object, ByVal byvale As PrintEventArgs)
+        Private Sub End_Print(ByVal sender As Object, ByVal e As PrintEventArgs)
             ' Runs after both the preview pass and the real print. It closes the reader and
             ' connection opened in Begin_Print.
             Leitor.Close()
