@@ -505,9 +505,7 @@ Public Class reproducao
         End If
     End Sub
     Private Sub bt_sair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_sair.Click
-        Dim msg As String
-        msg = "Deseja mesmo sair?"
-        If MessageBox.Show(msg, My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+        If MessageBox.Show("Deseja mesmo sair?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' Ends the whole application, not just this form. Answering No leaves everything open.
             Application.Exit()
             Exit Sub
