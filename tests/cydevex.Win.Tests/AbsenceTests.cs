@@ -272,9 +272,9 @@ public class AbsenceTests
         var me = space.FindObject<Employee>(CriteriaOperator.Parse("UserName = ?", Manager));
         var mine = NewEmployee(application, null, (NextYear, 20, 0));
         var other = NewEmployee(application, null, (NextYear, 20, 0));
-        var meOwn = application.CreateObjectSpace<Employee>();
-        meOwn.GetObjectByKey<Employee>(mine).Manager = meOwn.GetObjectByKey<Employee>(me.Oid);
-        meOwn.CommitChanges();
+        var adminSpace = application.CreateObjectSpace<Employee>();
+        adminSpace.GetObjectByKey<Employee>(mine).Manager = adminSpace.GetObjectByKey<Employee>(me.Oid);
+        adminSpace.CommitChanges();
 
         // Standing in for a manager who is away today, he also sees the requests that manager decides.
         var away = NewEmployee(application, null);
@@ -287,8 +287,8 @@ public class AbsenceTests
         absence.Substitute = me;
         absence.Status = AbsenceStatus.Approved;
         var staff = NewEmployee(application, null, (NextYear, 20, 0));
-        meOwn.GetObjectByKey<Employee>(staff).Manager = meOwn.GetObjectByKey<Employee>(away);
-        meOwn.CommitChanges();
+        adminSpace.GetObjectByKey<Employee>(staff).Manager = adminSpace.GetObjectByKey<Employee>(away);
+        adminSpace.CommitChanges();
         var covered = NewRequest(space, staff, Monday(NextYear, 7), Monday(NextYear, 7));
         covered.Substitute = me;
         covered.Status = AbsenceStatus.Submitted;
