@@ -17,9 +17,9 @@ namespace cydevex.Module.Win.Editors.Odsustva
     /// </summary>
     public class GanttCanvas : Control
     {
-        /// <summary>Width of the frozen employee-name column; WinGanttControl.GoToToday centres today with the same 220.</summary>
+        /// <summary>Width of the frozen employee-name column.</summary>
         public const int NameColumnWidth = 220;
-        /// <summary>Width of one day; GoToToday centres today's column with the same 45.</summary>
+        /// <summary>Width of one day.</summary>
         public const int DayWidth = 45;
         public const int HeaderHeight = 44;
         public const int RowHeight = 26;

@@ -275,8 +275,8 @@ namespace cydevex.Module.Win.Editors.Odsustva
             // Worked example: a client width of 1020 gives a viewport of 800. With todayX = 900
             // the offset is 900 - 220 - (800 - 45) / 2 = 303, which is then clamped so it never
             // goes below 0.
-            int viewportWidth = scrollControl.ClientSize.Width - 220;
-            int desiredOffset = todayX - 220 - (viewportWidth - 45) / 2;
+            int viewportWidth = scrollControl.ClientSize.Width - GanttCanvas.NameColumnWidth;
+            int desiredOffset = todayX - GanttCanvas.NameColumnWidth - (viewportWidth - GanttCanvas.DayWidth) / 2;
             int targetX = Math.Max(0, desiredOffset);
             // The AutoScrollPosition getter reports negative coordinates while the setter expects
             // positive ones, so Math.Abs keeps the current vertical scroll where it is.
