@@ -328,20 +328,20 @@ namespace cydevex.Module.Win.Editors.Odsustva
 
             // Only Sunday uses the left margin of 15, which separates the fixed day markers from
             // the absence type entries above.
-            Panel weekendSwatch = new Panel { Size = new Size(16, 16), BackColor = Color.FromArgb(25, Color.Red), Margin = new Padding(15, 0, 5, 0) };
-            LabelControl weekendLbl = new LabelControl { Text = "Nedjelja", Margin = new Padding(0, 0, 15, 0) };
-            legendPanel.Controls.Add(weekendSwatch);
-            legendPanel.Controls.Add(weekendLbl);
+            Panel sundaySwatch = new Panel { Size = new Size(16, 16), BackColor = Color.FromArgb(25, Color.Red), Margin = new Padding(15, 0, 5, 0) };
+            LabelControl sundayLbl = new LabelControl { Text = "Nedjelja", Margin = new Padding(0, 0, 15, 0) };
+            legendPanel.Controls.Add(sundaySwatch);
+            legendPanel.Controls.Add(sundayLbl);
 
-            Panel seSwatch = new Panel { Size = new Size(16, 16), BackColor = Color.FromArgb(25, Color.Gray), Margin = new Padding(0, 0, 5, 0) };
-            LabelControl seLbl = new LabelControl { Text = "Subota", Margin = new Padding(0, 0, 15, 0) };
-            legendPanel.Controls.Add(seSwatch);
-            legendPanel.Controls.Add(seLbl);
+            Panel saturdaySwatch = new Panel { Size = new Size(16, 16), BackColor = Color.FromArgb(25, Color.Gray), Margin = new Padding(0, 0, 5, 0) };
+            LabelControl saturdayLbl = new LabelControl { Text = "Subota", Margin = new Padding(0, 0, 15, 0) };
+            legendPanel.Controls.Add(saturdaySwatch);
+            legendPanel.Controls.Add(saturdayLbl);
 
-            Panel holSwatch = new Panel { Size = new Size(16, 16), BackColor = Color.FromArgb(38, Color.Green), Margin = new Padding(0, 0, 5, 0) };
-            LabelControl holLbl = new LabelControl { Text = "Praznik", Margin = new Padding(0, 0, 15, 0) };
-            legendPanel.Controls.Add(holSwatch);
-            legendPanel.Controls.Add(holLbl);
+            Panel holidaySwatch = new Panel { Size = new Size(16, 16), BackColor = Color.FromArgb(38, Color.Green), Margin = new Padding(0, 0, 5, 0) };
+            LabelControl holidayLbl = new LabelControl { Text = "Praznik", Margin = new Padding(0, 0, 15, 0) };
+            legendPanel.Controls.Add(holidaySwatch);
+            legendPanel.Controls.Add(holidayLbl);
 
             Panel todaySwatch = new Panel { Size = new Size(16, 16), BackColor = TodayColor, Margin = new Padding(0, 0, 5, 0) };
             LabelControl todayLbl = new LabelControl { Text = "Danas", Margin = new Padding(0, 0, 15, 0) };
