@@ -36,7 +36,7 @@ namespace cydevex.Module.Win.Editors.Odsustva
         private CheckEdit chkPending;
         private DateEdit dtFrom;
         private DateEdit dtTo;
-        private SimpleButton btnThisWeek;
+        private SimpleButton btnDefaultRange;
         private SimpleButton btnToday;
         private bool suppressDateEvents;
 
@@ -147,11 +147,11 @@ namespace cydevex.Module.Win.Editors.Odsustva
             dtTo = CreateDateEdit(new Point(995, 17));
             dtTo.EditValueChanged += (s, e) => OnDateEditChanged();
 
-            btnThisWeek = new SimpleButton { Text = "Zadano", Location = new Point(1115, 16), Width = 90 };
-            btnThisWeek.ToolTip = "Vrati zadani raspon (ovaj tjedan + 2 mjeseca)";
+            btnDefaultRange = new SimpleButton { Text = "Zadano", Location = new Point(1115, 16), Width = 90 };
+            btnDefaultRange.ToolTip = "Vrati zadani raspon (ovaj tjedan + 2 mjeseca)";
             // The control does not know the default range. The host is expected to compute it and
             // call SetDateRange.
-            btnThisWeek.Click += (s, e) => ResetDateRangeRequested?.Invoke(this, EventArgs.Empty);
+            btnDefaultRange.Click += (s, e) => ResetDateRangeRequested?.Invoke(this, EventArgs.Empty);
 
             btnToday = new SimpleButton { Text = "Danas", Location = new Point(1210, 16), Width = 70 };
             btnToday.ToolTip = "Pomakni prikaz na današnji dan";
@@ -163,7 +163,7 @@ namespace cydevex.Module.Win.Editors.Odsustva
                 lblSearch, txtSearch, chkPending,
                 lblFrom, dtFrom,
                 lblTo, dtTo,
-                btnThisWeek, btnToday
+                btnDefaultRange, btnToday
             });
 
             legendPanel = new FlowLayoutPanel
