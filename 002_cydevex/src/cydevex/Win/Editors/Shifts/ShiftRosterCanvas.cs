@@ -114,9 +114,9 @@ namespace cydevex.Win.Editors.Shifts
                     var color = a.ShiftDefinition.DisplayColor.IsEmpty || a.ShiftDefinition.DisplayColor.A == 0 ? Color.LightSteelBlue : a.ShiftDefinition.DisplayColor;
                     using var fill = new SolidBrush(color);
                     g.FillRectangle(fill, cell);
-                    var text = color.GetBrightness() < 0.5f ? Brushes.White : Brushes.Black;
+                    var textBrush = color.GetBrightness() < 0.5f ? Brushes.White : Brushes.Black;
                     string name = a.ShiftDefinition.Name ?? "";
-                    g.DrawString(name.Length > 2 ? name.Substring(0, 2) : name, Font, text, cell, center);
+                    g.DrawString(name.Length > 2 ? name.Substring(0, 2) : name, Font, textBrush, cell, center);
                 }
             }
             g.DrawLine(Pens.Gray, NameWidth, 0, NameWidth, height);
