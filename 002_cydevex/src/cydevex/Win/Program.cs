@@ -172,8 +172,8 @@ namespace cydevex.Win {
         private static void EnsureTrayAppIsRunning()
         {
             var trayAppName = "cydevex-TrayAgent";
-            var clients = Process.GetProcessesByName(trayAppName);
-            if (clients.Length == 0)
+            var trayProcesses = Process.GetProcessesByName(trayAppName);
+            if (trayProcesses.Length == 0)
             {
                 var trayAppPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, trayAppName + ".exe");
                 if (File.Exists(trayAppPath))
