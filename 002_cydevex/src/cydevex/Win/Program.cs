@@ -56,9 +56,9 @@ namespace cydevex.Win {
                 updateForm.TopMost = true;
                 
                 var assembly = System.Reflection.Assembly.GetExecutingAssembly();
-                var splashImagePath = "cydevex.Win.Images.cyledor_background.jpg";
+                var splashImageResourceName = "cydevex.Win.Images.cyledor_background.jpg";
                 System.Drawing.Image bgImage = null;
-                using (var stream = assembly.GetManifestResourceStream(splashImagePath))
+                using (var stream = assembly.GetManifestResourceStream(splashImageResourceName))
                 { if (stream != null) using (var img = System.Drawing.Image.FromStream(stream)) bgImage = new System.Drawing.Bitmap(img); }
                 
                 if (bgImage != null)
