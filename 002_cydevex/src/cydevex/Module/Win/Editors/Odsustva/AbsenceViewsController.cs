@@ -49,9 +49,9 @@ namespace cydevex.Module.Win.Editors.Odsustva
         protected override void OnActivated()
         {
             base.OnActivated();
-            var requests = navigationController?.ShowNavigationItemAction.Items.SelectMany(g => g.Items).FirstOrDefault(IsRequestList);
-            if (requests != null)
-                AddItems(requests);
+            var requestListItem = navigationController?.ShowNavigationItemAction.Items.SelectMany(g => g.Items).FirstOrDefault(IsRequestList);
+            if (requestListItem != null)
+                AddItems(requestListItem);
         }
 
         private void NavigationItemCreated(object sender, NavigationItemCreatedEventArgs e)
@@ -63,9 +63,9 @@ namespace cydevex.Module.Win.Editors.Odsustva
         private static bool IsRequestList(ChoiceActionItem item) => item.Id == XafApplication.GetListViewId(typeof(AbsenceRequest));
 
         /// <summary>The items go into the group of the request list.</summary>
-        private void AddItems(ChoiceActionItem requests)
+        private void AddItems(ChoiceActionItem requestListItem)
         {
-            var group = navigationController.ShowNavigationItemAction.Items.FirstOrDefault(g => g.Items.Contains(requests));
+            var group = navigationController.ShowNavigationItemAction.Items.FirstOrDefault(g => g.Items.Contains(requestListItem));
             if (group == null)
                 return;
             foreach (var (id, caption, type) in Items)
