@@ -66,7 +66,7 @@ public class EmployeeSSOInitController : EmployeeSSOInitControllerBase {
             string userName = result.Account.Username;
             // Prefers the object ID claim and falls back to MSAL's UniqueId when the claims
             // principal or the claim is absent.
-            string azure_id = result.ClaimsPrincipal?.FindFirst("oid")?.Value ?? result.UniqueId;
+            string azureId = result.ClaimsPrincipal?.FindFirst("oid")?.Value ?? result.UniqueId;
 
             byte[]? photoBytes = null;
             // A photo failure is logged and swallowed so sign-in still succeeds with a null photo.
@@ -85,7 +85,7 @@ public class EmployeeSSOInitController : EmployeeSSOInitControllerBase {
                 errorLoggingService?.LogException(Application?.ObjectSpaceProvider, photoEx, currentUser, "Silent error: Failed to fetch Azure profile picture during SSO Init (WinForms).");
             }
 
-            return (userName, azure_id, photoBytes);
+            return (userName, azureId, photoBytes);
         } catch (MsalClientException ex) when (ex.ErrorCode == "authentication_canceled") {
             // User closed the authentication window, skip quietly.
             return (string.Empty, string.Empty, null);
