@@ -54,8 +54,7 @@ namespace cydevex.Module.Win.Controllers.Global
 
                 if (foundItem != null)
                 {
-                    var currentUser = SecuritySystem.CurrentUser;
-                    var employee = currentUser as Employee;
+                    var employee = SecuritySystem.CurrentUser as Employee;
                     if (employee != null)
                     {
                         foundItem.Caption = "Korisnik: " + employee.FullName;
