@@ -67,8 +67,7 @@ namespace cydevex.Module.Win.Editors.OrgChart
             try
             {
                 // Active staff are those with no end date or an end date of today or later.
-                var operand = CriteriaOperator.Parse("EmploymentEnd Is Null Or EmploymentEnd >= ?", DateTime.Today);
-                var employees = objectSpace.GetObjects<Employee>(operand).ToList();
+                var employees = objectSpace.GetObjects<Employee>(CriteriaOperator.Parse("EmploymentEnd Is Null Or EmploymentEnd >= ?", DateTime.Today)).ToList();
 
                 // With no active staff, the control stays empty and no HR mail is queued.
                 if (!employees.Any()) return;
