@@ -234,19 +234,19 @@ namespace cydevex.Module.Win.Editors.OrgChart
 
                         if (emailList.Any())
                         {
-                            var emailTask = os.CreateObject<cydevex.Module.BusinessObjects.Communication.EmailQueueItem>();
-                            emailTask.ToRecipients = string.Join(",", emailList);
-                            emailTask.Subject = "Sistemsko upozorenje: Neispravna struktura organigrama";
-                            emailTask.IsHtml = true;
-                            emailTask.Status = cydevex.Module.Code.Communication.Enums.Pending;
+                            var emailItem = os.CreateObject<cydevex.Module.BusinessObjects.Communication.EmailQueueItem>();
+                            emailItem.ToRecipients = string.Join(",", emailList);
+                            emailItem.Subject = "Sistemsko upozorenje: Neispravna struktura organigrama";
+                            emailItem.IsHtml = true;
+                            emailItem.Status = cydevex.Module.Code.Communication.Enums.Pending;
                             // DateSent is stamped when the item is queued, which is what the
                             // once-a-day check above compares against.
-                            emailTask.DateSent = DateTime.Now;
+                            emailItem.DateSent = DateTime.Now;
 
                             string employeesHtml = string.Join("", invalidEmployees.Select(e =>
                                 $"<li><b>{e.FullName}</b> (Odjel: {e.Department?.Name ?? "Nije dodijeljeno"})</li>"));
 
-                            emailTask.Body = $@"
+                            emailItem.Body = $@"
                         <div style='font-family: Arial, sans-serif; color: #333;'>
                             <h2 style='color: #d9534f;'>Upozorenje o greškama u bazi</h2>
                             <p>Poštovani,</p>
