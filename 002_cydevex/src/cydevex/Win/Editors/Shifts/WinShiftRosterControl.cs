@@ -66,7 +66,7 @@ namespace cydevex.Win.Editors.Shifts
             // ================= TOP PANEL (Filteri) =================
             topPanel = new PanelControl { Dock = DockStyle.Top, Height = 55, BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder, BackColor = System.Drawing.Color.FromArgb(248, 249, 250) };
 
-            var lblDep = new LabelControl { Text = "Odjeli:", Location = new System.Drawing.Point(15, 20), Font = new System.Drawing.Font("Segoe UI", 9, System.Drawing.FontStyle.Bold) };
+            var lblDepartments = new LabelControl { Text = "Odjeli:", Location = new System.Drawing.Point(15, 20), Font = new System.Drawing.Font("Segoe UI", 9, System.Drawing.FontStyle.Bold) };
             cmbDepartments = new LookUpEdit { Location = new System.Drawing.Point(65, 17), Width = 160 };
             cmbDepartments.Properties.DisplayMember = "Name";
             cmbDepartments.Properties.ValueMember = "Oid";
@@ -79,7 +79,7 @@ namespace cydevex.Win.Editors.Shifts
             // Oid) into a null filter, as it does for any other value type.
             cmbDepartments.EditValueChanged += (s, e) => { SelectedDepartmentId = cmbDepartments.EditValue as Guid?; RefreshRoster(); };
 
-            var lblSg = new LabelControl { Text = "Grupe:", Location = new System.Drawing.Point(245, 20), Font = new System.Drawing.Font("Segoe UI", 9, System.Drawing.FontStyle.Bold) };
+            var lblShiftGroups = new LabelControl { Text = "Grupe:", Location = new System.Drawing.Point(245, 20), Font = new System.Drawing.Font("Segoe UI", 9, System.Drawing.FontStyle.Bold) };
             cmbShiftGroups = new LookUpEdit { Location = new System.Drawing.Point(295, 17), Width = 160 };
             cmbShiftGroups.Properties.DisplayMember = "Name";
             cmbShiftGroups.Properties.ValueMember = "Oid";
@@ -97,7 +97,7 @@ namespace cydevex.Win.Editors.Shifts
             // each character typed.
             txtSearch.TextChanged += (s, e) => { SearchText = txtSearch.Text; RefreshRoster(); };
 
-            topPanel.Controls.AddRange(new Control[] { lblDep, cmbDepartments, lblSg, cmbShiftGroups, lblSearch, txtSearch });
+            topPanel.Controls.AddRange(new Control[] { lblDepartments, cmbDepartments, lblShiftGroups, cmbShiftGroups, lblSearch, txtSearch });
 
             // ================= LEGEND PANEL (Legenda) =================
             legendPanel = new FlowLayoutPanel { Dock = DockStyle.Bottom, Height = 45, BackColor = System.Drawing.Color.FromArgb(248, 249, 250), Padding = new Padding(10, 12, 10, 10) };
