@@ -41,10 +41,10 @@ public class UpdateService
         try
         {
             // Initialize the Velopack UpdateManager with the update URL
-            var mgr = new UpdateManager(updateUrl);
+            var updateManager = new UpdateManager(updateUrl);
 
             // Check for updates
-            var newVersion = await mgr.CheckForUpdatesAsync();
+            var newVersion = await updateManager.CheckForUpdatesAsync();
 
             // A null result means the app is already on the latest version.
             if (newVersion == null)
@@ -54,10 +54,10 @@ public class UpdateService
             }
 
             // Download updates
-            await mgr.DownloadUpdatesAsync(newVersion);
+            await updateManager.DownloadUpdatesAsync(newVersion);
 
             // Apply update and restart
-            mgr.ApplyUpdatesAndRestart(newVersion);
+            updateManager.ApplyUpdatesAndRestart(newVersion);
         }
         catch (Exception ex)
         {
