@@ -51,8 +51,8 @@ namespace cydevex.Module.Win.Controllers.HR
             _requestedDates.Clear();
             _approvedDates.Clear();
 
-            var viewObj = ViewCurrentObject;
-            if (viewObj == null) return;
+            var request = ViewCurrentObject;
+            if (request == null) return;
 
             int currentYear = DateTime.Today.Year;
             DateTime minDate = new DateTime(currentYear, 1, 1);
@@ -64,13 +64,13 @@ namespace cydevex.Module.Win.Controllers.HR
             var holidays = ObjectSpace.GetObjects<Holidays>(holidaysCrit);
             _holidays = new HashSet<DateTime>(holidays.Select(h => h.Date.Date));
 
-            if (viewObj.Employee != null)
+            if (request.Employee != null)
             {
                 // The request being edited is left out so it never colours its own dates, and
                 // rejected requests are left out entirely.
                 var criteria = CriteriaOperator.And(
-                    CriteriaOperator.Parse("Employee.Oid = ?", viewObj.Employee.Oid),
-                    CriteriaOperator.Parse("Oid != ?", viewObj.Oid),
+                    CriteriaOperator.Parse("Employee.Oid = ?", request.Employee.Oid),
+                    CriteriaOperator.Parse("Oid != ?", request.Oid),
                     CriteriaOperator.Parse("Status != ?", AbsenceStatus.Rejected),
                     CriteriaOperator.Parse("EndDate >= ? And StartDate <= ?", minDate, maxDate)
                 );
