@@ -242,10 +242,7 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetEditMaskDefaultValue();
 	}
 	private object GetEditMaskDefaultValue() {
-		// This is a hard cast. A null ModelMember passes through and gives the fallback, but a
-		// member that does not implement IModelCommonMemberViewItem throws InvalidCastException.
-		// Every getter below that uses the same cast shares this rule.
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// With no member, the mask is null rather than empty.
 		return (item != null) ? item.EditMask : null;
 	}
@@ -253,7 +250,7 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetEditMaskTypeDefaultValue();
 	}
 	private object GetEditMaskTypeDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// With no member, the result is the enum's default value.
 		return (item != null) ? item.EditMaskType : default(DevExpress.ExpressApp.Editors.EditMaskType);
 	}
@@ -261,7 +258,7 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetIsPasswordDefaultValue();
 	}
 	private object GetIsPasswordDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// With no member, the result is false.
 		return (item != null) ? item.IsPassword : false;
 	}
@@ -269,21 +266,21 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetDisplayFormatDefaultValue();
 	}
 	private object GetDisplayFormatDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.DisplayFormat : null;
 	}
 	public static object GetCaptionDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetCaptionDefaultValue();
 	}
 	private object GetCaptionDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.Caption : null;
 	}
 	public static object GetRowCountDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetRowCountDefaultValue();
 	}
 	private object GetRowCountDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// With no member, the row count is 0.
 		return (item != null) ? item.RowCount : 0;
 	}
@@ -291,7 +288,7 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetAllowEditDefaultValue();
 	}
 	private object GetAllowEditDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// With no member, AllowEdit falls back to false, so the column is read-only until a member
 		// exists or the value is set.
 		return (item != null) ? item.AllowEdit : false;
@@ -300,14 +297,14 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetLookupPropertyDefaultValue();
 	}
 	private object GetLookupPropertyDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.LookupProperty : null;
 	}
 	public static object GetDataSourcePropertyIsNullModeDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetDataSourcePropertyIsNullModeDefaultValue();
 	}
 	private object GetDataSourcePropertyIsNullModeDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// Unlike the other enum fallbacks, this one is named explicitly as SelectAll.
 		return (item != null) ? item.DataSourcePropertyIsNullMode : DevExpress.Persistent.Base.DataSourcePropertyIsNullMode.SelectAll;
 	}
@@ -315,49 +312,49 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetDataSourcePropertyIsNullCriteriaDefaultValue();
 	}
 	private object GetDataSourcePropertyIsNullCriteriaDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.DataSourcePropertyIsNullCriteria : null;
 	}
 	public static object GetDataSourceCriteriaDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetDataSourceCriteriaDefaultValue();
 	}
 	private object GetDataSourceCriteriaDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.DataSourceCriteria : null;
 	}
 	public static object GetCaptionForTrueDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetCaptionForTrueDefaultValue();
 	}
 	private object GetCaptionForTrueDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.CaptionForTrue : null;
 	}
 	public static object GetCaptionForFalseDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetCaptionForFalseDefaultValue();
 	}
 	private object GetCaptionForFalseDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.CaptionForFalse : null;
 	}
 	public static object GetImageForTrueDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetImageForTrueDefaultValue();
 	}
 	private object GetImageForTrueDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.ImageForTrue : null;
 	}
 	public static object GetImageForFalseDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetImageForFalseDefaultValue();
 	}
 	private object GetImageForFalseDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.ImageForFalse : null;
 	}
 	public static object GetImageSizeModeDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetImageSizeModeDefaultValue();
 	}
 	private object GetImageSizeModeDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// The fallback is default(ImageSizeMode), which is not necessarily the Zoom named in the
 		// attribute on ImageSizeMode.
 		return (item != null) ? item.ImageSizeMode : default(DevExpress.Persistent.Base.ImageSizeMode);
@@ -366,28 +363,28 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetPredefinedValuesDefaultValue();
 	}
 	private object GetPredefinedValuesDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.PredefinedValues : null;
 	}
 	public static object GetLookupEditorModeDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetLookupEditorModeDefaultValue();
 	}
 	private object GetLookupEditorModeDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.LookupEditorMode : default(DevExpress.Persistent.Base.LookupEditorMode);
 	}
 	public static object GetImmediatePostDataDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetImmediatePostDataDefaultValue();
 	}
 	private object GetImmediatePostDataDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.ImmediatePostData : false;
 	}
 	public static object GetPropertyEditorTypesDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetPropertyEditorTypesDefaultValue();
 	}
 	private object GetPropertyEditorTypesDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// With no member, the result is null rather than an empty sequence, so anyone reading
 		// PropertyEditorTypes must handle null.
 		return (item != null) ? item.PropertyEditorTypes : null;
@@ -408,14 +405,14 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 		return ((ModelColumn)node).GetNullTextDefaultValue();
 	}
 	private object GetNullTextDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		return (item != null) ? item.NullText : null;
 	}
 	public static object GetToolTipDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetToolTipDefaultValue();
 	}
 	private object GetToolTipDefaultValue() {
-		IModelCommonMemberViewItem item = (IModelCommonMemberViewItem)ModelMember;
+		IModelCommonMemberViewItem item = ModelMember;
 		// Besides the hard cast above, the member is cast again to IModelToolTip. That second cast
 		// throws if the member does not implement IModelToolTip.
 		return (item != null) ? ((IModelToolTip)item).ToolTip : null;
