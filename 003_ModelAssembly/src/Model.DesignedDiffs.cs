@@ -413,9 +413,7 @@ public class ModelColumn : DevExpress.ExpressApp.Model.Core.ModelNode, DevExpres
 	}
 	private object GetToolTipDefaultValue() {
 		IModelCommonMemberViewItem item = ModelMember;
-		// Besides the hard cast above, the member is cast again to IModelToolTip. That second cast
-		// throws if the member does not implement IModelToolTip.
-		return (item != null) ? ((IModelToolTip)item).ToolTip : null;
+		return (item != null) ? item.ToolTip : null;
 	}
 	public static object GetBandsDefaultValue(DevExpress.ExpressApp.Model.Core.ModelNode node) {
 		return ((ModelColumn)node).GetBandsDefaultValue();

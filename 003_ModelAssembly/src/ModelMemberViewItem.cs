@@ -230,7 +230,7 @@ public class ModelMemberViewItem : ModelNode, IModelMemberViewItem, IModelNode, 
 
     public static object GetToolTipDefaultValue(ModelNode node) => ((ModelMemberViewItem)node).GetToolTipDefaultValue();
 
-    private object GetToolTipDefaultValue() => ((IModelToolTip)ModelMember)?.ToolTip;
+    private object GetToolTipDefaultValue() => ModelMember?.ToolTip;
 
     public static object GetToolTipTitleDefaultValue(ModelNode node) => ((ModelMemberViewItem)node).GetToolTipTitleDefaultValue();
 

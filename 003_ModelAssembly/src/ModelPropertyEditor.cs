@@ -405,9 +405,9 @@ public class ModelPropertyEditor : ModelNode, IModelPropertyEditor, IModelViewIt
 	}
 	private object GetToolTipDefaultValue() {
 		IModelCommonMemberViewItem member = ModelMember;
-		// The member must also implement IModelToolTip. Otherwise the default is null, not the
-		// empty string named in the ToolTip DefaultValue attribute.
-		return (member as IModelToolTip)?.ToolTip;
+		// With no member, the default is null, not the empty string named in the ToolTip
+		// DefaultValue attribute.
+		return member?.ToolTip;
 	}
 	static public object GetLinkViewsDefaultValue(ModelNode node) {
 		return ((ModelPropertyEditor)node).GetLinkViewsDefaultValue();
