@@ -9,7 +9,7 @@ using DevExpress.ExpressApp.Win.SystemModule;
 using DevExpress.Persistent.Base;
 
 public class ModelMemberViewItem : ModelNode, IModelMemberViewItem, IModelNode, IModelCommonMemberViewItem, IModelToolTip, IModelLayoutElement, IModelToolTipOptions, IModelMaskSettings {
-    private ModelMemberViewItemDomainLogic logic_1;
+    private ModelMemberViewItemDomainLogic memberViewItemLogic;
 
     public static ModelNode Create(ModelNodeInfo nodeInfo, string nodeId) {
         return new ModelMemberViewItem(nodeInfo, nodeId);
@@ -98,7 +98,7 @@ public class ModelMemberViewItem : ModelNode, IModelMemberViewItem, IModelNode, 
 
     public static object GetModelMemberDefaultValue(ModelNode node) => ((ModelMemberViewItem)node).GetModelMemberDefaultValue();
 
-    private object GetModelMemberDefaultValue() => logic_1.Get_ModelMember(this);
+    private object GetModelMemberDefaultValue() => memberViewItemLogic.Get_ModelMember(this);
 
     public static object GetDataSourcePropertyDefaultValue(ModelNode node) => ((ModelMemberViewItem)node).GetDataSourcePropertyDefaultValue();
 
@@ -246,7 +246,7 @@ public class ModelMemberViewItem : ModelNode, IModelMemberViewItem, IModelNode, 
 
     public ModelMemberViewItem(ModelNodeInfo nodeInfo, string nodeId)
         : base(nodeInfo, nodeId) {
-        logic_1 = new ModelMemberViewItemDomainLogic();
+        memberViewItemLogic = new ModelMemberViewItemDomainLogic();
     }
 
     [Description("Specifies the property that the current Property Editor displays in a UI.")]

@@ -18,10 +18,10 @@ using DevExpress.ExpressApp.Win.Core.ModelEditor;
                 /// Created for every node but never read here; the default calculators call static
                 /// helpers instead of this instance.
                 /// </summary>
-                private RuleObjectExistsPropertiesLogic logic_1 = null;
+                private RuleObjectExistsPropertiesLogic propertiesLogic = null;
         public ModelRuleObjectExists(DevExpress.ExpressApp.Model.Core.ModelNodeInfo nodeInfo, string nodeId) : 
                 base(nodeInfo, nodeId) {
-                        logic_1 = new RuleObjectExistsPropertiesLogic();
+                        propertiesLogic = new RuleObjectExistsPropertiesLogic();
         }
         /// <summary>
         /// Factory the model builder uses to create nodes of this type; "new" hides the ModelNode

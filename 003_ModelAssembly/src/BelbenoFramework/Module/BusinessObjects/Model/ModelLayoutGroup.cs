@@ -24,7 +24,7 @@ namespace BelbenoFramework.Module.BusinessObjects.Model
         /// <summary>
         /// Created once per node in the constructor and kept for the lifetime of the node.
         /// </summary>
-        ModelLayoutGroupHighlightOptionsVisibilityCalculator logic_1;
+        ModelLayoutGroupHighlightOptionsVisibilityCalculator highlightOptionsVisibilityCalculator;
         /// <summary>
         /// Factory the model uses to build this node type. It must keep the same signature as the
         /// framework's node creator delegate.
@@ -209,7 +209,7 @@ namespace BelbenoFramework.Module.BusinessObjects.Model
         public ModelLayoutGroup(ModelNodeInfo nodeInfo, string nodeId)
             : base(nodeInfo, nodeId)
         {
-            logic_1 = new ModelLayoutGroupHighlightOptionsVisibilityCalculator();
+            highlightOptionsVisibilityCalculator = new ModelLayoutGroupHighlightOptionsVisibilityCalculator();
          }
         /// <summary>
         /// The attribute default must match the Horizontal default registered in
