@@ -63,8 +63,7 @@ namespace LLamachant.Module.Win.Core.Model.Nodes {
             return ((ModelAppearanceRule)node).GetMethodNamesDefaultValue();
         }
         private object GetMethodNamesDefaultValue() {
-            IEnumerable<string> methodNames =  ModelAppearanceRuleLogic.Get_MethodNames(this);
-            return methodNames;
+            return ModelAppearanceRuleLogic.Get_MethodNames(this);
         }
         public static object GetTargetItemsDefaultValue(ModelNode node) {
             return ((ModelAppearanceRule)node).GetTargetItemsDefaultValue();
@@ -78,8 +77,7 @@ namespace LLamachant.Module.Win.Core.Model.Nodes {
             return ((ModelAppearanceRule)node).GetAppearanceItemTypeDefaultValue();
         }
         private object GetAppearanceItemTypeDefaultValue() {
-            String appearanceItemType = ModelAppearanceRuleLogic.Get_AppearanceItemType(this);
-            return appearanceItemType;
+            return ModelAppearanceRuleLogic.Get_AppearanceItemType(this);
         }
         public static object GetCriteriaDefaultValue(ModelNode node) {
             return ((ModelAppearanceRule)node).GetCriteriaDefaultValue();
@@ -97,15 +95,13 @@ namespace LLamachant.Module.Win.Core.Model.Nodes {
             return ((ModelAppearanceRule)node).GetContextDefaultValue();
         }
         private object GetContextDefaultValue() {
-            String appearanceContext = ModelAppearanceRuleLogic.Get_Context(this);
-            return appearanceContext;
+            return ModelAppearanceRuleLogic.Get_Context(this);
         }
         public static object GetDeclaringTypeDefaultValue(ModelNode node) {
             return ((ModelAppearanceRule)node).GetDeclaringTypeDefaultValue();
         }
         private object GetDeclaringTypeDefaultValue() {
-            Type type = ModelAppearanceRuleLogic.Get_DeclaringType(this);
-            return type;
+            return ModelAppearanceRuleLogic.Get_DeclaringType(this);
         }
         public static object GetPriorityDefaultValue(ModelNode node) {
             return ((ModelAppearanceRule)node).GetPriorityDefaultValue();
