@@ -9,7 +9,7 @@ Public Class ProgramaTests
     Friend Shared Function Roda(ByVal cenario As String) As Dictionary(Of String, String)
         Dim pasta As String = Path.Combine(Path.GetTempPath(), "cydevex-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(pasta, "home"))
-        Dim origem As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim origem As String = Path.GetDirectoryName(GetType(ProgramaTests).Assembly.Location)
         For Each arquivo As String In Directory.GetFiles(origem)
             File.Copy(arquivo, Path.Combine(pasta, Path.GetFileName(arquivo)))
         Next
