@@ -45,7 +45,7 @@ Public Class outrocriatorio
         If e.ColumnIndex = 0 Then
             ' The ring is normalised the same way the save handler stores it before the lookup.
             ' Find returns -1 when no row has that ring.
-            varAnilhaDuplicidade = OutrocriatorioBindingSource.Find("anilha", OutrocriatorioDataGridView.CurrentRow.Cells(0).Value.Trim.Replace(" ", "").ToUpper)
+            varAnilhaDuplicidade = OutrocriatorioBindingSource.Find("anilha", OutrocriatorioDataGridView.CurrentRow.Cells(0).Value.ToString.Trim.Replace(" ", "").ToUpper)
             If varAnilhaDuplicidade <> -1 Then
                 MessageBox.Show("Anilha já esta cadastrada", "Duplicidade", MessageBoxButtons.OK)
                 OutrocriatorioDataGridView.CancelEdit()
@@ -80,17 +80,21 @@ Public Class outrocriatorio
         Dim oleDbcom As New OleDbCommand(consulta, MyConnection)
         oleDbcom.Parameters.AddWithValue("?", OutrocriatorioDataGridView.CurrentRow.Cells(0).Value)
         MyConnection.Open()
-        Leitor = oleDbcom.ExecuteReader
-        ' A ring already in the breeder's own plantel table may not be entered here. The flag
-        ' stays set until the message below clears it.
-        If Leitor.HasRows Then
-            duplicidade = 1
-            Leitor.Close()
+        Try
+            Leitor = oleDbcom.ExecuteReader
+            ' A ring already in the breeder's own plantel table may not be entered here. The flag
+            ' stays set until the message below clears it.
+            If Leitor.HasRows Then
+                duplicidade = 1
+                Leitor.Close()
+                MyConnection.Close()
+            Else
+                Leitor.Close()
+                MyConnection.Close()
+            End If
+        Finally
             MyConnection.Close()
-        Else
-            Leitor.Close()
-            MyConnection.Close()
-        End If
+        End Try
 
         If duplicidade = 1 Then
 
@@ -177,16 +181,19 @@ Public Class outrocriatorio
                 ' A row that was never saved has no database record, so only stored rows are
                 ' deleted, matched by ring.
                 If OutrocriatorioDataGridView.CurrentRow.IsNewRow = False Then
-                    MyConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\bdccp.mdb")
+                    Dim conexaoExclusao As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\bdccp.mdb")
                     str = "delete * from outrocriatorio where anilha=?"
-                    MyConnection.Open()
-                    Dim command As New OleDbCommand(str, MyConnection)
-                    command.Parameters.AddWithValue("?", OutrocriatorioDataGridView.CurrentRow.Cells(0).Value)
-                    command.ExecuteNonQuery()
-                    MessageBox.Show("Registro excluído com sucesso!!!")
-                    MyConnection.Close()
-                    command.Dispose()
-                    MyConnection.Dispose()
+                    Dim command As New OleDbCommand(str, conexaoExclusao)
+                    Try
+                        conexaoExclusao.Open()
+                        command.Parameters.AddWithValue("?", OutrocriatorioDataGridView.CurrentRow.Cells(0).Value)
+                        command.ExecuteNonQuery()
+                        MessageBox.Show("Registro excluído com sucesso!!!")
+                    Finally
+                        conexaoExclusao.Close()
+                        command.Dispose()
+                        conexaoExclusao.Dispose()
+                    End Try
                 End If
 
             Catch ex As Exception
