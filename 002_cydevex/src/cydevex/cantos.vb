@@ -69,30 +69,33 @@ Public Class cantos
         CantosBindingSource.CurrencyManager.CancelCurrentEdit()
         If MessageBox.Show("Confirma a exclusão do registro atual ? ", "Excluir Registro", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
             With CantosDataGridView
-                If .CurrentRow.Cells(0).Value = "" Then
+                If .CurrentRow.Cells(0).Value & "" = "" Then
                     Me.Close()
                     Exit Sub
                 Else
                     Try
                         If .CurrentRow.IsNewRow = False Then
 
-                            Dim Cmd As OleDbCommand
+                            Dim Cmd As OleDbCommand = Nothing
                             ' Deletes run directly against bdccp.mdb in the startup folder, not
                             ' through the table adapter.
                             MyConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\bdccp.mdb")
                             ' OleDb binds ? placeholders by position, so the parameter name below
                             ' has no effect.
                             Dim strSQL As String = "delete * from cantos where cantos=?"
-                            MyConnection.Open()
-                            Cmd = New OleDbCommand(strSQL, MyConnection)
-                            ' Appending "" turns a DBNull cell into an empty string before
-                            ' binding.
-                            Cmd.Parameters.AddWithValue("@cantos", .CurrentRow.Cells(0).Value & "")
-                            Cmd.ExecuteNonQuery()
-                            MessageBox.Show("Registro excluído com sucesso!!!")
-                            MyConnection.Close()
-                            Cmd.Dispose()
-                            MyConnection.Dispose()
+                            Try
+                                MyConnection.Open()
+                                Cmd = New OleDbCommand(strSQL, MyConnection)
+                                ' Appending "" turns a DBNull cell into an empty string before
+                                ' binding.
+                                Cmd.Parameters.AddWithValue("@cantos", .CurrentRow.Cells(0).Value & "")
+                                Cmd.ExecuteNonQuery()
+                                MessageBox.Show("Registro excluído com sucesso!!!")
+                            Finally
+                                MyConnection.Close()
+                                If Cmd IsNot Nothing Then Cmd.Dispose()
+                                MyConnection.Dispose()
+                            End Try
                         End If
                     Catch Err As Exception
                         MessageBox.Show(Err.Message)
