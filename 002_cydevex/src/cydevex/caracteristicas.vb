@@ -69,7 +69,7 @@ Public Class caracteristicas
         CaracteristicasBindingSource.CurrencyManager.CancelCurrentEdit()
         If MessageBox.Show("Confirma a exclusão do registro atual ? ", "Excluir Registro", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
             ' A confirmed delete on a row with an empty Sigla closes the form instead of deleting.
-            If CaracteristicasDataGridView.CurrentRow.Cells(0).Value = "" Then
+            If Convert.ToString(CaracteristicasDataGridView.CurrentRow.Cells(0).Value) = "" Then
                 Me.Close()
                 Exit Sub
             End If
@@ -83,18 +83,21 @@ Public Class caracteristicas
                     MyConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\bdccp.mdb")
                     Dim Sql As String = "delete * from caracteristicas where sigla=?"
                     MyConnection.Open()
-                    Dim Cmd As New OleDbCommand(Sql, MyConnection)
-                    ' OLE DB matches parameters by position to the "?" marks, not by name, so this
-                    ' must stay the only parameter, added in this order.
-                    Cmd.Parameters.AddWithValue("@sigla", Convert.ToString(CaracteristicasDataGridView.CurrentRow.Cells(0).Value))
-                    Cmd.ExecuteNonQuery()
-                    MessageBox.Show("Registro excluído com sucesso!!!")
-                    MyConnection.Close()
-                    Cmd.Dispose()
-                    MyConnection.Dispose()
+                    Using Cmd As New OleDbCommand(Sql, MyConnection)
+                        ' OLE DB matches parameters by position to the "?" marks, not by name, so this
+                        ' must stay the only parameter, added in this order.
+                        Cmd.Parameters.AddWithValue("@sigla", Convert.ToString(CaracteristicasDataGridView.CurrentRow.Cells(0).Value))
+                        Cmd.ExecuteNonQuery()
+                        MessageBox.Show("Registro excluído com sucesso!!!")
+                        MyConnection.Close()
+                        Cmd.Dispose()
+                        MyConnection.Dispose()
+                    End Using
                 End If
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+            Finally
+                If MyConnection IsNot Nothing Then MyConnection.Dispose()
             End Try
         Else
             ' Answering No also closes the form.
