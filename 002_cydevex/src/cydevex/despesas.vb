@@ -137,9 +137,9 @@ Public Class despesas
         DespesasBindingSource.CurrencyManager.CancelCurrentEdit()
         ' The default button is No (Button2). Answering No also closes the form.
         If MessageBox.Show("Confirma a exclusão do registro atual ? ", "Excluir Registro", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-            ' A row whose date cell is empty or Nothing closes the form instead of deleting. CStr
-            ' turns Nothing into "".
-            If CStr(DespesasDataGridView.CurrentRow.Cells(0).Value) = "" Then
+            ' A row whose date cell is empty, Nothing or DBNull closes the form instead of deleting.
+            ' Appending "" turns Nothing and DBNull into "".
+            If DespesasDataGridView.CurrentRow.Cells(0).Value & "" = "" Then
                 Me.Close()
             Else
 
@@ -154,26 +154,28 @@ Public Class despesas
 
                         MyConnection.Open()
 
-                        Dim Comando As OleDbCommand
-                        Comando = New OleDbCommand(Comando_SQL, MyConnection)
-                        ' OLE DB binds the ? markers by position and ignores the names, so these
-                        ' two Adds must stay in the order the markers appear in the SQL.
-                        Comando.Parameters.Add("@data", OleDbType.Date).Value = CDate(DespesasDataGridView.CurrentRow.Cells(0).Value)
-                        Comando.Parameters.AddWithValue("@descricao", DespesasDataGridView.CurrentRow.Cells(1).Value)
+                        Using Comando As New OleDbCommand(Comando_SQL, MyConnection)
+                            ' OLE DB binds the ? markers by position and ignores the names, so these
+                            ' two Adds must stay in the order the markers appear in the SQL.
+                            Comando.Parameters.Add("@data", OleDbType.Date).Value = CDate(DespesasDataGridView.CurrentRow.Cells(0).Value)
+                            Comando.Parameters.AddWithValue("@descricao", DespesasDataGridView.CurrentRow.Cells(1).Value)
 
-                        Comando.ExecuteNonQuery()
+                            Comando.ExecuteNonQuery()
 
-                        MessageBox.Show("Registro excluído com sucesso!!!")
+                            MessageBox.Show("Registro excluído com sucesso!!!")
 
-                        MyConnection.Close()
+                            MyConnection.Close()
 
-                        Comando.Dispose()
+                            Comando.Dispose()
+                        End Using
 
                         MyConnection.Dispose()
                     End If
 
                 Catch ex As Exception
                     MessageBox.Show(ex.Message)
+                Finally
+                    If MyConnection IsNot Nothing Then MyConnection.Dispose()
                 End Try
             End If
         Else
@@ -241,22 +243,29 @@ Public Class despesas
                 ' match the SQL.
                 Comando.Parameters.Add("@dt_i", OleDbType.Date).Value = CDate(Dt_i)
                 Comando.Parameters.Add("@dt_f", OleDbType.Date).Value = CDate(Dt_f)
-                MyConnection.Open()
-                Leitor = Comando.ExecuteReader
-                While Leitor.Read
-                    ' Rows whose tipo is neither "Entrada" nor "Saida" add nothing to either
-                    ' total.
-                    If Leitor.GetString(2) = "Entrada" Then
-                        valorE = valorE + Leitor.GetDecimal(3)
-                    End If
-                    If Leitor.GetString(2) = "Saida" Then
-                        valorS = valorS + Leitor.GetDecimal(3)
-                    End If
-                End While
-                Leitor.Close()
-                MyConnection.Close()
-                ' For example, entradas of 150,00 and saídas of 200,00 show a total of -50,00.
-                MessageBox.Show("Total Geral: " & FormatCurrency(valorE - valorS, 2))
+                Try
+                    MyConnection.Open()
+                    Leitor = Comando.ExecuteReader
+                    While Leitor.Read
+                        ' Rows whose tipo is neither "Entrada" nor "Saida" add nothing to either
+                        ' total.
+                        If Leitor.GetString(2) = "Entrada" Then
+                            valorE = valorE + Leitor.GetDecimal(3)
+                        End If
+                        If Leitor.GetString(2) = "Saida" Then
+                            valorS = valorS + Leitor.GetDecimal(3)
+                        End If
+                    End While
+                    Leitor.Close()
+                    MyConnection.Close()
+                    ' For example, entradas of 150,00 and saídas of 200,00 show a total of -50,00.
+                    MessageBox.Show("Total Geral: " & FormatCurrency(valorE - valorS, 2))
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                Finally
+                    If Leitor IsNot Nothing Then Leitor.Close()
+                    MyConnection.Close()
+                End Try
 
             End If
         End If
