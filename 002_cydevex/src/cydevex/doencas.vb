@@ -69,12 +69,12 @@ Public Class doencas
         Dim resp As DialogResult
         resp = MessageBox.Show("Confirma a exclusão do registro atual ? ", "Excluir Registro", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If resp = Windows.Forms.DialogResult.Yes Then
+            Dim MyCommand As OleDbCommand = Nothing
             Try
                 ' The delete goes straight to bdccp.mdb in the program folder through its own
                 ' connection, not through the dataset.
                 MyConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath + "\bdccp.mdb")
                 Dim Sql As String = "delete * from doencas where Código=?"
-                Dim MyCommand As OleDbCommand
                 MyConnection.Open()
                 MyCommand = New OleDbCommand(Sql, MyConnection)
                 ' Jet OleDb parameters are positional, so the "?" name is ignored and the single
@@ -82,11 +82,11 @@ Public Class doencas
                 MyCommand.Parameters.AddWithValue("?", CódigoTextBox.Text)
                 MyCommand.ExecuteNonQuery()
                 MessageBox.Show("Registro excluído com sucesso!!!", "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                MyConnection.Close()
-                MyCommand.Dispose()
-                MyConnection.Dispose()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+            Finally
+                If MyCommand IsNot Nothing Then MyCommand.Dispose()
+                If MyConnection IsNot Nothing Then MyConnection.Dispose()
             End Try
         Else
             ' Answering No closes this screen.
