@@ -19,33 +19,36 @@ Public Class pessoas
 
     Private Sub PessoasBindingNavigatorSaveItem_Click(ByVal sender As System.Object, _
                                                       ByVal e As System.EventArgs) Handles PessoasBindingNavigatorSaveItem.Click
-        varPsqDupl = 0
         Try
             ' Validate pushes the bound controls' text into the current row before the checks read
             ' it.
             Me.Validate()
-            ' The CTF must have at least 7 characters after trimming. Setting varPsqDupl back to 1
+            ' The CTF must have at least 7 characters after trimming. Setting varPsqDupl to 1
             ' keeps the duplicate test active when focus returns to the field.
             If Reg_ctfMaskedTextBox.Text.Trim.Length < 7 Or Reg_ctfMaskedTextBox.Text = "" Then
                 MessageBox.Show("CTF incorreto!!!", "Gravação", _
               MessageBoxButtons.OK, MessageBoxIcon.Information)
                 varPsqDupl = 1
                 Reg_ctfMaskedTextBox.Focus()
+                Exit Sub
             ElseIf NomeTextBox.Text = "" Then
                 MessageBox.Show("Você precisa informar o Nome", "Gravação", _
              MessageBoxButtons.OK, MessageBoxIcon.Information)
                 NomeTextBox.Focus()
+                Exit Sub
             Else
                 Me.PessoasBindingSource.EndEdit()
                 ' UpdateAll writes every pending insert, update and delete in bdccpDataSet in the
                 ' order set in the designer. If it fails, the message is shown and the rows keep
                 ' their pending changes.
                 Me.TableAdapterManager.UpdateAll(Me.bdccpDataSet)
+                varPsqDupl = 0
                 MessageBox.Show("Gravado com Sucesso...", "Gravação", _
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         ' Restaurar Barra de Navegação
@@ -97,7 +100,7 @@ Public Class pessoas
                         MessageBoxIcon.Question, _
                         MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
 
-            Dim comm As OleDbCommand
+            Dim comm As OleDbCommand = Nothing
             Dim sql As String
 
             Try
@@ -134,6 +137,8 @@ Public Class pessoas
 
             Catch ex As Exception
 
+                If comm IsNot Nothing Then comm.Dispose()
+                If MyConnection IsNot Nothing Then MyConnection.Dispose()
                 MessageBox.Show(ex.Message)
 
             End Try
