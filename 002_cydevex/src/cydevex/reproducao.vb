@@ -24,10 +24,10 @@ Public Class reproducao
         varPsqDupl = 0
     End Sub
     Private Sub ReproducaoBindingNavigatorSaveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReproducaoBindingNavigatorSaveItem.Click
-        ' This resets to 0 before any check runs. The duplicate test in the number box stops for
-        ' this record even if the save below is refused, and the toolbar is restored at the end in
-        ' every case.
-        varPsqDupl = 0
+        ' The add mode flag is cleared only once the row is committed below. A refused save keeps
+        ' the duplicate test on for this record, and the toolbar is restored only after a
+        ' successful write.
+        Dim gravou As Boolean = False
         If Rep_anilha_paiComboBox.Text = "" Then
             MessageBox.Show("Você precisa informar o número da Anilha do PAI", "Gravação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Rep_anilha_paiComboBox.Focus()
@@ -42,8 +42,9 @@ Public Class reproducao
             Qtde_cascamoleTextBox.Focus()
         Else
             ' Moving focus first makes the box being edited fire its Leave check before the row is
-            ' written.
+            ' written. A failed check keeps focus in that box and the save stops.
             N_registroTextBox.Focus()
+            If Not N_registroTextBox.Focused Then Exit Sub
             'se a data é vazio, então, eu desvinculo o controle para não gravar nada na tabela
             If Gala_data1MaskedTextBox.Text = "  /  /" Then
                 Gala_data1MaskedTextBox.DataBindings.Clear()
@@ -98,13 +99,16 @@ Public Class reproducao
             Try
                 ' Validate pushes the still-bound controls into the current row and EndEdit
                 ' commits it. UpdateAll then writes the reproducao and plantel changes in insert,
-                ' update, delete order. Any exception only shows a message.
+                ' update, delete order. Any exception shows a message with its cause and leaves the
+                ' toolbar as it is.
                 Me.Validate()
                 Me.ReproducaoBindingSource.EndEdit()
+                varPsqDupl = 0
                 Me.TableAdapterManager.UpdateAll(Me.bdccpDataSet)
+                gravou = True
                 MessageBox.Show("Gravado com Sucesso", "Gravação", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
-                MsgBox("A gravação falhou")
+                MsgBox("A gravação falhou" & vbCrLf & ex.Message)
             End Try
 
             'Libera novamente caso o usuario faça alguma alteração
@@ -157,6 +161,7 @@ Public Class reproducao
                 Data_sep_paisMaskedTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ReproducaoBindingSource, "data_sep_pais", True, DataSourceUpdateMode.OnValidation, Data_sep_paisMaskedTextBox.Text, "dd/MM/yyyy"))
             End If
         End If
+        If Not gravou Then Exit Sub
         'liga os botões de operação que estavam desligados
         BindingNavigatorMoveFirstItem.Visible = True
         BindingNavigatorMovePreviousItem.Visible = True
@@ -215,6 +220,8 @@ Public Class reproducao
                 MyConnection.Dispose()
             Catch err As Exception
                 MessageBox.Show(err.Message)
+            Finally
+                If MyConnection IsNot Nothing Then MyConnection.Dispose()
             End Try
         Else
             Me.Close()
@@ -529,9 +536,9 @@ Public Class reproducao
     Private Sub bt_inclfilh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_inclfilh.Click
         Dim Tfilhotes As String
 
-        ' Discards pending edits to the current row, so the bound boxes fall back to the row's
-        ' values before they are read below.
-        Me.ReproducaoBindingSource.CurrencyManager.CancelCurrentEdit()
+        ' Pushes the box being edited into the current row without discarding pending edits, so
+        ' the typed values are still in the boxes read below.
+        Me.Validate()
 
         ' Joined only to test whether all six band boxes are blank.
         Tfilhotes = Filhote_anilha1TextBox.Text & Filhote_anilha2TextBox.Text & Filhote_anilha3TextBox.Text & Filhote_anilha4TextBox.Text & Filhote_anilha5TextBox.Text & Filhote_anilha6TextBox.Text
@@ -563,10 +570,14 @@ Public Class reproducao
         comando.SelectCommand.Parameters.AddWithValue("?", Rep_anilha_maeComboBox.Text)
         Dim ds As New DataSet
         comando.Fill(ds, "table")
+        If ds.Tables(0).Rows.Count < 2 Then
+            MessageBox.Show("Anilha do Pai e/ou da Mãe não encontrada no plantel ou repetida", "Inclusão de Filhotes", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         Dim PaianilhaGravacao, PainomeGravacao, Paisubespecie, MaeanilhaGravacao, MaenomeGravacao, Maesubespecie As String
         ' Rows(0) is the father and Rows(1) the mother only because ORDER BY sexo DESC sorts 'm'
         ' before 'f'. If either band is not in plantel, or both boxes hold the same band, fewer
-        ' than two rows come back and Rows(1) throws.
+        ' than two rows come back and the inclusion stops above.
         PaianilhaGravacao = ds.Tables(0).Rows(0).Item(0).ToString
         PainomeGravacao = ds.Tables(0).Rows(0).Item(1).ToString
         Paisubespecie = ds.Tables(0).Rows(0).Item(2).ToString
