@@ -85,7 +85,7 @@ Public Class subespecies
                                                       MessageBoxDefaultButton.Button2)
 
         If resposta = Windows.Forms.DialogResult.Yes Then
-            If SubespeciesDataGridView.CurrentRow.Cells(0).Value = "" Then
+            If SubespeciesDataGridView.CurrentRow.Cells(0).Value & "" = "" Then
                 Me.Close()
             Else
                 Try
@@ -101,16 +101,19 @@ Public Class subespecies
                         MyConnection.Open()
 
                         Dim command As New OleDb.OleDbCommand(str, MyConnection)
-                        ' OleDb binds parameters by position, so "?" only has to line up with the
-                        ' single placeholder.
-                        command.Parameters.AddWithValue("?", SubespeciesDataGridView.CurrentRow.Cells(0).Value)
-                        command.ExecuteNonQuery()
+                        Try
+                            ' OleDb binds parameters by position, so "?" only has to line up with the
+                            ' single placeholder.
+                            command.Parameters.AddWithValue("?", SubespeciesDataGridView.CurrentRow.Cells(0).Value)
+                            command.ExecuteNonQuery()
 
-                        MessageBox.Show("Registro excluído com sucesso!!!")
+                            MessageBox.Show("Registro excluído com sucesso!!!")
 
-                        MyConnection.Close()
-                        command.Dispose()
-                        MyConnection.Dispose()
+                        Finally
+                            MyConnection.Close()
+                            command.Dispose()
+                            MyConnection.Dispose()
+                        End Try
 
                     End If
                 Catch ex As System.Exception
