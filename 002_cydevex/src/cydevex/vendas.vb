@@ -143,6 +143,9 @@ Public Class vendas
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
 
+            Finally
+                'libera recurso
+                If MyConnection IsNot Nothing Then MyConnection.Dispose()
             End Try
 
         Else
