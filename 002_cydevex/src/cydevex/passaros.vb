@@ -149,6 +149,8 @@ Public Class passaros
                 MyConnection.Dispose()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+            Finally
+                If MyConnection IsNot Nothing Then MyConnection.Dispose()
             End Try
         Else
             Me.Close()
