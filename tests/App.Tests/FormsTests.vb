@@ -62,15 +62,17 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub OvosPerdidosAlemDoTotalSaoRecusados()
+    Public Sub OvosPerdidosAlemDoTotalEMaisDeSeisOvosSaoRecusados()
         Dim v = Roda("ovosimpossiveis")
         Assert.Contains("Gravação|Quantidade de Ovos incorreta", Mensagens)
+        Assert.Contains("Gravação|Total de Ovos incorreto", Mensagens)
         Assert.Equal("0", v("ninhada.linhas"))
     End Sub
 
     <Fact>
-    Public Sub FilhotesDaNinhadaEntramNoPlantel()
+    Public Sub FilhotesDaNinhadaEntramNoPlantelSoComOsPaisNele()
         Dim v = Roda("filhotes")
+        Assert.Contains("Inclusão de Filhotes|Anilha do Pai e/ou da Mãe não encontrada no plantel ou repetida", Mensagens)
         Assert.Contains("Inclusão de Filhotes|Anilha(s) Incluída(s): FI1 , FI2 / Anilha(s) já Cadastrada(s): ", Mensagens)
         Assert.Equal("4", v("passaro.linhas"))
         Assert.Equal("Filhote1 - Registro: 1/I/" & Dia(0) & "/AB123/Fofa", v("passaro.FI1"))
@@ -111,6 +113,7 @@ Public Class FormsTests
     <InlineData("caracteristicas", "caracteristicas.MB=Muito bom", "depois.MB=Muito bom")>
     Public Sub GradeGravaDuasLinhasEExcluiUma(ByVal cenario As String, ByVal primeira As String, ByVal restante As String)
         Dim v = Roda(cenario)
+        If cenario <> "cantos" Then Assert.Equal("False", v("parcial.aberto"))
         Assert.Equal("2", v(cenario & ".linhas"))
         Assert.Equal("3", v(cenario & ".gradelinhas"))
         Assert.Equal("1", v("depois.linhas"))

@@ -95,10 +95,11 @@ Public Module Formularios
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Types a row into a grid: each cell is edited in turn, as with Tab between them.</summary>
+    ''' <summary>Types a row into a grid: each cell is edited in turn, as with Tab between them; Nothing skips a cell.</summary>
     Private Sub DigitaLinha(ByVal grade As DataGridView, ByVal linha As Integer, ByVal ParamArray textos() As String)
         grade.Focus()
         For coluna As Integer = 0 To textos.Length - 1
+            If textos(coluna) Is Nothing Then Continue For
             grade.CurrentCell = grade.Rows(linha).Cells(coluna)
             grade.BeginEdit(True)
             Dim lista As ComboBox = TryCast(grade.EditingControl, ComboBox)
@@ -246,6 +247,15 @@ Public Module Formularios
         Dim form As Form = Abre("ReToolStripMenuItem", "reproducao")
         NovaReproducao(form, "1", Date.Today, "Qtde_totovosTextBox", "2", "Qtde_cascamoleTextBox", "2", "Qtde_quebradosTextBox", "1")
         Fecha(form)
+        ' A total over six typed last: Gravar is clicked while its box still has the focus.
+        form = Abre("ReToolStripMenuItem", "reproducao")
+        Clica(form, "BindingNavigatorAddNewItem")
+        Digita(form, "N_registroTextBox", "2")
+        Digita(form, "Rep_anilha_paiComboBox", "AB123")
+        Digita(form, "Rep_anilha_maeComboBox", "CD456")
+        Digita(form, "Qtde_totovosTextBox", "7")
+        Clica(form, "ReproducaoBindingNavigatorSaveItem")
+        Fecha(form)
         form = Abre("ReToolStripMenuItem", "reproducao")
         ImprimeLinhas("ninhada", form, "n_registro")
     End Sub
@@ -256,6 +266,9 @@ Public Module Formularios
         Fecha(form)
         form = Abre("PássarosToolStripMenuItem", "passaros")
         ImprimeLinhas("passaro", form, "anilha", "nome", "sexo", "dt_nascimento", "pai_anilha", "mae_nome")
+        ' The mother no longer in the plantel.
+        Relatorios.Sql("DELETE FROM plantel WHERE anilha = 'CD456'")
+        Clica(Abre("ReToolStripMenuItem", "reproducao"), "bt_inclfilh")
     End Sub
 
     Private Sub Totais()
@@ -360,6 +373,16 @@ Public Module Formularios
         Fecha(form)
         form = Abre(item, nome)
         ImprimeLinhas("depois", form, colunas)
+        ' A new row typed in its second column only, left for the first row and deleted.
+        If Grade(form).ColumnCount > 1 Then
+            Clica(form, "BindingNavigatorAddNewItem")
+            Dim novaLinha As Integer = Grade(form).Rows.Count - 2
+            DigitaLinha(Grade(form), novaLinha, Nothing, "Só a segunda coluna")
+            Grade(form).CurrentCell = Grade(form).Rows(0).Cells(1)
+            Grade(form).CurrentCell = Grade(form).Rows(novaLinha).Cells(1)
+            Clica(form, "BindingNavigatorDeleteItem")
+            Console.WriteLine("parcial.aberto=" & (Application.OpenForms(nome) IsNot Nothing).ToString)
+        End If
     End Sub
 
     Private Sub Cantos()
