@@ -87,10 +87,8 @@ Public Class outrocriatorio
             If Leitor.HasRows Then
                 duplicidade = 1
                 Leitor.Close()
-                MyConnection.Close()
             Else
                 Leitor.Close()
-                MyConnection.Close()
             End If
         Finally
             MyConnection.Close()

@@ -90,8 +90,6 @@ Public Class caracteristicas
                         Cmd.ExecuteNonQuery()
                         MessageBox.Show("Registro excluído com sucesso!!!")
                         MyConnection.Close()
-                        Cmd.Dispose()
-                        MyConnection.Dispose()
                     End Using
                 End If
             Catch ex As Exception

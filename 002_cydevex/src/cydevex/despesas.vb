@@ -165,11 +165,7 @@ Public Class despesas
                             MessageBox.Show("Registro excluído com sucesso!!!")
 
                             MyConnection.Close()
-
-                            Comando.Dispose()
                         End Using
-
-                        MyConnection.Dispose()
                     End If
 
                 Catch ex As Exception

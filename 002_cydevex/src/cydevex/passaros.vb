@@ -146,7 +146,6 @@ Public Class passaros
                 MessageBox.Show("Registro excluído com sucesso!!!", "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 MyConnection.Close()
                 MyCommand.Dispose()
-                MyConnection.Dispose()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             Finally

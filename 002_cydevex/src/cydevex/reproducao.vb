@@ -217,7 +217,6 @@ Public Class reproducao
                 MessageBox.Show("Registro excluído com sucesso!!!", "Atenção", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 MyConnection.Close()
                 comando.Dispose()
-                MyConnection.Dispose()
             Catch err As Exception
                 MessageBox.Show(err.Message)
             Finally

@@ -137,8 +137,6 @@ Public Class vendas
                 MyConnection.Close()
                 'libera recurso
                 myCommand.Dispose()
-                'libera recurso
-                MyConnection.Dispose()
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
