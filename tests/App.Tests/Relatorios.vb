@@ -59,6 +59,9 @@ Public Module Relatorios
                 Atende(Sub() CType(form.Controls.Find("bt_gerapdf", True)(0), Button).PerformClick())
                 Console.WriteLine("pdf=" & Texto(arquivo))
             Case "logo"
+                ' Mono's file dialog opens in the current folder and draws thumbnails of its images on a
+                ' thread that can deadlock with Open; so it opens in an empty folder.
+                Directory.SetCurrentDirectory(Directory.CreateDirectory(Path.Combine(Pasta, "vazia")).FullName)
                 For Each tamanho As Size In {New Size(200, 50), New Size(300, 60)}
                     Dim arquivo As String = Path.Combine(Pasta, "logo" & tamanho.Width & ".jpg")
                     Using imagem As New Bitmap(tamanho.Width, tamanho.Height)
