@@ -11,6 +11,7 @@ using DevExpress.ExpressApp;
 using DevExpress.ExpressApp.Actions;
 using DevExpress.ExpressApp.Security;
 using DevExpress.ExpressApp.Win;
+using DevExpress.Persistent.Validation;
 using DevExpress.XtraReports.UI;
 
 namespace cydevex.Win.Tests;
@@ -208,6 +209,26 @@ public class PurchasingTests
         var requirements = stored.GetObject(order).MaterialRequirements.OrderBy(r => r.RequiredQuantity).ToList();
         Assert.Equal(new[] { (paint.Oid, 2m), (frame.Oid, 12m) }, requirements.Select(r => (r.Item.Oid, r.RequiredQuantity)));
         Assert.All(requirements, r => Assert.Equal(r.Item.UnitOfMeasure.Oid, r.UnitOfMeasure.Oid));
+    }
+
+    [Fact]
+    public void A_category_path_follows_a_renamed_root_and_a_parent_from_its_own_subtree_is_refused()
+    {
+        var (app, _) = Portal.LogOn();
+        var space = app.CreateObjectSpace(typeof(InventoryItemCategory));
+        var root = space.CreateObject<InventoryItemCategory>();
+        root.Name = Portal.Unique("Elektro");
+        var child = space.CreateObject<InventoryItemCategory>();
+        child.Name = "Kabeli";
+        child.ParentCategory = root;
+        space.CommitChanges();
+        root.Name = "Rasvjeta";
+        space.CommitChanges();
+
+        using var stored = app.CreateObjectSpace(typeof(InventoryItemCategory));
+        Assert.Equal(("Rasvjeta", "Rasvjeta > Kabeli"), (stored.GetObject(root).DisplayName, stored.GetObject(child).DisplayName));
+        root.ParentCategory = child;
+        Assert.Throws<ValidationException>(() => space.CommitChanges());
     }
 
     static void AddComponent(IObjectSpace space, InventoryItem parent, InventoryItem component, decimal quantity)

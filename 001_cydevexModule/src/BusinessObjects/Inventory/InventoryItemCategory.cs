@@ -49,17 +49,33 @@ namespace cydevex.Module.BusinessObjects.Inventory
         /// </summary>
         public void UpdateDisplayName()
         {
+            // A parent inside the category's own subtree has no path; the save rule below refuses it.
+            if (!IsParentOutsideOwnSubtree) return;
             string currentName = string.IsNullOrWhiteSpace(Name) ? "[Bez naziva]" : Name;
             string newFullName = ParentCategory != null ? $"{ParentCategory.DisplayName} > {currentName}" : currentName;
 
-            // Children are refreshed only when this path actually changed, which ends the
-            // recursion at unchanged subtrees.
-            if (DisplayName != newFullName)
+            // Children are refreshed only when the stored path actually changed, which ends the
+            // recursion at unchanged subtrees. The stored field is compared, not DisplayName, whose
+            // fallback to Name would hide a path never stored.
+            if (_DisplayName != newFullName)
             {
                 DisplayName = newFullName;
-                // A cycle in ParentCategory would make each pass change the path again, so the
-                // recursion would not end.
                 foreach (var child in Children) { child.UpdateDisplayName(); }
+            }
+        }
+
+        [Browsable(false)]
+        [RuleFromBoolProperty("InventoryItemCategory_ParentOutsideOwnSubtree", DefaultContexts.Save, "Nadređena kategorija ne može biti ova kategorija ni jedna od njezinih podkategorija!", UsedProperties = nameof(ParentCategory))]
+        public bool IsParentOutsideOwnSubtree
+        {
+            get
+            {
+                var seen = new HashSet<InventoryItemCategory>();
+                for (var parent = ParentCategory; parent != null; parent = parent.ParentCategory)
+                {
+                    if (parent == this || !seen.Add(parent)) return false;
+                }
+                return true;
             }
         }
 
