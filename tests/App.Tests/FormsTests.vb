@@ -122,7 +122,7 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub DespesasColoremETotalizamEntradasESaidas()
+    Public Sub DespesasColoremETotalizamEntradasESaidasEExcluemSoALinhaEscolhida()
         Dim v = Roda("despesas")
         Assert.Equal("1", v("depois.linhas"))
         Assert.Equal("Total Entrada: R$ 150,00", v("lb_totalE"))
@@ -131,6 +131,8 @@ Public Class FormsTests
         Assert.Equal("ffebf5fc", v("cor.Venda de filhote"))
         Assert.Equal("fffcebeb", v("cor.Ração"))
         Assert.Contains("|Total Geral: R$ 150,00", Mensagens)
+        Assert.Equal("2", v("restantes.linhas"))
+        Assert.Equal("50", v("restantes.Ração"))
     End Sub
 
     <Fact>

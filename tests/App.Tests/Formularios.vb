@@ -416,6 +416,16 @@ Public Module Formularios
         Respostas.Enqueue("01/12/2026")
         Respostas.Enqueue("11/12/2026")
         CType(Caixa(form, "Button_dts"), Button).PerformClick()
+        ' A second expense of that day and description, of another value: deleting one keeps the other.
+        Fecha(form)
+        form = Abre("DespesasToolStripMenuItem", "despesas")
+        Clica(form, "BindingNavigatorAddNewItem")
+        DigitaLinha(Grade(form), Grade(form).Rows.Count - 2, "12/12/2026", "Ração", "Saida", "50,00")
+        Clica(form, "DespesasBindingNavigatorSaveItem")
+        Grade(form).CurrentCell = Grade(form).Rows.Cast(Of DataGridViewRow).First(Function(l) CDec(l.Cells(3).Value) = 200).Cells(0)
+        Clica(form, "BindingNavigatorDeleteItem")
+        Fecha(form)
+        ImprimeLinhas("restantes", Abre("DespesasToolStripMenuItem", "despesas"), "descricao", "valor")
     End Sub
 
     ' ---- Outro criatório ----

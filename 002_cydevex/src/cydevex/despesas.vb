@@ -147,18 +147,21 @@ Public Class despesas
                     If Not DespesasDataGridView.CurrentRow.IsNewRow Then
                         MyConnection = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\bdccp.mdb")
 
-                        ' Deletion matches on the calendar day and the description, not on a key,
-                        ' so every row sharing both with the current row is removed. Formatting
-                        ' both sides as DD/MM/YYYY drops any time part before comparing.
-                        Dim Comando_SQL As String = "delete * from despesas " & "where format(data, 'DD/MM/YYYY')=format(?, 'DD/MM/YYYY')" & " AND descricao=?"
+                        ' The table has no key, so deletion matches on the calendar day, the
+                        ' description, the type and the value: only rows equal to the current row in
+                        ' all four are removed with it. Formatting both sides as DD/MM/YYYY drops any
+                        ' time part before comparing.
+                        Dim Comando_SQL As String = "delete * from despesas " & "where format(data, 'DD/MM/YYYY')=format(?, 'DD/MM/YYYY')" & " AND descricao=? AND tipo=? AND valor=?"
 
                         MyConnection.Open()
 
                         Using Comando As New OleDbCommand(Comando_SQL, MyConnection)
                             ' OLE DB binds the ? markers by position and ignores the names, so these
-                            ' two Adds must stay in the order the markers appear in the SQL.
+                            ' Adds must stay in the order the markers appear in the SQL.
                             Comando.Parameters.Add("@data", OleDbType.Date).Value = CDate(DespesasDataGridView.CurrentRow.Cells(0).Value)
                             Comando.Parameters.AddWithValue("@descricao", DespesasDataGridView.CurrentRow.Cells(1).Value)
+                            Comando.Parameters.AddWithValue("@tipo", DespesasDataGridView.CurrentRow.Cells(2).Value)
+                            Comando.Parameters.AddWithValue("@valor", DespesasDataGridView.CurrentRow.Cells(3).Value)
 
                             Comando.ExecuteNonQuery()
 
