@@ -1,4 +1,4 @@
--- Birds over three generations (grandparents, parents, chicks), one of each kind of exit, clutches and sales notes.
+-- Birds over three generations (grandparents, parents, chicks), one of each kind of exit, two with no sex or dates, clutches and sales notes.
 INSERT INTO plantel (anilha, nome, sexo, dt_nascimento, pai_anilha, pai_nome, mae_anilha, mae_nome, adquirido_data, adquirido_nome, cedido_data, cedido_nome, saida_data, saida_motivo, seg) VALUES
  ('AVP01', 'Avô Paterno', 'M', '2021-01-10 00:00:00', 'BIS01', 'Bisavô Um', '', '', '2021-06-01 00:00:00', 'Criatório Sol', NULL, '', NULL, '', 'A1'),
  ('AVP02', 'Avó Paterna', 'F', '2021-02-11 00:00:00', '', '', '', '', NULL, '', NULL, '', NULL, '', 'A1'),
@@ -7,7 +7,9 @@ INSERT INTO plantel (anilha, nome, sexo, dt_nascimento, pai_anilha, pai_nome, ma
  ('PAI01', 'Pai Campeão', 'M', '2022-05-14 00:00:00', 'AVP01', 'Avô Paterno', 'AVP02', 'Avó Paterna', NULL, '', NULL, '', NULL, '', 'A1'),
  ('MAE01', 'Mãe Cantora', 'F', '2022-06-15 00:00:00', 'AVM01', 'Avô Materno', 'AVM02', 'Avó Materna', NULL, '', NULL, '', NULL, '', 'A1'),
  ('FIL01', 'Filho Um', 'M', '2024-03-10 00:00:00', 'PAI01', 'Pai Campeão', 'MAE01', 'Mãe Cantora', NULL, '', NULL, '', NULL, '', 'A1'),
- ('FIL02', 'Filha Dois', 'F', '2024-04-15 00:00:00', 'PAI01', 'Pai Campeão', 'MAE01', 'Mãe Cantora', NULL, '', NULL, '', NULL, '', 'A1');
+ ('FIL02', 'Filha Dois', 'F', '2024-04-15 00:00:00', 'PAI01', 'Pai Campeão', 'MAE01', 'Mãe Cantora', NULL, '', NULL, '', NULL, '', 'A1'),
+ ('FUG01', 'Fujão', NULL, NULL, '', '', '', '', NULL, '', NULL, '', NULL, 'Fuga', 'A1'),
+ ('SEM01', 'Sem Dados', NULL, NULL, '', '', '', '', NULL, '', NULL, '', NULL, '', 'C3');
 WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 60)
 INSERT INTO plantel (anilha, nome, sexo, dt_nascimento, adquirido_nome, cedido_nome, saida_motivo, seg)
 SELECT printf('ENC%03d', i), printf('Encorpado %d', i), 'M', printf('2020-01-%02d 00:00:00', 1 + i % 28), '', '', '', 'B2' FROM n;

@@ -3,7 +3,8 @@ Imports System.Text.RegularExpressions
 ''' <summary>
 ''' Reports, printed forms and utilities, each through its own menu item on the birds of
 ''' Relatorios.sql (three generations: AVP01/AVP02 and AVM01/AVM02, PAI01 x MAE01, FIL01 and FIL02;
-''' AVP01 acquired, AVM01 given away, AVM02 dead; 60 more birds in segment B2). See Relatorios.vb.
+''' AVP01 acquired, AVM01 given away, AVM02 dead; FUG01 escaped and SEM01, with no sex or dates;
+''' 60 more birds in segment B2). See Relatorios.vb.
 ''' </summary>
 Public Class ReportsTests
 
@@ -13,7 +14,7 @@ Public Class ReportsTests
 
     ''' <summary>The preview's pages, and the rows its query selects and no others.</summary>
     <Theory>
-    <InlineData("PlantelToolStripMenuItem", 2, "Relatório do Plantel|FIL02 Filha Dois F 15/04/2024|ENC027|MAE01", "AVM01|AVM02")>
+    <InlineData("PlantelToolStripMenuItem", 2, "Relatório do Plantel|FIL02 Filha Dois F 15/04/2024|ENC027|MAE01|SEM01 Sem Dados ENC", "AVM01|AVM02")>
     <InlineData("PorNomeToolStripMenuItem=Mãe Cantora", 1, "Mãe Cantora - MAE01|Avô Materno - AVM01|Avó Materna - AVM02", "PAI01")>
     <InlineData("PesquisaPorAnilhaToolStripMenuItem=fil01", 1, "Filho Um - FIL01|Pai Campeão - PAI01|Avó Paterna - AVP02|Avó Materna - AVM02|Bisavô Um - BIS01", "FIL02")>
     <InlineData("NascidosPorPeriodoToolStripMenuItem=01/03/2024=30/04/2024", 1, "FIL01 Filho Um M 10/03/2024|FIL02", "PAI01")>
@@ -21,7 +22,7 @@ Public Class ReportsTests
     <InlineData("FilhosdeCasalToolStripMenuItem=pai01=mae01", 1, "1 FIL01 FIL02 10/03/2024 20/04/2024|2 FIL03 14/06/2024", "")>
     <InlineData("PássarosAdquiridosToolStripMenuItem", 1, "AVP01 Avô Paterno", "PAI01")>
     <InlineData("PássarosCedidosToolStripMenuItem", 1, "AVM01 Avô Materno", "AVP01")>
-    <InlineData("ÓbitoFugaERouboToolStripMenuItem", 1, "AVM02 Avó Materna F 13/04/2021 01/05/2024 Óbito", "AVM01")>
+    <InlineData("ÓbitoFugaERouboToolStripMenuItem", 1, "AVM02 Avó Materna F 13/04/2021 01/05/2024 Óbito|FUG01 Fujão Fuga", "AVM01")>
     <InlineData("EstatísticaDeReproduçãoDaFêmeaToolStripMenuItem=mae01", 1, "1 5 1 0 1 2 60% 33,33% 66,67%|Total de ovos: 9|Total Geral de Filhotes: 3", "")>
     Public Sub RelatorioMostraAsLinhasDaConsulta(ByVal item As String, ByVal paginas As Integer, ByVal presentes As String, ByVal ausentes As String)
         Dim v = ProgramaTests.Roda("relatorio """ & item & """")

@@ -408,12 +408,13 @@ Partial Public Class Menu
 
         While counter < linesPerPage AndAlso Leitor.Read
             ' Every column is read with GetString, so each selected value must come back as text.
-            ' The dates are formatted in the query for this reason.
+            ' The dates are formatted in the query for this reason. GetString throws on DBNull, so an
+            ' empty name, sex or date is printed as a single space.
             newAnilha = Leitor.GetString(0)
-            newNome = Leitor.GetString(1)
-            newSexo = Leitor.GetString(2)
-            newNascimento = Leitor.GetString(3)
-            newData = Leitor.GetString(4)
+            newNome = If(Leitor.IsDBNull(1), " ", Leitor.GetString(1))
+            newSexo = If(Leitor.IsDBNull(2), " ", Leitor.GetString(2))
+            newNascimento = If(Leitor.IsDBNull(3), " ", Leitor.GetString(3))
+            newData = If(Leitor.IsDBNull(4), " ", Leitor.GetString(4))
             newMotivo = Leitor.GetString(5)
             yPos = topMargin + counter * myfont3.GetHeight(e.Graphics)
             e.Graphics.DrawString(newAnilha.ToString, myfont3, Brushes.Black, leftMargin + 10, yPos, New StringFormat())

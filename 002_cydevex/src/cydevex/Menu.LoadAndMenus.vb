@@ -333,11 +333,12 @@ Namespace CYDEVEX
             '*************
             While quantLinhas < linhasPorPagina AndAlso Leitor.Read()
                 ' GetString needs text columns. The birth date is text here only because the query
-                ' formats it.
+                ' formats it. GetString throws on DBNull, so an empty name, sex or birth date is
+                ' printed as a single space.
                 anilha = Leitor.GetString(0)
-                nome = Leitor.GetString(1)
-                sexo = Leitor.GetString(2)
-                nascimento = Leitor.GetString(3)
+                nome = If(Leitor.IsDBNull(1), " ", Leitor.GetString(1))
+                sexo = If(Leitor.IsDBNull(2), " ", Leitor.GetString(2))
+                nascimento = If(Leitor.IsDBNull(3), " ", Leitor.GetString(3))
                 yTotalLinha = TopMargin + quantLinhas * fonte.GetHeight(e.Graphics)
                 e.Graphics.DrawString(anilha.ToString, fonte, Brushes.Black, LeftMargin + 5, yTotalLinha, New StringFormat())
                 e.Graphics.DrawString(nome.ToString, fonte, Brushes.Black, LeftMargin + 105, yTotalLinha, New StringFormat())
