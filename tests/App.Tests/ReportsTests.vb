@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 ''' Reports, printed forms and utilities, each through its own menu item on the birds of
 ''' Relatorios.sql (three generations: AVP01/AVP02 and AVM01/AVM02, PAI01 x MAE01, FIL01 and FIL02;
 ''' AVP01 acquired, AVM01 given away, AVM02 dead; FUG01 escaped and SEM01, with no sex or dates;
-''' 60 more birds in segment B2). See Relatorios.vb.
+''' 60 more birds in segment B2, 45 stolen ones). See Relatorios.vb.
 ''' </summary>
 Public Class ReportsTests
 
@@ -22,8 +22,9 @@ Public Class ReportsTests
     <InlineData("FilhosdeCasalToolStripMenuItem=pai01=mae01", 1, "1 FIL01 FIL02 10/03/2024 20/04/2024|2 FIL03 14/06/2024", "")>
     <InlineData("PássarosAdquiridosToolStripMenuItem", 1, "AVP01 Avô Paterno", "PAI01")>
     <InlineData("PássarosCedidosToolStripMenuItem", 1, "AVM01 Avô Materno", "AVP01")>
-    <InlineData("ÓbitoFugaERouboToolStripMenuItem", 1, "AVM02 Avó Materna F 13/04/2021 01/05/2024 Óbito|FUG01 Fujão Fuga", "AVM01")>
+    <InlineData("ÓbitoFugaERouboToolStripMenuItem", 1, "AVM02 Avó Materna F 13/04/2021 01/05/2024 Óbito|FUG01 Fujão Fuga|ROU045 Roubado 45 F 01/06/2019 01/06/2024 Roubo", "AVM01")>
     <InlineData("EstatísticaDeReproduçãoDaFêmeaToolStripMenuItem=mae01", 1, "1 5 1 0 1 2 60% 33,33% 66,67%|Total de ovos: 9|Total Geral de Filhotes: 3", "")>
+    <InlineData("EstatísticaDeReproduçãoDaFêmeaToolStripMenuItem=mae02", 2, "143 4 0 0 1 0 0% 0% 0% _______________ Total de ovos: 172", "")>
     Public Sub RelatorioMostraAsLinhasDaConsulta(ByVal item As String, ByVal paginas As Integer, ByVal presentes As String, ByVal ausentes As String)
         Dim v = ProgramaTests.Roda("relatorio """ & item & """")
         Assert.Equal(paginas.ToString, v("previa1.paginas"))

@@ -229,15 +229,12 @@ Partial Public Class Menu
         e.Graphics.DrawString(System.DateTime.Now.ToString + " - " + TituloRel.ToString, myfont2, Brushes.Black, leftMargin, bottomMargin, New StringFormat())
 
         'imprime a parte de baixo das página
-        counter += CInt(myfont3.GetHeight(e.Graphics))
-        counter = counter + 1
-
         e.Graphics.DrawString("Página : " & paginaAtual, myfont2, Brushes.Black, rightMargin - 50, bottomMargin, New StringFormat())
         ' The page number lives in a field so it carries across PrintPage calls; only BeginPrint
         ' resets it.
         paginaAtual += 1
-        ' If more lines exist, print another page.
-        If counter > linesPerPage Then
+        ' A page is followed by another only when it was filled; one with fewer rows ran out of records.
+        If counter >= linesPerPage Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False
@@ -430,13 +427,10 @@ Partial Public Class Menu
         e.Graphics.DrawString(System.DateTime.Now.ToString + " - " + TituloRel.ToString, myfont2, Brushes.Black, leftMargin, bottomMargin, New StringFormat())
 
         'imprime a parte de baixo das página
-        counter += CInt(myfont3.GetHeight(e.Graphics))
-        counter = counter + 1
-
         e.Graphics.DrawString("Página : " & paginaAtual, myfont2, Brushes.Black, rightMargin - 50, bottomMargin, New StringFormat())
         paginaAtual += 1
-        ' If more lines exist, print another page.
-        If counter > linesPerPage Then
+        ' A page is followed by another only when it was filled; one with fewer rows ran out of records.
+        If counter >= linesPerPage Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False

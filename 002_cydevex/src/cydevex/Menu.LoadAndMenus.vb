@@ -350,11 +350,10 @@ Namespace CYDEVEX
             'rodape
             e.Graphics.DrawLine(caneta, LeftMargin, BottomMargin, RightMargin, BottomMargin)
             e.Graphics.DrawString(DateTime.Now.ToString & " - " & TituloRel.ToString, fonteRodape, Brushes.Black, LeftMargin, BottomMargin, New StringFormat())
-            quantLinhas = quantLinhas + CInt(fonte.GetHeight(e.Graphics))
-            quantLinhas = quantLinhas + 1
             e.Graphics.DrawString("Página : " & paginaAtual, fonteRodape, Brushes.Black, RightMargin - 50, BottomMargin, New StringFormat())
             paginaAtual = paginaAtual + 1
-            If quantLinhas > linhasPorPagina Then
+            ' A page is followed by another only when it was filled; one with fewer rows ran out of records.
+            If quantLinhas >= linhasPorPagina Then
                 e.HasMorePages = True
             Else
                 e.HasMorePages = False

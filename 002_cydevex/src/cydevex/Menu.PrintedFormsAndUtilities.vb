@@ -209,27 +209,25 @@ Partial Public Class Menu
         Media_Total_Eclosao = Math.Round(Total_Eclosao / ninhadasNaPagina, 2)
         Media_Total_Mortalidade = Math.Round(Total_Mortalidade / ninhadasNaPagina, 2)
         Media_Total_Natalidade = Math.Round(Total_Natalidade / ninhadasNaPagina, 2)
-        ' The totals block is drawn at fixed heights 640 to 685 whatever number of rows were
-        ' printed.
-        e.Graphics.DrawString("Total de ovos: " & Tot_Geral_Ovos.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 640, New StringFormat())
-        e.Graphics.DrawString("Total de ovos casca mole: " & Tot_Geral_OvosMole.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 655, New StringFormat())
-        e.Graphics.DrawString("Total de ovos quebrados: " & Tot_Geral_OvosQueb.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 670, New StringFormat())
-        e.Graphics.DrawString("Total de ovos inférteis: " & Tot_Geral_OvosInfer.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, 685, New StringFormat())
-        e.Graphics.DrawString("Total Geral de Filhotes: " & Tot_Geral_Filhote.ToString, FonteTítulo, Brushes.Black, MargemEsquerda + 350, 640, New StringFormat())
-        e.Graphics.DrawString("Média Total de Eclosão: " & Media_Total_Eclosao.ToString & "%", FonteTítulo, Brushes.Black, MargemEsquerda + 350, 655, New StringFormat())
-        e.Graphics.DrawString("Média Total de Mortalidade: " & Media_Total_Mortalidade.ToString & "%", FonteTítulo, Brushes.Black, MargemEsquerda + 350, 670, New StringFormat())
-        e.Graphics.DrawString("Média Total de Natalidade: " & Media_Total_Natalidade.ToString & "%", FonteTítulo, Brushes.Black, MargemEsquerda + 350, 685, New StringFormat())
+        ' The totals block starts at 640, or just below the last printed row when the rows reach
+        ' further down (a smaller line height fits more rows on the page).
+        Dim TopoTotais As Single = Math.Max(640, MargemSuperior + totLinhasImpressas * FonteConteúdo.GetHeight(e.Graphics))
+        e.Graphics.DrawString("Total de ovos: " & Tot_Geral_Ovos.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, TopoTotais, New StringFormat())
+        e.Graphics.DrawString("Total de ovos casca mole: " & Tot_Geral_OvosMole.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, TopoTotais + 15, New StringFormat())
+        e.Graphics.DrawString("Total de ovos quebrados: " & Tot_Geral_OvosQueb.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, TopoTotais + 30, New StringFormat())
+        e.Graphics.DrawString("Total de ovos inférteis: " & Tot_Geral_OvosInfer.ToString, FonteTítulo, Brushes.Black, MargemEsquerda, TopoTotais + 45, New StringFormat())
+        e.Graphics.DrawString("Total Geral de Filhotes: " & Tot_Geral_Filhote.ToString, FonteTítulo, Brushes.Black, MargemEsquerda + 350, TopoTotais, New StringFormat())
+        e.Graphics.DrawString("Média Total de Eclosão: " & Media_Total_Eclosao.ToString & "%", FonteTítulo, Brushes.Black, MargemEsquerda + 350, TopoTotais + 15, New StringFormat())
+        e.Graphics.DrawString("Média Total de Mortalidade: " & Media_Total_Mortalidade.ToString & "%", FonteTítulo, Brushes.Black, MargemEsquerda + 350, TopoTotais + 30, New StringFormat())
+        e.Graphics.DrawString("Média Total de Natalidade: " & Media_Total_Natalidade.ToString & "%", FonteTítulo, Brushes.Black, MargemEsquerda + 350, TopoTotais + 45, New StringFormat())
         e.Graphics.DrawLine(DefinirPen, MargemEsquerda, MargemInferior, MargemDireita, MargemInferior)
         e.Graphics.DrawString(Date.Now.ToString & " - " & TituloRel.ToString, FonteCabeçalho2, Brushes.Black, MargemEsquerda, MargemInferior, New StringFormat())  'Desenha a String no documento
-        ' The row count has a pixel line height plus one added before the comparison below. A page
-        ' is followed by another only when that sum exceeds the row limit.
-        totLinhasImpressas += CInt(FonteConteúdo.GetHeight(e.Graphics))
-        totLinhasImpressas = totLinhasImpressas + 1
         e.Graphics.DrawString("Página : " & paginaAtual, FonteCabeçalho2, Brushes.Black, MargemDireita - 50, MargemInferior, New StringFormat())
         ' paginaAtual lives on the form and is only ever incremented here, so numbering continues
         ' from wherever the previous print run left it.
         paginaAtual = paginaAtual + 1
-        If totLinhasImpressas > linhasPorPagina Then      'se o total de linhas for maior que o total de linhas por página
+        ' A page is followed by another only when it was filled; one with fewer rows ran out of records.
+        If totLinhasImpressas >= linhasPorPagina Then      'se o total de linhas for maior ou igual ao total de linhas por página
             e.HasMorePages = True           'imprime mais uma página
         Else                       'se não
             e.HasMorePages = False          ' não há mais páginas a imprimir
